@@ -1,0 +1,35 @@
+Option Strict Off
+Option Explicit On
+
+Friend Class frmPaareProKlasse
+	Inherits System.Windows.Forms.Form
+	
+	Private Sub cmdErmitteln_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdErmitteln.Click
+		Dim SQLstring As String
+		Dim rs As DAO.Recordset
+		SQLstring = "SELECT * FROM Turnier_Teilnehmer WHERE "
+		' Str always writes a period as decimal separator; Trim drops its leading space. CDbl
+		' throws on empty text before the handler below is active.
+		SQLstring = SQLstring & "Nr = " & Trim(Str(CDbl(txtNr.Text)))
+		SQLstring = SQLstring & " AND Zeile = " & Trim(Str(CDbl(txtZeile.Text)))
+		SQLstring = SQLstring & " AND Runde = " & Trim(Str(CDbl(txtRunde.Text)))
+		rs = dbDRANOVAN.CreateDynaset(SQLstring)
+		On Error GoTo EmptyRecordset
+		' Dynaset RecordCount counts only visited rows. With no matches this raises an error,
+		' leaving the count unchanged.
+		rs.MoveLast()
+		txtAnzahlPaare.Text = rs.RecordCount
+		rs.Close()
+		Exit Sub
+EmptyRecordset: 
+	End Sub
+	
+	
+	Private Sub frmPaareProKlasse_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        FensterPosLesen(Me, Nothing, Nothing)
+	End Sub
+
+    Private Sub frmPaareProKlasse_FormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        FensterPosSchreiben(Me, Nothing)
+    End Sub
+End Class
