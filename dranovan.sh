@@ -1,0 +1,93 @@
+#!/usr/bin/env bash
+# The README's two commands:  ./dranovan.sh test   (set up, build, run the tests)
+#                             ./dranovan.sh start  (set up, build, start the program)
+set -euo pipefail
+cd "$(dirname "$(readlink -f "$0")")"
+ROOT=$PWD
+SUDO=""; [ "$(id -u)" = 0 ] || SUDO=sudo
+
+install_packages() {
+  local need=()
+  for p in mono-complete mariadb-server odbc-mariadb unixodbc xvfb xauth vsftpd; do
+    dpkg -s "$p" >/dev/null 2>&1 || need+=("$p")
+  done
+  if [ ${#need[@]} -gt 0 ]; then
+    $SUDO env DEBIAN_FRONTEND=noninteractive apt-get update -qq
+    $SUDO env DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
+  fi
+  command -v dotnet >/dev/null || { echo "dotnet SDK missing" >&2; exit 1; }
+}
+
+start_mariadb() {
+  # the code names its tables in mixed case, as on Windows
+  if [ ! -f /etc/mysql/mariadb.conf.d/99-dranovan.cnf ]; then
+    printf '[mysqld]\nlower_case_table_names=1\nbind-address=127.0.0.1\nsql_mode=\n' | $SUDO tee /etc/mysql/mariadb.conf.d/99-dranovan.cnf >/dev/null
+  fi
+  if ! mysqladmin -uroot -proot ping >/dev/null 2>&1 && ! $SUDO mysqladmin ping >/dev/null 2>&1; then
+    $SUDO mkdir -p /run/mysqld && $SUDO chown mysql:mysql /run/mysqld 2>/dev/null || true
+    ($SUDO mysqld_safe --bind-address=127.0.0.1 >/dev/null 2>&1 &)
+    for _ in $(seq 60); do $SUDO mysqladmin ping >/dev/null 2>&1 && break; mysqladmin -uroot -proot ping >/dev/null 2>&1 && break; sleep 1; done
+  fi
+  if ! mysql -uroot -proot -h127.0.0.1 -e 'select 1' >/dev/null 2>&1; then
+    $SUDO mysql -uroot -e "ALTER USER 'root'@'localhost' IDENTIFIED VIA mysql_native_password USING PASSWORD('root'); FLUSH PRIVILEGES;"
+  fi
+}
+
+create_databases() {
+  if [ -f src/DRANOVAN-init.sql ] && ! mysql -uroot -proot -e 'use dranovan' >/dev/null 2>&1; then
+    mysql -uroot -proot -e 'CREATE DATABASE dranovan CHARACTER SET utf8mb4'
+    mysql -uroot -proot dranovan < src/DRANOVAN-init.sql
+  fi
+  if [ -f stubs/nennungen/nennungen.sql ] && ! mysql -uroot -proot -e 'use nennungen' >/dev/null 2>&1; then
+    mysql -uroot -proot -e 'CREATE DATABASE nennungen CHARACTER SET utf8mb4'
+    mysql -uroot -proot nennungen < stubs/nennungen/nennungen.sql
+  fi
+}
+
+register_odbc() {
+  local drv; drv=$(ls /usr/lib/*/odbc/libmaodbc.so 2>/dev/null | head -1)
+  if ! grep -q '^\[MySQL ODBC 5.1 Driver\]' /etc/odbcinst.ini 2>/dev/null; then
+    printf '\n[MySQL ODBC 5.1 Driver]\nDescription=MariaDB Connector/ODBC\nDriver=%s\n' "$drv" | $SUDO tee -a /etc/odbcinst.ini >/dev/null
+  fi
+  for dsn in DRANOVAN:dranovan Nennungen_MySQL:nennungen; do
+    if ! grep -q "^\[${dsn%%:*}\]" /etc/odbc.ini 2>/dev/null; then
+      printf '\n[%s]\nDriver=MySQL ODBC 5.1 Driver\nSERVER=localhost\nDATABASE=%s\nUSER=root\nPASSWORD=root\n' "${dsn%%:*}" "${dsn##*:}" | $SUDO tee -a /etc/odbc.ini >/dev/null
+    fi
+  done
+  # what the driver's installer writes on Windows: start-up looks for it in the registry
+  local key="/etc/mono/registry/LocalMachine/software/odbc/odbcinst.ini/odbc drivers"
+  if [ ! -f "$key/values.xml" ]; then
+    $SUDO mkdir -p "$key"
+    echo '<values><value name="MySQL ODBC 5.1 Driver" type="string">Installed</value></values>' | $SUDO tee "$key/values.xml" >/dev/null
+  fi
+}
+
+setup() {
+  install_packages
+  start_mariadb
+  register_odbc
+  create_databases
+}
+
+build() {
+  dotnet build src/DRANOVAN.vbproj -nologo -v q -clp:ErrorsOnly
+}
+
+case "${1:-}" in
+  test)
+    setup
+    dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
+    runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+    set +e
+    MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -parallel none | tee /tmp/dranovan-tests.log
+    rc=${PIPESTATUS[0]}
+    set -e
+    awk '/Total:/ { gsub(",", ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t = $(i+1); if ($i == "Failed:") f = $(i+1); if ($i == "Errors:") e = $(i+1) } }
+         END { printf "%d passed, %d failed\n", t - f, f + e }' /tmp/dranovan-tests.log
+    exit $rc ;;
+  start)
+    setup
+    build
+    cd src/bin && MONO_IOMAP=all exec mono DRANOVAN.EXE MYSQLOK ;;
+  *) echo "usage: $0 test|start" >&2; exit 2 ;;
+esac
