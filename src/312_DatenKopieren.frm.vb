@@ -5,7 +5,7 @@ Imports Microsoft.VisualBasic.Compatibility
 ''' Copies the selected tables from the old to the new tournament number and shows each returned
 ''' record count next to its section.
 ''' </summary>
-Friend Class frmToolDatenKopieren
+Partial Friend Class frmToolDatenKopieren
 #Region "Deklarationen"
 
     Private rsTemp As DAO.Recordset

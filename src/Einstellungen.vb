@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Designer half sets the window title and disposes its components.
 ''' </summary>
-Public Class Einstellungen
+Partial Public Class Einstellungen
 
 End Class

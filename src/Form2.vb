@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Form2 has no code of its own. Its grid and the two columns are set up in InitializeComponent.
 ''' </summary>
-Public Class Form2
+Partial Public Class Form2
 
 End Class

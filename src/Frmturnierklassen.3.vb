@@ -108,6 +108,22 @@ Errorhandler:  ' Error-handler
     End Sub
 
     ''' <summary>
+    ''' Finds the dances of the chosen age group, discipline, class and type and shows their
+    ''' count and abbreviations. While the lists are still being filled, nothing is looked up.
+    ''' </summary>
+    Private Sub TKTaenzeErmitteln()
+        Dim AnzTaenze As Short
+        Dim n As Short
+        If cboAlter.SelectedIndex = -1 Or cboKlasse.SelectedIndex = -1 Or cboDisziplin.SelectedIndex = -1 Or cboTurnierart.SelectedIndex = -1 Then Exit Sub
+        TaenzeErmitteln(VB6.GetItemData(cboAlter, cboAlter.SelectedIndex), VB6.GetItemData(cboKlasse, cboKlasse.SelectedIndex), VB6.GetItemData(cboDisziplin, cboDisziplin.SelectedIndex), VB6.GetItemData(cboTurnierart, cboTurnierart.SelectedIndex), Taenze, AnzTaenze)
+        txtAnzTaenze.Text = AnzTaenze
+        lblTaenze.Text = ""
+        For n = 1 To AnzTaenze
+            lblTaenze.Text = lblTaenze.Text & Taenze(n).Abk & " "
+        Next n
+    End Sub
+
+    ''' <summary>
     ''' Remembers the ItemData of the selection on entry, or -1 when nothing is selected, so Leave
     ''' can detect a real change.
     ''' </summary>

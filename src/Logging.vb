@@ -11,6 +11,11 @@ Module Logging
 	Public glbToTblLog As String
 	Public glbToTblLogSchreiben As Short
 	
+	' Log file of WriteLogDatei: file number, name and a flag (1) while a line is being written
+	Public LogDatei As Integer
+	Public LogDateiName As String
+	Public LogDateiLock As Short
+	
 	Public Sub CloseLogDatei()
 		FileClose(LogDatei)
 	End Sub

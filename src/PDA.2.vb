@@ -19,7 +19,7 @@ Partial Module PDA
         Dim strAktion As String
         Dim xNr3, xNr2, lLesenNr, lLesenRunde, lLesenZeile, xRunde3, xRunde As Long
         Dim xStatus4, xStatus As String
-        Dim lWRNr As Long
+        Dim lWRNr As Integer
         Dim xWRZusatz As String
         Dim xZeile3, xZeile As Long
         Dim sWRDatei As String

@@ -281,4 +281,15 @@ Err_Stammdaten_SeekNr:
 
     End Sub
 
+    ''' <summary>
+    ''' Only logs termination. Any exception raised there is swallowed, so Close never throws.
+    ''' </summary>
+    Public Sub Close()
+        Try
+            LogPerformanceWrite("TSD-Terminate", 0)
+        Catch Ex As Exception
+
+        End Try
+    End Sub
+
 End Class

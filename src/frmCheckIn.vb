@@ -717,7 +717,7 @@ Friend Class frmCheckIn
     Private Sub grdPaare_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles grdPaare.ClickEvent
 
         Dim zeGridSpalte As Short
-        Dim zeNennungen As frmNennungenGross
+        Dim zeNennungen As frmNennungen
         Dim clNr As Integer
         Dim clZeile As Integer
         Dim i As Short
@@ -1044,7 +1044,7 @@ Friend Class frmCheckIn
                 End If
 
             Case 2
-                zeNennungen = New frmNennungenGross
+                zeNennungen = New frmNennungen
                 ' The last row is the end marker and has no couple behind it.
                 If grdPaare.Row = grdPaare.Rows - 1 Then Exit Sub
                 grdPaare.Col = spPaarGetrennt
@@ -1142,9 +1142,9 @@ Friend Class frmCheckIn
     Private Sub cmdNachnennung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNachnennung.Click
 
         ' An empty Tag opens the entry form without a preselected couple.
-        frmNennungenGross.Tag = ""
+        frmNennungen.Tag = ""
 
-        frmNennungenGross.ShowDialog()
+        frmNennungen.ShowDialog()
 
     End Sub
 

@@ -222,7 +222,7 @@ Friend Class frmCheckInEntryNeu
     End Sub
 
     Private Sub cmdStartnummern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStartnummern.Click
-        frmStartnummern.ShowDialog()
+        frmStartnummernlisteBefuellen.ShowDialog()
     End Sub
 
     Private Sub cmdCheckInAbschliessen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCheckInAbschliessen.Click

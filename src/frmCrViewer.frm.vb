@@ -2,7 +2,7 @@
 ''' Loads a Crystal Reports file and fills it from SQLStmt. It sets the event formula fields and
 ''' layout, then prints or shows the report. The public fields must be set before the form loads.
 ''' </summary>
-Public Class frmCRViewer
+Partial Public Class frmCRViewer
     Dim rsUrkundendefinitionen As DAO.Recordset
 	Public SQLStmt As String
 	Public strReportName As String

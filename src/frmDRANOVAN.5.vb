@@ -80,9 +80,9 @@ Partial Friend Class frmDRANOVAN
             'DRANOVAN-Datenbank hinter Linux nach MUSCLE-Synchro erzeugen
             Dim strPfad As String
             strPfad = System.Environment.GetEnvironmentVariable("programfiles")
-            ' Only the first mysql.exe found under the program files folder is used. If none is
-            ' found, no database is created and startup goes on.
-            FileList = FileSearcher.Search(strPfad, "mysql.exe")
+            ' Only the first mysql.exe found under the program files folder is used. Without that
+            ' folder, or if none is found, no database is created and startup goes on.
+            If strPfad <> "" Then FileList = FileSearcher.Search(strPfad, "mysql.exe")
             If FileList.Count > 0 Then
                 strFehler = """" & FileList(0).name & """" & " -uroot -proot -e ""CREATE DATABASE dranovan;"" "
                 ' With Wait set to True, Shell blocks for up to 100000 ms (100 s) and returns 0 if
@@ -214,9 +214,9 @@ Partial Friend Class frmDRANOVAN
         If DRANOVANReportPfad = "" Then DRANOVANReportPfad = My.Application.Info.DirectoryPath & "\"
 
         txtProgrammverzeichnis.Text = My.Application.Info.DirectoryPath & "\"
-        ' FileDateTime throws FileNotFoundException if DRANOVAN.EXE is not in the program folder under
-        ' that name.
-        txtProgrammVersion.Text = FileDateTime(My.Application.Info.DirectoryPath & "\DRANOVAN.EXE")
+        ' GetLastWriteTime gives 01.01.1601 if DRANOVAN.EXE is not in the program folder under that
+        ' name.
+        txtProgrammVersion.Text = File.GetLastWriteTime(My.Application.Info.DirectoryPath & "\DRANOVAN.EXE")
 
         ' The log file lives in the data directory, so it follows DataDir.
         LogDateiName = DRANOVANDbName & PrivIniLesen("LogDateiname", "DRANOVANLog.txt", "")
@@ -722,5 +722,19 @@ Partial Friend Class frmDRANOVAN
             cmdStatusNeuLesen.Visible = False
             txtSyncStatus.Visible = False
         End If
+    End Sub
+
+    ' Thread start of the interprogram link: listens on the PortMain setting read in Load.
+    Private Sub WinSockConnectionOpenInbound()
+        AsynchronousSocket.OpenInbound(Aktuell.IPAdrMainPort)
+    End Sub
+
+    ' A change of DRANOVAN-PDA.txt on the card runs one scan, as the "Status neu lesen" button does.
+    Private Sub OnChanged(ByVal source As Object, ByVal e As FileSystemEventArgs)
+        SDKarteScannen("ONCE", False, 0)
+    End Sub
+
+    Private Sub OnError(ByVal source As Object, ByVal e As ErrorEventArgs)
+        txtSyncStatus.Text = "[OnError]: " & e.GetException().Message
     End Sub
 End Class

@@ -486,11 +486,11 @@ Partial Friend Class frmDRANOVAN
                                     "    Runde = " & vRunde & ", " & _
                                     "    WRichter = " & vDummy & ", " & _
                                     "    aktion = 1, " & _
-                                    "    HWKennung = '" & Replace(objWR.PDAHWKennung, "'", "''") & "', " & _
+                                    "    HWKennung = '" & Strings.Replace(objWR.PDAHWKennung, "'", "''") & "', " & _
                                     "    WRZusatz = NULL " & _
                             "ON DUPLICATE KEY UPDATE " & _
                                     "    aktion = 1, " & _
-                                    "    HWKennung = '" & Replace(objWR.PDAHWKennung, "'", "''") & "', " & _
+                                    "    HWKennung = '" & Strings.Replace(objWR.PDAHWKennung, "'", "''") & "', " & _
                                     "    WRZusatz = NULL;"
                     DbXExecute(dbDRANOVAN, vSQL, DAO.RecordsetOptionEnum.dbSQLPassThrough, 0, Nothing)
 

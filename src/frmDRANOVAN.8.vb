@@ -64,7 +64,7 @@ Partial Friend Class frmDRANOVAN
 			' only the judge with that number, so the loop runs once.
 			If intSpalte = 0 Then
 				intAnzWR = 1
-				intWR = objKlasse.AnzWR()
+				intWR = objKlasse.AnzWR
 			Else
 				intAnzWR = intSpalte
 				intWR = intSpalte

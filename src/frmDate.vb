@@ -285,7 +285,7 @@ Friend Class frmDate
         End Select
 
         'Remove the select box of old day
-        lblDay(tmpFirstWkDay + Day(DateInfo.thisDate) - 1).BorderStyle = Windows.Forms.BorderStyle.None
+        lblDay(tmpFirstWkDay + DateAndTime.Day(DateInfo.thisDate) - 1).BorderStyle = Windows.Forms.BorderStyle.None
 
         Select Case WinDatRF
             Case "dmy"
@@ -322,7 +322,7 @@ Friend Class frmDate
         Dim tmpFirstDay, tmpLastDay, tmpFirstWkDay, tmpDay, tmpMonth, tmpYear As Short
         Dim i As Short
 
-        tmpDay = Day(DateInfo.thisDate)
+        tmpDay = DateAndTime.Day(DateInfo.thisDate)
         tmpMonth = Month(DateInfo.thisDate)
         tmpYear = Year(DateInfo.thisDate)
 

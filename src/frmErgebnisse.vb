@@ -109,6 +109,21 @@ Partial Friend Class frmErgebnisse
 		
 	End Sub
 	
+	''' <summary>
+	''' cmdNeu only clears the controls, so a new record is started here; otherwise the current
+	''' record is edited.
+	''' </summary>
+	Private Sub cmdSpeichern_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		If NeuerSatz Then
+			DbXAddNew(tblErgebnisse)
+		Else
+			DbXEdit(tblErgebnisse)
+		End If
+		VarToTblErgebnisse()
+		DbXUpdate(tblErgebnisse)
+		NeuerSatz = 0
+	End Sub
+	
 	Private Sub ErgebnisseSuchen(ByRef xName As String)
 		Dim xSuchStr As String
 		

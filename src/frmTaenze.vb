@@ -10,6 +10,19 @@ Friend Class frmTaenze
     ''' </summary>
     Private NeuerSatz As Short
 
+    ''' <summary>
+    ''' Language code the dance names are read in: that of the current tournament, as the other
+    ''' forms choose it.
+    ''' </summary>
+    Private ReadOnly Property strDBLanguage() As String
+        Get
+            Dim Turnierstammdaten As New cTurnierstammdaten
+            Turnierstammdaten.Nr = Aktuell.Nr
+            Turnierstammdaten.SeekNr()
+            Return Turnierstammdaten.SpracheAbk
+        End Get
+    End Property
+
     Private Sub cmdAbbrechen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAbbrechen.Click
         ' Closes without saving. FormClosed then closes the recordset and stores the window
         ' position.

@@ -353,4 +353,39 @@ errHandler:
         frmTurnierklassenDirty = 0 'FALSE
     End Sub
 
+    ''' <summary>
+    ''' Copies the controls into the current row of tblTurnierklassen. A new record was opened
+    ''' with AddNew in cmdNeu; an existing one is put into edit mode here. The caller writes the
+    ''' row with DbXUpdate.
+    ''' </summary>
+    Private Sub VarToTblTurnierklassen()
+        If NeuerSatz = 0 Then DbXEdit(tblTurnierklassen)
+        DbCtlToTbl(tblTurnierklassen, txtNr, "Nr")
+        DbCtlToTbl(tblTurnierklassen, txtZeile, "Zeile")
+        DbCtlToTbl(tblTurnierklassen, txtAnzPaare, "Anz_Paare")
+        DbCtlToTbl(tblTurnierklassen, txtAnzMinHeat, "Anz_Min_Heat")
+        DbCtlToTbl(tblTurnierklassen, txtAnzMaxHeat, "Anz_Max_Heat")
+        DbCtlToTbl(tblTurnierklassen, txtAnzRunden, "Anz_Runden")
+        DbCtlToTbl(tblTurnierklassen, txtMinStartnummer, "Min_Startnummer")
+        DbCtlToTbl(tblTurnierklassen, txtAnzTaenze, "Anz_Taenze")
+        DbCtlToTbl(tblTurnierklassen, chkNennungsschluss, "Nennungsschluss")
+        DbCtlToTbl(tblTurnierklassen, cboZusammenMit, "ZusammenMit")
+        DbCtlToTbl(tblTurnierklassen, cboDisziplin, "Disziplin")
+        DbCtlToTbl(tblTurnierklassen, cboAlter, "Alter")
+        DbCtlToTbl(tblTurnierklassen, cboKlasse, "Klasse")
+        DbCtlToTbl(tblTurnierklassen, cboTurnierart, "Turnierart")
+        DbCtlToTbl(tblTurnierklassen, cboPunktemethode, "Punktemethode")
+        DbCtlToTbl(tblTurnierklassen, txtFlaeche, "Flaeche")
+        DbCtlToTbl(tblTurnierklassen, txtStream, "Stream")
+        DbCtlToTbl(tblTurnierklassen, chkKlassenstartNullPaare, "klassenstart_null_paare")
+        DbCtlToTbl(tblTurnierklassen, txtNenngeldBetrag, "NenngeldBetrag")
+        DbCtlToTbl(tblTurnierklassen, chkPalmGesamtmarksAnzeigen, "palm_gesamtmarks_anzeigen")
+        DbCtlToTbl(tblTurnierklassen, txtUrkundenname, "urkunde_dateiname")
+        DbCtlToTbl(tblTurnierklassen, txtAnzWR, "Anz_WRichter")
+        DbKonToTbl(tblTurnierklassen, hKlassenbezeichnungKurz, "klassenbezeichnung_kurz")
+        DbKonToTbl(tblTurnierklassen, hBezeichnungKurz, "bezeichnung_kurz")
+        DbCtlToTbl(tblTurnierklassen, txtKlassenbezeichnungLang, "bezeichnung_lang")
+        DbCtlToTbl(tblTurnierklassen, txtChairman, "Chairman")
+    End Sub
+
 End Class

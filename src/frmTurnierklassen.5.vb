@@ -3,6 +3,48 @@ Option Explicit On
 Partial Friend Class frmTurnierklassen
 	Inherits System.Windows.Forms.Form
 	
+	''' <summary>
+	''' Fills the rounds grid from Turnier_Runden of this class line, one grid row per round. The
+	''' stored numbers are shown as the letter codes that VarToTblTurnierrunden writes back.
+	''' </summary>
+	Private Sub TblTurnierrundenToVar()
+		Dim Runde As Short
+		Dim Spalte As Short
+		Dim hWert As Integer
+		Dim strSQL As String
+		
+		For Runde = 0 To Grid1.RowCount - 1
+			For Spalte = 0 To Grid1.ColumnCount - 1
+				Grid1(Spalte, Runde).Value = ""
+			Next Spalte
+		Next Runde
+		strSQL = "SELECT * FROM Turnier_Runden WHERE Nr = " & Val(txtNr.Text) & " AND Zeile = " & Val(txtZeile.Text) & " ORDER BY Runde;"
+		tblTurnierrunden = DbXOpenRecordset(dbDRANOVAN, strSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, Nothing, 0, Nothing)
+		Do While Not tblTurnierrunden.EOF
+			DbTblToKon(tblTurnierrunden, Runde, "Runde")
+			' Rounds beyond the grid rows set from Anz_Runden are not shown.
+			If Runde >= 1 And Runde <= Grid1.RowCount Then
+				Grid1(0, Runde - 1).Value = Runde
+				DbTblToKon(tblTurnierrunden, hWert, "Art_Wtg")
+				Grid1(1, Runde - 1).Value = AbkErmitteln(tblAbkuerzung, hWert, "ABK", "DE", "")
+				DbTblToKon(tblTurnierrunden, hWert, "Art_Auswtg")
+				Grid1(2, Runde - 1).Value = AbkErmitteln(tblAbkuerzung, hWert, "ABK", "DE", "")
+				DbTblToKon(tblTurnierrunden, hWert, "Anz_vergebene_Marks")
+				Grid1(3, Runde - 1).Value = hWert
+				DbTblToKon(tblTurnierrunden, hWert, "Paare_weiter")
+				Grid1(4, Runde - 1).Value = hWert
+				DbTblToKon(tblTurnierrunden, hWert, "Runden_weiter")
+				Grid1(5, Runde - 1).Value = hWert
+				DbTblToKon(tblTurnierrunden, hWert, "Art_Runde")
+				Grid1(6, Runde - 1).Value = AbkErmitteln(tblAbkuerzung, hWert, "ABK", "DE", "")
+				DbTblToKon(tblTurnierrunden, hWert, "Anz_Heats")
+				Grid1(7, Runde - 1).Value = hWert
+			End If
+			tblTurnierrunden.MoveNext()
+		Loop
+		DbXCloseRecordset(tblTurnierrunden)
+	End Sub
+	
 	Private Sub VarToTblTurnierrunden()
         Dim Runde As Short
         Dim RundeVar As Integer

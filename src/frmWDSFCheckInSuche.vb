@@ -80,7 +80,7 @@ Public Class frmWDSFCheckInSuche
                 hDameNr = 0
             Else
                 ' Paar ist korrekt und wird angemeldet
-                Dim neueNennung As New frmNennungenGross
+                Dim neueNennung As New frmNennungen
                 ' The receiving form gets four fields joined by ";"; a ";" inside a name would
                 ' shift them.
                 neueNennung.Tag = herr_znam & ";" & herr_vnam & ";" & dame_znam & ";" & dame_vnam

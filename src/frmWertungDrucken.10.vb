@@ -569,4 +569,226 @@ Partial Friend Class frmWertungDrucken
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Fills turnier_ergebnisdruck with the marks of round xRunde of class xNr/xZeile for judges
+    ''' xWRvon to xWRbis, in groups of 15 couples. The keys follow
+    ''' ErgebnisDruck_Tabelle_erstellen_GESAMT_Finale: Wertungsrichter = (round - 1) *
+    ''' ReserveZeilen + (group - 1) * Zeilen + row offset, where offset 0 holds the start numbers,
+    ''' 1 to AnzahlWR the judges, AnzahlWR + 3 the sum of marks, AnzahlWR + 6 the start numbers
+    ''' again and AnzahlWR + 7 an empty row. A judge's Tanz 0 row holds his marks, and for xArt ""
+    ''' each dance adds a row with Tanz = dance number. "GESAMT" writes Tanz 0 rows only, the only
+    ''' ones the overall table reads. xWRvon and xWRbis are ByRef and come back clamped.
+    ''' </summary>
+    Sub ErgebnisDruck_Tabelle_erstellen(ByRef xWRvon As Integer, ByRef xWRbis As Integer, ByVal xNr As Integer, ByVal xZeile As Integer, ByVal xRunde As Integer, ByVal xArt As String)
+        Dim objTurnierstammdaten As New cTurnierstammdaten
+        Dim clsKla As New cTurnierklassen
+        Dim objWR As New cTurnierwertungsrichter
+        Dim objWertung As New cTurnierwertung
+        Dim objAbk As DAO.Recordset
+        Dim objTn As DAO.Recordset
+        Dim tbaExternat As DAO.Recordset
+        Dim qdDelete As Object
+        Dim strKZ_Redance As String
+        Dim strKriterium As String
+        Dim strFeld As String
+        Dim strAlter, strKlasse, strDisziplin, strTurnierart As String
+        Dim strOrt, strDatum, strVeranstalter, strBezeichnungRunde, Rundenart As String
+        Dim WR_Name() As String
+        Dim dblSumme() As Double
+        Dim strWert As String
+        Dim ReservePaare As Integer = 15
+        Dim ReserveZeilen, Zeilen, AnzahlWR As Integer
+        Dim Gruppe, AnzGruppen, PaarVon, PaarBis As Integer
+        Dim Zeile, WR, Tanz, TanzBis, iPaar As Integer
+
+        Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        strKZ_Redance = PrivIniLesen("KZ_Redance", "H", "")
+
+        objTurnierstammdaten.Nr = xNr
+        objTurnierstammdaten.SeekNr()
+        Sprache_Renamed = objTurnierstammdaten.SpracheAbk
+        strOrt = objTurnierstammdaten.Ort
+        strDatum = objTurnierstammdaten.Datum
+        strVeranstalter = objTurnierstammdaten.Veranstalter
+
+        TRU.Nr = xNr
+        TRU.Zeile = xZeile
+        TRU.Runde = xRunde
+        TRU.SeekNr()
+        Wertung.Wertungsart = TRU.Wertungsart
+        Wertung.Auswertungsart = TRU.Auswertungsart
+        ' The callers choose the report by modWertungsart after this call.
+        modWertungsart = Wertung.Auswertungsart
+        Rundenart = TRU.Rundenart
+        strBezeichnungRunde = TRU.BezRunde
+
+        clsKla.Nr = xNr
+        clsKla.Zeile = xZeile
+        clsKla.SeekNr()
+        If clsKla.Proc_Status = 1 Then
+            Call DoMsg(31010, "Turnierklassen", Nothing)
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Exit Sub
+        End If
+        If xWRvon < 1 Then xWRvon = 1
+        If xWRbis > clsKla.AnzWR Then xWRbis = clsKla.AnzWR
+        ' Without a floor the class is not held, and nothing is built.
+        If clsKla.Flaeche = 0 Then
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Exit Sub
+        End If
+        Select Case Wertung.Auswertungsart
+            Case "M", "A", "S"
+            Case Else
+                Call DoMsg(31010, "WertungDrucken - Auswertungsart (" & Wertung.Auswertungsart & ")", Nothing)
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                Exit Sub
+        End Select
+
+        objAbk = DbXOpenRecordset(dbDRANOVAN, "Abkuerzung", DAO.RecordsetTypeEnum.dbOpenTable, Me, "Abkuerzung_Index", 0, Nothing)
+        strAlter = AbkErmitteln(objAbk, clsKla.AlterNr, "TEXT", Sprache_Renamed, "")
+        strKlasse = AbkErmitteln(objAbk, clsKla.KlasseNr, "TEXT", Sprache_Renamed, "")
+        strDisziplin = AbkErmitteln(objAbk, clsKla.DisziplinNr, "TEXT", Sprache_Renamed, "")
+        strTurnierart = AbkErmitteln(objAbk, clsKla.TurnierartNr, "TEXT", Sprache_Renamed, "")
+        Call DbXCloseRecordset(objAbk)
+        TaenzeErmitteln(clsKla.AlterNr, clsKla.KlasseNr, clsKla.DisziplinNr, clsKla.TurnierartNr, Taenze, AnzTaenze, Sprache_Renamed, "", xNr, xZeile, xRunde)
+
+        ' Judge names, indexed by judge number.
+        ReDim WR_Name(xWRbis)
+        For WR = xWRvon To xWRbis
+            objWR.Nr = xNr
+            objWR.Zeile = xZeile
+            objWR.Flaeche = clsKla.Flaeche
+            objWR.BuchstabeNr = WR
+            objWR.SeekNr()
+            If objWR.Proc_Status = 1 Then
+                WR_Name(WR) = Chr(WR + 64)
+            Else
+                WR_Name(WR) = Chr(WR + 64) & "   " & objWR.GesName
+            End If
+        Next WR
+
+        ' The couples of the round: redance, tie-break and K rounds take theirs from
+        ' Stichrunde_Teilnehmer, every other round all couples that reached it.
+        If Rundenart <> "S" And Rundenart <> strKZ_Redance And Rundenart <> "K" Then
+            objTn = DbXOpenRecordset(dbDRANOVAN, "Turnier_Teilnehmer", DAO.RecordsetTypeEnum.dbOpenTable, Me, "Turnier_Teilnehmer_Index", 0, Nothing)
+            strKriterium = "Nr = " & xNr & " AND Zeile = " & xZeile & " AND Runde >= " & xRunde
+            strFeld = "Paar"
+        Else
+            objTn = DbXOpenRecordset(dbDRANOVAN, "Stichrunde_Teilnehmer", DAO.RecordsetTypeEnum.dbOpenTable, Me, "Stichrunde_Teilnehmer_Index", 0, Nothing)
+            strKriterium = "Nr = " & xNr & " AND Zeile = " & xZeile & " AND Stichrunde = " & xRunde
+            strFeld = "Startnummer"
+        End If
+        iPaar = 0
+        objTn.FindFirst(strKriterium)
+        Do While Not objTn.NoMatch
+            iPaar = iPaar + 1
+            ReDim Preserve Startnr(iPaar)
+            Call DbTblToKon(objTn, Startnr(iPaar), strFeld)
+            objTn.FindNext(strKriterium)
+        Loop
+        Call DbXCloseRecordset(objTn)
+        AnzPaare = iPaar
+
+        qdDelete = dbDRANOVAN.CreateQueryDef("", "DELETE FROM turnier_ergebnisdruck WHERE Nr = pNr AND Zeile = pZeile AND Runde = pRunde;")
+        qdDelete.Parameters("pNr").Value = xNr
+        qdDelete.Parameters("pZeile").Value = xZeile
+        qdDelete.Parameters("pRunde").Value = xRunde
+        qdDelete.Execute()
+        qdDelete.Close()
+        tbaExternat = DbXOpenRecordset(dbDRANOVAN, "turnier_ergebnisdruck", DAO.RecordsetTypeEnum.dbOpenTable, Me, "turnier_ergebnisdruck_Idx", 0, Nothing)
+
+        AnzahlWR = xWRbis - xWRvon + 1
+        ' Same block sizes as the finale: 7 judges give 20 rows per round, 12 judges 30.
+        ReserveZeilen = (Int(AnzahlWR / 10) + 2) * 10
+        Zeilen = ReserveZeilen * clsKla.MaxRunde
+        If xArt = "GESAMT" Then TanzBis = 0 Else TanzBis = AnzTaenze
+        AnzGruppen = Int((AnzPaare - 1) / ReservePaare) + 1
+        For Gruppe = 1 To AnzGruppen
+            PaarVon = (Gruppe - 1) * ReservePaare + 1
+            PaarBis = Gruppe * ReservePaare
+            If PaarBis > AnzPaare Then PaarBis = AnzPaare
+            ReDim dblSumme(PaarBis)
+            For Zeile = 0 To AnzahlWR + 7
+                WR = xWRvon + Zeile - 1
+                Select Case Zeile
+                    Case 0, AnzahlWR + 3, AnzahlWR + 6, AnzahlWR + 7
+                        tbaExternat.AddNew()
+                        Call DbKonToTbl(tbaExternat, xNr, "Nr")
+                        Call DbKonToTbl(tbaExternat, xZeile, "Zeile")
+                        Call DbKonToTbl(tbaExternat, xRunde, "Runde")
+                        Call DbKonToTbl(tbaExternat, (xRunde - 1) * ReserveZeilen + (Gruppe - 1) * Zeilen + Zeile, "Wertungsrichter")
+                        Call DbKonToTbl(tbaExternat, 0, "Tanz")
+                        Call DbKonToTbl(tbaExternat, strAlter, "Alter")
+                        Call DbKonToTbl(tbaExternat, strTurnierart, "Turnierart")
+                        Call DbKonToTbl(tbaExternat, strDisziplin, "Disziplin")
+                        Call DbKonToTbl(tbaExternat, strKlasse, "Klasse")
+                        Call DbKonToTbl(tbaExternat, strOrt, "Ort")
+                        Call DbKonToTbl(tbaExternat, strDatum, "Datum")
+                        Call DbKonToTbl(tbaExternat, strVeranstalter, "Veranstalter")
+                        Call DbKonToTbl(tbaExternat, strBezeichnungRunde, "Bez_Runde")
+                        Select Case Zeile
+                            Case 0, AnzahlWR + 6
+                                Call DbKonToTbl(tbaExternat, Sprache.lblText("startnummer", Sprache_Renamed) & " -->", "Wertungsrichter_Name")
+                                For iPaar = PaarVon To PaarBis
+                                    Call DbKonToTbl(tbaExternat, Startnr(iPaar), "Paar_" & VB6.Format(iPaar - PaarVon + 1, "00"))
+                                Next iPaar
+                            Case AnzahlWR + 3
+                                Call DbKonToTbl(tbaExternat, Sprache.lblText("summemarks", Sprache_Renamed), "Wertungsrichter_Name")
+                                For iPaar = PaarVon To PaarBis
+                                    Call DbKonToTbl(tbaExternat, dblSumme(iPaar), "Paar_" & VB6.Format(iPaar - PaarVon + 1, "00"))
+                                Next iPaar
+                            Case Else
+                                ' An empty name makes the row a separator line.
+                                Call DbKonToTbl(tbaExternat, "", "Wertungsrichter_Name")
+                        End Select
+                        Call DbXUpdate(tbaExternat)
+                    Case 1 To AnzahlWR
+                        For Tanz = 0 To TanzBis
+                            tbaExternat.AddNew()
+                            Call DbKonToTbl(tbaExternat, xNr, "Nr")
+                            Call DbKonToTbl(tbaExternat, xZeile, "Zeile")
+                            Call DbKonToTbl(tbaExternat, xRunde, "Runde")
+                            Call DbKonToTbl(tbaExternat, (xRunde - 1) * ReserveZeilen + (Gruppe - 1) * Zeilen + Zeile, "Wertungsrichter")
+                            Call DbKonToTbl(tbaExternat, WR_Name(WR), "Wertungsrichter_Name")
+                            Call DbKonToTbl(tbaExternat, Tanz, "Tanz")
+                            If Tanz > 0 Then Call DbKonToTbl(tbaExternat, Taenze(Tanz).Text, "Tanz_Name")
+                            Call DbKonToTbl(tbaExternat, strAlter, "Alter")
+                            Call DbKonToTbl(tbaExternat, strTurnierart, "Turnierart")
+                            Call DbKonToTbl(tbaExternat, strDisziplin, "Disziplin")
+                            Call DbKonToTbl(tbaExternat, strKlasse, "Klasse")
+                            Call DbKonToTbl(tbaExternat, strOrt, "Ort")
+                            Call DbKonToTbl(tbaExternat, strDatum, "Datum")
+                            Call DbKonToTbl(tbaExternat, strVeranstalter, "Veranstalter")
+                            Call DbKonToTbl(tbaExternat, strBezeichnungRunde, "Bez_Runde")
+                            For iPaar = PaarVon To PaarBis
+                                objWertung.Nr = xNr
+                                objWertung.Zeile = xZeile
+                                objWertung.Runde = xRunde
+                                objWertung.WRNr = WR
+                                objWertung.Startnummer = Startnr(iPaar)
+                                objWertung.Tanz = Tanz
+                                objWertung.Proc_Status = 0
+                                objWertung.SeekNrDirekt()
+                                ' A judge without a record for the couple is marked "???", as in
+                                ' the finale table.
+                                If objWertung.Proc_Status = 1 Then
+                                    strWert = "???"
+                                ElseIf Tanz = 0 Then
+                                    strWert = objWertung.Mark
+                                    dblSumme(iPaar) = dblSumme(iPaar) + objWertung.Mark
+                                Else
+                                    strWert = objWertung.Wertung
+                                End If
+                                Call DbKonToTbl(tbaExternat, strWert, "Paar_" & VB6.Format(iPaar - PaarVon + 1, "00"))
+                            Next iPaar
+                            Call DbXUpdate(tbaExternat)
+                        Next Tanz
+                End Select
+            Next Zeile
+        Next Gruppe
+        Call DbXCloseRecordset(tbaExternat)
+        Cursor.Current = System.Windows.Forms.Cursors.Default
+    End Sub
 End Class

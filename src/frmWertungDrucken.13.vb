@@ -847,5 +847,16 @@ Partial Friend Class frmWertungDrucken
         End If
     End Sub
 
+    ' Condition that follows WHERE for qStatistik: the tournament, and the chosen class line
+    ' unless all lines (-1) are chosen.
+    Private Function StatistikErstellen01() As String
+        StatistikErstellen01 = "Nr = " & Val(txtNr.Text)
+        If cboZeile.SelectedIndex <> -1 Then
+            If VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) <> -1 Then
+                StatistikErstellen01 = StatistikErstellen01 & " AND Zeile = " & VB6.GetItemData(cboZeile, cboZeile.SelectedIndex)
+            End If
+        End If
+    End Function
+
 
 End Class
