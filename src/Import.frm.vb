@@ -71,7 +71,7 @@ Partial Friend Class frmImport
 
 
         'Daten laden
-        Dim DestinationFTPpath As String = "ftp://stammdaten.example"
+        Dim DestinationFTPpath As String = PrivIniLesen("StammdatenFTPAdresse", "ftp://stammdaten.example", "")
         Dim DestinationFilespath As String = "/download"
 
         ' The value is joined to the file name with no separator added, so DataDir must end with a

@@ -2,14 +2,133 @@ Option Strict Off
 Option Explicit On
 Module RegistryHandling
 
-    Public Declare Function RegCloseKey Lib "advapi32.dll" (ByVal hKey As Integer) As Integer
-    Public Declare Function RegCreateKeyEx Lib "advapi32.dll" Alias "RegCreateKeyExA" (ByVal hKey As Integer, ByVal lpSubKey As String, ByVal Reserved As Integer, ByVal lpClass As String, ByVal dwOptions As Integer, ByVal samDesired As Integer, ByVal lpSecurityAttributes As Integer, ByRef phkResult As Integer, ByRef lpdwDisposition As Integer) As Integer
-    Public Declare Function RegOpenKeyEx Lib "advapi32.dll" Alias "RegOpenKeyExA" (ByVal hKey As Integer, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Integer) As Integer
-    Public Declare Function RegQueryValueExString Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByVal lpData As String, ByRef lpcbData As Integer) As Integer
-    Public Declare Function RegQueryValueExLong Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByRef lpData As Integer, ByRef lpcbData As Integer) As Integer
-    Public Declare Function RegQueryValueExNULL Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByVal lpData As Integer, ByRef lpcbData As Integer) As Integer
-    Public Declare Function RegSetValueExString Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Integer, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, ByVal lpValue As String, ByVal cbData As Integer) As Integer
-    Public Declare Function RegSetValueExLong Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Integer, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, ByRef lpValue As Integer, ByVal cbData As Integer) As Integer
+    ' Managed stand-ins for the advapi32 registry calls, on Microsoft.Win32.Registry. A key handle
+    ' is a number standing for an open RegistryKey; the HKEY_* constants stand for the roots.
+    ' The functions return ERROR_NONE or an error code, like the API.
+    Private OffeneSchluessel As New Dictionary(Of Integer, Microsoft.Win32.RegistryKey)
+    Private NaechsterSchluessel As Integer = 1
+
+    Private Function SchluesselZuHandle(ByVal hKey As Integer) As Microsoft.Win32.RegistryKey
+        Select Case hKey
+            Case HKEY_CLASSES_ROOT : Return Microsoft.Win32.Registry.ClassesRoot
+            Case HKEY_CURRENT_USER : Return Microsoft.Win32.Registry.CurrentUser
+            Case HKEY_LOCAL_MACHINE : Return Microsoft.Win32.Registry.LocalMachine
+            Case HKEY_USERS : Return Microsoft.Win32.Registry.Users
+        End Select
+        If OffeneSchluessel.ContainsKey(hKey) Then Return OffeneSchluessel(hKey)
+        Return Nothing
+    End Function
+
+    Private Function NeuesHandle(ByVal Schluessel As Microsoft.Win32.RegistryKey) As Integer
+        NeuesHandle = NaechsterSchluessel
+        OffeneSchluessel(NaechsterSchluessel) = Schluessel
+        NaechsterSchluessel = NaechsterSchluessel + 1
+    End Function
+
+    Public Function RegCloseKey(ByVal hKey As Integer) As Integer
+        If Not OffeneSchluessel.ContainsKey(hKey) Then Return ERROR_BADKEY
+        OffeneSchluessel(hKey).Close()
+        OffeneSchluessel.Remove(hKey)
+        Return ERROR_NONE
+    End Function
+
+    Public Function RegCreateKeyEx(ByVal hKey As Integer, ByVal lpSubKey As String, ByVal Reserved As Integer, ByVal lpClass As String, ByVal dwOptions As Integer, ByVal samDesired As Integer, ByVal lpSecurityAttributes As Integer, ByRef phkResult As Integer, ByRef lpdwDisposition As Integer) As Integer
+        Dim Basis As Microsoft.Win32.RegistryKey = SchluesselZuHandle(hKey)
+        If Basis Is Nothing Then Return ERROR_BADKEY
+        Try
+            ' 1 = REG_CREATED_NEW_KEY, 2 = REG_OPENED_EXISTING_KEY
+            Dim Vorhanden As Microsoft.Win32.RegistryKey = Basis.OpenSubKey(lpSubKey)
+            If Vorhanden Is Nothing Then lpdwDisposition = 1 Else lpdwDisposition = 2 : Vorhanden.Close()
+            phkResult = NeuesHandle(Basis.CreateSubKey(lpSubKey))
+            Return ERROR_NONE
+        Catch
+            Return ERROR_ACCESS_DENIED
+        End Try
+    End Function
+
+    Public Function RegOpenKeyEx(ByVal hKey As Integer, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Integer) As Integer
+        Dim Basis As Microsoft.Win32.RegistryKey = SchluesselZuHandle(hKey)
+        Dim Schluessel As Microsoft.Win32.RegistryKey
+        If Basis Is Nothing Then Return ERROR_BADKEY
+        Try
+            ' KEY_SET_VALUE (2) or more asks for write access.
+            Schluessel = Basis.OpenSubKey(lpSubKey, (samDesired And 2) <> 0)
+        Catch
+            Return ERROR_ACCESS_DENIED
+        End Try
+        If Schluessel Is Nothing Then Return ERROR_BADKEY
+        phkResult = NeuesHandle(Schluessel)
+        Return ERROR_NONE
+    End Function
+
+    ''' <summary>
+    ''' Type and size (in bytes, with the closing Chr(0) of a string) of a value.
+    ''' </summary>
+    Public Function RegQueryValueExNULL(ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByVal lpData As Integer, ByRef lpcbData As Integer) As Integer
+        Dim Schluessel As Microsoft.Win32.RegistryKey = SchluesselZuHandle(hKey)
+        If Schluessel Is Nothing Then Return ERROR_BADKEY
+        Dim Wert As Object = Schluessel.GetValue(lpValueName)
+        If Wert Is Nothing Then Return ERROR_BADKEY
+        Select Case Schluessel.GetValueKind(lpValueName)
+            Case Microsoft.Win32.RegistryValueKind.String, Microsoft.Win32.RegistryValueKind.ExpandString
+                lpType = REG_SZ : lpcbData = Len(CStr(Wert)) + 1
+            Case Microsoft.Win32.RegistryValueKind.DWord
+                lpType = REG_DWORD : lpcbData = 4
+            Case Else
+                lpType = 0 : lpcbData = 0
+        End Select
+        Return ERROR_NONE
+    End Function
+
+    ''' <summary>
+    ''' Writes the string value and a closing Chr(0) into lpData; lpcbData gets the length written.
+    ''' </summary>
+    Public Function RegQueryValueExString(ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByRef lpData As String, ByRef lpcbData As Integer) As Integer
+        Dim Schluessel As Microsoft.Win32.RegistryKey = SchluesselZuHandle(hKey)
+        If Schluessel Is Nothing Then Return ERROR_BADKEY
+        Dim Wert As Object = Schluessel.GetValue(lpValueName)
+        If Wert Is Nothing Then Return ERROR_BADKEY
+        lpType = REG_SZ
+        lpData = CStr(Wert) & vbNullChar
+        lpcbData = Len(lpData)
+        Return ERROR_NONE
+    End Function
+
+    Public Function RegQueryValueExLong(ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByRef lpData As Integer, ByRef lpcbData As Integer) As Integer
+        Dim Schluessel As Microsoft.Win32.RegistryKey = SchluesselZuHandle(hKey)
+        If Schluessel Is Nothing Then Return ERROR_BADKEY
+        Dim Wert As Object = Schluessel.GetValue(lpValueName)
+        If Wert Is Nothing Then Return ERROR_BADKEY
+        lpType = REG_DWORD
+        lpData = CInt(Wert)
+        lpcbData = 4
+        Return ERROR_NONE
+    End Function
+
+    ''' <summary>
+    ''' Stores the first cbData characters of lpValue, without a closing Chr(0), as a string value.
+    ''' </summary>
+    Public Function RegSetValueExString(ByVal hKey As Integer, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, ByVal lpValue As String, ByVal cbData As Integer) As Integer
+        Dim Schluessel As Microsoft.Win32.RegistryKey = SchluesselZuHandle(hKey)
+        If Schluessel Is Nothing Then Return ERROR_BADKEY
+        Try
+            Schluessel.SetValue(lpValueName, Left(lpValue, cbData).TrimEnd(vbNullChar), Microsoft.Win32.RegistryValueKind.String)
+        Catch
+            Return ERROR_ACCESS_DENIED
+        End Try
+        Return ERROR_NONE
+    End Function
+
+    Public Function RegSetValueExLong(ByVal hKey As Integer, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, ByRef lpValue As Integer, ByVal cbData As Integer) As Integer
+        Dim Schluessel As Microsoft.Win32.RegistryKey = SchluesselZuHandle(hKey)
+        If Schluessel Is Nothing Then Return ERROR_BADKEY
+        Try
+            Schluessel.SetValue(lpValueName, lpValue, Microsoft.Win32.RegistryValueKind.DWord)
+        Catch
+            Return ERROR_ACCESS_DENIED
+        End Try
+        Return ERROR_NONE
+    End Function
 
     ' Miscellaneous constants
     Public Const ERROR_NONE As Short = 0

@@ -97,7 +97,10 @@ DBOpen_Err:
     Function DbXOpenTableDefs(ByRef xDb As DAO.Database, ByRef xName As String) As Object
     End Function
 
-    Function DbXOpenRecordset(ByRef xDb As DAO.Database, ByRef xName As String, ByRef xType As Object, ByRef xFenster As Object, Optional ByRef xIndex As Object = Nothing, Optional ByRef xOptions As Integer = Nothing, Optional ByVal xResult As Object = Nothing) As Object
+    Function DbXOpenRecordset(ByRef xDb As DAO.Database, ByRef xName As String, Optional ByRef TypeOfRecordset As Object = Nothing, Optional ByRef LetzterParameter As Object = Nothing, Optional ByRef xIndex As Object = Nothing, Optional ByRef xOptions As Integer = Nothing, Optional ByVal xResult As Object = Nothing) As Object
+        ' Type and window of the recordset; callers may name them TypeOfRecordset:= and LetzterParameter:=.
+        Dim xType As Object = TypeOfRecordset
+        Dim xFenster As Object = LetzterParameter
         Dim myRst As DAO.Recordset
         Dim Wdh As Short
         Dim Fenster As String

@@ -306,7 +306,7 @@ ErrorHandler:
 	'Returned Values: PrivIniLesen	    = string mit Datenbankinhalt
 	'Exceptions     : HWS2001 32515
 	'**********************************************************************************************
-	Public Function PrivIniLesen(ByRef Element As String, ByRef DefaultInhalt As String, ByRef xSektion As String) As String
+	Public Function PrivIniLesen(ByRef Element As String, Optional ByRef DefaultInhalt As String = "", Optional ByRef xSektion As String = "") As String
 		Dim Sektion As String
 		Dim Inhalt As String
 		Dim Wert As String
@@ -393,7 +393,7 @@ ErrorHandler:
 	'Returned Values: Keine
 	'Exceptions     : HWS2001 32515
 	'**********************************************************************************************
-	Public Sub PrivIniSchreiben(ByRef Element As String, ByRef Inhalt As String, ByRef xSektion As String)
+	Public Sub PrivIniSchreiben(ByRef Element As String, ByRef Inhalt As String, Optional ByRef xSektion As String = "")
 		Dim Sektion As String
 
 		If xSektion = "" Then

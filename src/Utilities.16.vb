@@ -219,15 +219,6 @@ Partial Module Utilities
 		<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=128), VBFixedString(128)> Dim szPathName() As Char
 	End Structure
 	
-	Public Structure OSVERSIONINFO
-		Dim dwOSVersionInfoSize As Integer
-		Dim dwMajorVersion As Integer
-		Dim dwMinorVersion As Integer
-		Dim dwBuildNumber As Integer
-		Dim dwPlatformId As Integer
-		<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=128), VBFixedString(128)> Dim szCSDVersion() As Char
-	End Structure
-	
 	Public Structure ReportParameter
 		Dim SQLStmt As String
 		Dim WindowTitel As String

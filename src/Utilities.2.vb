@@ -260,7 +260,7 @@ DbXRepairDatabase_Kill:
 
     End Sub
 
-    Function AbkErmitteln(ByVal tblAbk As DAO.Recordset, ByRef Nr As Object, ByRef Art As String, Optional ByRef Sprache As String = "", Optional ByRef AbkArt As String = "") As Object
+    Function AbkErmitteln(ByVal tblAbk As DAO.Recordset, ByRef Nr As Object, Optional ByRef Art As String = "ABK", Optional ByRef Sprache As String = "", Optional ByRef AbkArt As String = "") As Object
 
     Dim ergebnis As String
     ' Sprache defaults to "" and not Nothing. Any language other than EN reads the Text column.

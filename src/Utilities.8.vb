@@ -10,7 +10,7 @@ Partial Module Utilities
     ''' in xVarCbo, and the item data is the xVarItem field as Integer. xBedingung holds a field
     ''' name and a value split on "E"; the name "Code_x" tests Code_1 to Code_8.
     ''' </summary>
-    Public Sub DbTableToCombo(ByRef xTab As DAO.Recordset, ByRef xCbo As System.Windows.Forms.ComboBox, ByRef xVarCbo As String, ByRef xVarItem As String, ByRef xNull As String, ByRef xBedingung As String)
+    Public Sub DbTableToCombo(ByRef xTab As DAO.Recordset, ByRef xCbo As System.Windows.Forms.ComboBox, ByRef xVarCbo As String, ByRef xVarItem As String, Optional ByRef xNull As String = "", Optional ByRef xBedingung As String = "")
         On Error GoTo ErrorHandler
 
         Dim txt As String

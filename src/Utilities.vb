@@ -67,11 +67,52 @@ Partial Module Utilities
     Public Declare Function IsChar Lib "kernel32" Alias "IsCharAlphaNumeric" (ByVal cChar_Renamed As Short) As Short
     Public Declare Function IsUpper Lib "kernel32" Alias "IsCharUpper" (ByVal cChar_Renamed As Short) As Short
     Public Declare Function IsLower Lib "kernel32" Alias "IsCharLower" (ByVal cChar_Renamed As Short) As Short
-    Public Declare Function GetProfileString Lib "kernel32" Alias "GetProfileStringA" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer) As Integer
+    ''' <summary>
+    ''' Managed stand-in for kernel32 GetProfileString (win.ini): the [intl] date entries come from
+    ''' the current culture, everything else gives lpDefault. Writes at most nSize - 1 characters and
+    ''' a Chr(0) into lpReturnedString and returns the number of characters written.
+    ''' </summary>
+    Public Function GetProfileString(ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByRef lpReturnedString As String, ByVal nSize As Integer) As Integer
+        Dim Wert As String = lpDefault
+        If LCase(lpAppName) = "intl" Then
+            Select Case LCase(lpKeyName)
+                Case "sshortdate" : Wert = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern
+                Case "sdate" : Wert = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.DateSeparator
+            End Select
+        End If
+        Wert = Left(Wert, nSize - 1)
+        lpReturnedString = Wert & vbNullChar
+        Return Len(Wert)
+    End Function
     Public Declare Function DiskSpaceFree Lib "SETUPKIT.DLL" () As Integer
     Public Declare Function WritePrivateProfileString Lib "kernel32" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Short
     Public Declare Function LockWindowUpdate Lib "user32" (ByVal hwndLock As Integer) As Integer
-    Public Declare Function GetDiskFreeSpaceEx Lib "kernel32" Alias "GetDiskFreeSpaceExA" (ByVal lpDirectoryName As String, ByRef lpFreeBytesAvailableToCaller As Integer, ByRef lpTotalNumberOfBytes As Integer, ByRef lpTotalNumberOfFreeBytes As Integer) As Integer
+    ''' <summary>
+    ''' Managed stand-in for kernel32 GetDiskFreeSpaceEx: the sizes of the drive holding
+    ''' lpDirectoryName ("" means the current folder), each capped at Integer.MaxValue. Returns 0
+    ''' when the drive cannot be read.
+    ''' </summary>
+    Public Function GetDiskFreeSpaceEx(ByVal lpDirectoryName As String, ByRef lpFreeBytesAvailableToCaller As Integer, ByRef lpTotalNumberOfBytes As Integer, ByRef lpTotalNumberOfFreeBytes As Integer) As Integer
+        Dim Pfad As String
+        Dim Laufwerk As System.IO.DriveInfo = Nothing
+        Try
+            If lpDirectoryName = "" Then lpDirectoryName = CurDir()
+            Pfad = System.IO.Path.GetFullPath(lpDirectoryName)
+            ' The drive is the one with the longest root that starts the full path.
+            For Each d As System.IO.DriveInfo In System.IO.DriveInfo.GetDrives()
+                If d.IsReady AndAlso Pfad.StartsWith(d.RootDirectory.FullName, StringComparison.OrdinalIgnoreCase) Then
+                    If Laufwerk Is Nothing OrElse d.RootDirectory.FullName.Length > Laufwerk.RootDirectory.FullName.Length Then Laufwerk = d
+                End If
+            Next
+            If Laufwerk Is Nothing Then Return 0
+            lpFreeBytesAvailableToCaller = CInt(Math.Min(Laufwerk.AvailableFreeSpace, Integer.MaxValue))
+            lpTotalNumberOfBytes = CInt(Math.Min(Laufwerk.TotalSize, Integer.MaxValue))
+            lpTotalNumberOfFreeBytes = CInt(Math.Min(Laufwerk.TotalFreeSpace, Integer.MaxValue))
+            Return 1
+        Catch
+            Return 0
+        End Try
+    End Function
 
     '       Alte API's
     Declare Function RemoveMenu Lib "User32.dll" (ByVal hMenu As Object, ByVal nPosition As Object, ByVal wFlags As Object) As Object
@@ -131,7 +172,20 @@ Partial Module Utilities
         <VBFixedString(128), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=128)> Public szCSDVersion As String
     End Structure
     '   OS auslesen
-    Declare Function GetVersionExA Lib "kernel32" (ByRef lpVersionInformation As OSVERSIONINFO) As Short
+    ''' <summary>
+    ''' Managed stand-in for kernel32 GetVersionExA, filled from Environment.OSVersion (dwPlatformId
+    ''' is the PlatformID value: 1 Windows 9x, 2 NT, 4 Unix).
+    ''' </summary>
+    Function GetVersionExA(ByRef lpVersionInformation As OSVERSIONINFO) As Short
+        With Environment.OSVersion
+            lpVersionInformation.dwMajorVersion = .Version.Major
+            lpVersionInformation.dwMinorVersion = .Version.Minor
+            lpVersionInformation.dwBuildNumber = .Version.Build
+            lpVersionInformation.dwPlatformId = .Platform
+            lpVersionInformation.szCSDVersion = .ServicePack
+        End With
+        Return 1
+    End Function
 
 
     Public Sub ReportStart(ByVal xParam)

@@ -108,7 +108,7 @@ Friend Class frmExport
 
         On Error GoTo ErrorHandler
 
-        IP = "ftp://uploads.example/"
+        IP = PrivIniLesen("ExportFTPAdresse", "ftp://uploads.example/", "")
 
         ' The FTP folder and the local archive folder share one four-digit number, e.g. Nr 7 with
         ' offset 100 gives "0107".

@@ -16,7 +16,7 @@ Partial Friend Class frmImport
         Dim sourceFile As String
         Dim Meld As String
 
-        Const host As String = "ftp://ftp.example"
+        Dim host As String = PrivIniLesen("GartaFenFTPAdresse", "ftp://ftp.example", "")
         Const REMOTEPATH As String = "/download"
         Dim Ret As Integer
 

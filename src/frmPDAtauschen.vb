@@ -231,7 +231,7 @@ Public Class frmPDAtauschen
                     Try
                         ' The device number becomes the last address octet plus 150, so folder
                         ' DRANOVAN012 gives 12 and octet 162; port 2021 is fixed.
-                        URI = "ftp://192.168.5." & Trim(iFt + 150) & ":2021"
+                        URI = PrivIniLesen("PDAFTPAdresse", "ftp://192.168.5.", "") & Trim(iFt + 150) & ":2021"
                         FtpClientNode = New DRANOVAN.FTPClient.FTPclient(URI, "<ftp-user>", "<ftp-password>", False)
 
                         Debug.Print(FtpClientNode.CurrentDirectory())

@@ -53,7 +53,7 @@ Namespace DAO
 
         Public Property Size() As Integer
             Get
-                If _rs IsNot Nothing Then Return _rs.ColumnInfo(_ordinal).Size
+                If _rs IsNot Nothing Then Return _rs.ColumnSize(_ordinal)
                 Return _size
             End Get
             Set(ByVal value As Integer)

@@ -344,11 +344,11 @@ Namespace DAO
             End If
             If PeekKeyword("IS") Then
                 _pos += 1
-                Dim isNot As Boolean = False
-                If PeekKeyword("NOT") Then isNot = True : _pos += 1
+                Dim negIs As Boolean = False
+                If PeekKeyword("NOT") Then negIs = True : _pos += 1
                 If Not PeekKeyword("NULL") Then DaoErrors.Raise(3075, "Syntax error in criteria expression.")
                 _pos += 1
-                Return (a Is Nothing OrElse TypeOf a Is DBNull) Xor isNot
+                Return (a Is Nothing OrElse TypeOf a Is DBNull) Xor negIs
             End If
             Return a
         End Function

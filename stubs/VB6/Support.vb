@@ -147,7 +147,9 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
             If HasStringPlaceholder(Style) Then Return FormatString(GeneralText(Expression), Style)
 
-            Dim dateStyle As Boolean = IsDateStyle(Style)
+            ' A style with digit placeholders is numeric even where its literal text has letters.
+            Dim active As String = ActiveChars(Style)
+            Dim dateStyle As Boolean = active.IndexOfAny("dwmyqhnstc".ToCharArray()) >= 0 AndAlso active.IndexOfAny("0#".ToCharArray()) < 0
             If TypeOf Expression Is Date Then
                 If dateStyle Then Return FormatDate(DirectCast(Expression, Date), Style, ci)
                 Return FormatNumber(DirectCast(Expression, Date).ToOADate(), Style, ci)
@@ -213,10 +215,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         Private Function HasStringPlaceholder(ByVal Style As String) As Boolean
             Dim a As String = ActiveChars(Style)
             Return a.IndexOf("@"c) >= 0 OrElse a.IndexOf("&"c) >= 0
-        End Function
-
-        Private Function IsDateStyle(ByVal Style As String) As Boolean
-            Return ActiveChars(Style).IndexOfAny("dwmyqhnstc".ToCharArray()) >= 0
         End Function
 
         ' @ is a character or a space, & a character or nothing. The text fills the placeholders
