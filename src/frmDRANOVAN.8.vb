@@ -205,13 +205,13 @@ Partial Friend Class frmDRANOVAN
 							' The last three characters of the device ID are read as a number. A
 							' non-numeric ending throws and lands in Catch.
 							k = Int(Microsoft.VisualBasic.Strings.Right(objWR.PDAHWKennung, 3))
-							' The address is 192.168.5.(k+150) on port 2021; for example an ID
-							' ending in 007 gives 192.168.5.157.
-							ServerPDA = "ftp://192.168.5." & Trim(k + 150) & ":2021"
+							' The address is PDAFTPAdresse (default 192.168.5.) & (k+150) on port 2021;
+							' for example an ID ending in 007 gives 192.168.5.157.
+							ServerPDA = PrivIniLesen("PDAFTPAdresse", "ftp://192.168.5.", "") & Trim(k + 150) & ":2021"
 							ToDirectory = "/"
 							FromDirectory = PrivIniLesen("DataDir", "%AppPath", "")
 							
-							objFTPclient = New FTPClient.FTPclient(ServerPDA, "<ftp-user>", "<ftp-password>", False)
+							objFTPclient = New FTPClient.FTPclient(ServerPDA, PrivIniLesen("PDAFTPUID", "<ftp-user>", ""), "<ftp-password>", False)
 							Debug.Print(objFTPclient.CurrentDirectory)
 							FromFile = strCmdDatei
 							ToFile = "DRANOVAN-CMD.txt"
