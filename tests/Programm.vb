@@ -1,0 +1,71 @@
+Imports System.Reflection
+Imports DRANOVAN
+
+''' <summary>
+''' Test helpers: the program started as its users start it (frmDRANOVAN_Load against the
+''' MariaDB database `dranovan`), the program's message boxes answered and recorded, and
+''' plain SQL to make and read the data of a test.
+''' </summary>
+Friend Module Programm
+    Public ReadOnly DatenOrdner As String = IO.Path.Combine(IO.Path.GetTempPath(), "dranovan-tests") & "/"
+    Public ReadOnly ReportOrdner As String = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Programm).Assembly.Location), "..", "..", "src", "Reports")) & "/"
+    Private Hauptfenster As frmDRANOVAN
+
+    ''' <summary>Runs the program's start-up once (settings, database, version check).</summary>
+    Public Function Starten() As frmDRANOVAN
+        If Hauptfenster IsNot Nothing Then Return Hauptfenster
+        IO.Directory.CreateDirectory(DatenOrdner)
+        PrivIniSchreiben("DataDir", DatenOrdner, "")
+        PrivIniSchreiben("ReportDir", ReportOrdner, "")
+        PrivIniSchreiben("DbAnbindungArt", "ODBC", "")
+        PrivIniSchreiben("DebugLevel", "0", "")
+        PrivIniSchreiben("Entwicklung", "0", "")
+        Meldungen.Beantworten(Sub()
+                                  Hauptfenster = My.MyProject.Forms.frmDRANOVAN
+                                  Hauptfenster.Show()
+                              End Sub)
+        Return Hauptfenster
+    End Function
+
+    ''' <summary>Runs SQL on the test database and returns the first column of the first row.</summary>
+    Public Function Sql(ByVal text As String, ByVal ParamArray werte() As Object) As Object
+        Using con As New Odbc.OdbcConnection("DSN=DRANOVAN;UID=root;PWD=root")
+            con.Open()
+            Using cmd As New Odbc.OdbcCommand(text, con)
+                For Each w In werte
+                    cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, If(w, DBNull.Value))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+End Module
+
+''' <summary>Answers the message boxes that an action shows and keeps their texts.</summary>
+Friend Class Meldungen
+    Public Shared ReadOnly Texte As New List(Of String)
+
+    ''' <summary>Runs the action; every message box it shows is answered with the given result.</summary>
+    Public Shared Function Beantworten(ByVal aktion As Action, Optional ByVal antwort As DialogResult = DialogResult.Yes) As List(Of String)
+        Dim gesehen As New List(Of String)
+        Dim uhr As New Timer With {.Interval = 100}
+        AddHandler uhr.Tick, Sub()
+                                 For Each f As Form In New ArrayList(Application.OpenForms)
+                                     Dim feld = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                     If feld Is Nothing Then Continue For
+                                     gesehen.Add(CStr(feld.GetValue(f)))
+                                     f.DialogResult = antwort
+                                     f.Close()
+                                 Next
+                             End Sub
+        uhr.Start()
+        Try
+            aktion()
+        Finally
+            uhr.Stop()
+            uhr.Dispose()
+        End Try
+        Texte.AddRange(gesehen)
+        Return gesehen
+    End Function
+End Class
