@@ -18,10 +18,12 @@ Friend Module Programm
         PrivIniSchreiben("DataDir", DatenOrdner, "")
         PrivIniSchreiben("ReportDir", ReportOrdner, "")
         PrivIniSchreiben("DbAnbindungArt", "ODBC", "")
+        ' a server named by address: start-up then skips its Windows service check, as with MYSQLOK
+        PrivIniSchreiben("DbODBCServer", "127.0.0.1", "")
         PrivIniSchreiben("DebugLevel", "0", "")
         PrivIniSchreiben("Entwicklung", "0", "")
         Meldungen.Beantworten(Sub()
-                                  Hauptfenster = My.MyProject.Forms.frmDRANOVAN
+                                  Hauptfenster = Global.DRANOVAN.My.MyProject.Forms.frmDRANOVAN
                                   Hauptfenster.Show()
                               End Sub)
         Return Hauptfenster

@@ -311,6 +311,7 @@ Namespace DAO
             If _editMode = EditNone Then DaoErrors.Raise(3020, "Update or CancelUpdate without AddNew or Edit.")
             If _cols(ordinal).BaseColumn Is Nothing Then DaoErrors.Raise(3164, "Field cannot be updated. (" & _cols(ordinal).Name & ")")
             If v Is Nothing Then v = DBNull.Value
+            v = ConvertTo(v, _cols(ordinal))
             If _cols(ordinal).DaoType = DataTypeEnum.dbText AndAlso TypeOf v Is String AndAlso CStr(v).Length > _cols(ordinal).Size AndAlso _cols(ordinal).Size > 0 Then
                 DaoErrors.Raise(3163, "The field is too small to accept the amount of data you attempted to add. (" & _cols(ordinal).Name & ")")
             End If
