@@ -107,6 +107,7 @@ Public Class AsynchronousSocket
                 Console.WriteLine("Read {0} bytes from socket. " & vbLf & " Data : {1}", content.Length, content)
                 If xFunkDebug > 0 Then glbDebugForm.lblMeldungen.Text = Now & " - " & content & vbCrLf & glbDebugForm.lblMeldungen.Text
                 ' All the data has been read from the client. Display it on the console.
+                daten = glbDRANOVANForm.DatenVerarbeiten(content)
 
                 Send(handler, daten)
             Else
@@ -147,6 +148,7 @@ Public Class AsynchronousSocket
 
         ' Signal the main thread to continue ... ??
         allDone.Set()
+        sendDone.Set()
     End Sub
 
     ''' <summary>
@@ -202,7 +204,7 @@ Public Class AsynchronousSocket
         Debug.Print("[SendMessage] Response received : {0}", response)
 
         ' Release the socket.
-        listener.Shutdown(SocketShutdown.Both)
+        If listener.Connected Then listener.Shutdown(SocketShutdown.Both)
         listener.Close()
         Return response
 errorHandler:

@@ -348,4 +348,126 @@ Errorhandler:  ' Error-handler
         MsgBox(VB.ErrorToString())
     End Sub
 
+    Private Sub Text1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text1.Enter
+        If xEntwicklung > 5 Then frmDebug.lblMeldungen.Text = "frmTurnierklassen: Text1_Enter" & vbNewLine & frmDebug.lblMeldungen.Text
+    End Sub
+
+    ''' <summary>
+    ''' Enter ends the entry in the editing field and returns to the rounds grid; Leave then
+    ''' writes the entry into the current cell.
+    ''' </summary>
+    Private Sub Text1_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text1.KeyPress
+        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
+        If KeyAscii = ASC_ENTER Then
+            Grid1.Focus()
+            KeyAscii = 0
+        End If
+        eventArgs.KeyChar = Chr(KeyAscii)
+        If KeyAscii = 0 Then eventArgs.Handled = True
+    End Sub
+
+    ''' <summary>
+    ''' A non-empty Tag means the entry is not copied back to the grid. Tag is then reset for the
+    ''' next entry.
+    ''' </summary>
+    Private Sub Text1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text1.Leave
+        If Text1.Tag = "" And Not Grid1.CurrentCell Is Nothing Then
+            Grid1.CurrentCell.Value = UCase(Text1.Text)
+            Text1.SelectionStart = 0
+            Text1.Visible = False
+        End If
+        Text1.Tag = ""
+    End Sub
+
+    Private Sub lblTaenze_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblTaenze.DoubleClick
+        TKTaenzeErmitteln()
+    End Sub
+
+    Private Sub txtAnzMaxHeat_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAnzMaxHeat.Leave
+        txtAnzMaxHeat.Text = Val(txtAnzMaxHeat.Text)
+    End Sub
+
+    Private Sub txtAnzMinHeat_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAnzMinHeat.Leave
+        txtAnzMinHeat.Text = Val(txtAnzMinHeat.Text)
+    End Sub
+
+    Private Sub txtAnzPaare_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAnzPaare.TextChanged
+        frmTurnierklassenDirty = -1
+    End Sub
+
+    Private Sub txtAnzTaenze_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAnzTaenze.TextChanged
+        frmTurnierklassenDirty = -1
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the "class is held" box in step with the floor: floor 0 means not held.
+    ''' </summary>
+    Private Sub txtFlaeche_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtFlaeche.TextChanged
+        chkKlasseWirdDurchgefuehrt.Checked = (Val(txtFlaeche.Text) <> 0)
+        frmTurnierklassenDirty = -1
+    End Sub
+
+    Private Sub txtAnzRunden_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAnzRunden.Enter
+        hAnzRunden = Val(txtAnzRunden.Text)
+    End Sub
+
+    ''' <summary>
+    ''' A changed round count sets the rows of the rounds grid; rows already filled keep their
+    ''' values.
+    ''' </summary>
+    Private Sub txtAnzRunden_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtAnzRunden.Leave
+        txtAnzRunden.Text = Val(txtAnzRunden.Text)
+        If Val(txtAnzRunden.Text) <> hAnzRunden Then
+            Grid1.RowCount = Val(txtAnzRunden.Text)
+            frmTurnierklassenDirty = -1
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' FocusTxtNr is 1 while txtNr has the focus, 2 once the number was typed over, 0 otherwise.
+    ''' </summary>
+    Private Sub txtNr_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNr.Enter
+        FocusTxtNr = 1
+    End Sub
+
+    Private Sub txtNr_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNr.TextChanged
+        If FocusTxtNr = 1 Then FocusTxtNr = 2
+    End Sub
+
+    ''' <summary>
+    ''' Jumps to the first class of the typed tournament number, with message 31011 when none
+    ''' matches; the class shown is then loaded again.
+    ''' </summary>
+    Private Sub txtNr_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNr.Leave
+        If FocusTxtNr = 2 And tblTurnierklassen.RecordCount > 0 Then
+            tblTurnierklassen.FindFirst("Nr = " & Val(txtNr.Text) & " AND Zeile >= 1")
+            If tblTurnierklassen.NoMatch Then
+                X = DoMsg(31011, "", Nothing)
+            End If
+            TblTurnierklassenToVar()
+            NeuerSatz = 0
+        End If
+        FocusTxtNr = 0
+    End Sub
+
+    Private Sub txtStichrundeAuswtg_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtStichrundeAuswtg.Enter
+        txtStichrundeAuswtg.SelectionStart = 0
+        txtStichrundeAuswtg.SelectionLength = Len(txtStichrundeAuswtg.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Codes are upper-cased so they match the upper-case codes of the rounds grid.
+    ''' </summary>
+    Private Sub txtStichrundeAuswtg_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtStichrundeAuswtg.Leave
+        txtStichrundeAuswtg.Text = UCase(txtStichrundeAuswtg.Text)
+    End Sub
+
+    Private Sub txtStichrundeWtg_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtStichrundeWtg.Enter
+        txtStichrundeWtg.SelectionStart = 0
+        txtStichrundeWtg.SelectionLength = Len(txtStichrundeWtg.Text)
+    End Sub
+
+    Private Sub txtStichrundeWtg_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtStichrundeWtg.Leave
+        txtStichrundeWtg.Text = UCase(txtStichrundeWtg.Text)
+    End Sub
 End Class

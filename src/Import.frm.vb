@@ -12,7 +12,7 @@ Partial Friend Class frmImport
     ''' gartafen_turniere_&lt;TKNr&gt;.csv and takes over TSD master data, TKL classes and FUNKT
     ''' officials.
     ''' </summary>
-    Private Sub cmdTurnierImportieren_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdTurnierImportieren.Click
+    Private Sub cmdTurnierImportieren_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdTurnierImportieren.Click, cmdImportTurnier.Click
         Dim sBs, sBs2 As String
         Dim lAlkl As Long
         Dim oKl As New cAbkuerzung
@@ -77,7 +77,7 @@ Partial Friend Class frmImport
         ' The value is joined to the file name with no separator added, so DataDir must end with a
         ' path separator.
         Dim sVZ As String = PrivIniLesen("DataDir", "%AppPath", "")
-        Dim oFTP As New DRANOVAN.FTPClient.FTPclient(DestinationFTPpath, "<FTP_USER>", "<FTP_PASSWORD>", True)
+        Dim oFTP As New DRANOVAN.FTPClient.FTPclient(DestinationFTPpath, PrivIniLesen("StammdatenFTPUID", "<FTP_USER>", ""), "<FTP_PASSWORD>", True)
         Dim sFileLokal As String
         Dim sFilePath As String
         Dim iFile As Integer

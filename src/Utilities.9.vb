@@ -213,7 +213,7 @@ DbTableToMenu_Fehler:
 
 
                     Case Else
-                        xCtl = xTab.Fields(xVar).value
+                        xCtl.Text = xTab.Fields(xVar).value
                 End Select
             ElseIf TypeOf xCtl Is System.Windows.Forms.CheckBox Then
                 If xTab.Fields(xVar).value = True Then

@@ -78,7 +78,7 @@ Partial Module Wertung
         ' the class moves up by one to make room for it. The class round count grows with it.
         If NeueArtRunde <> ArtRundeStichr Then      'Eine Stichrunde da
             With tblTurnierrunden
-                .FindFirst("Nr = " & Aktuell.Nr & " AND Zeile = " & Aktuell.Zeile & " AND Runde < 100")
+                .FindLast("Nr = " & Aktuell.Nr & " AND Zeile = " & Aktuell.Zeile & " AND Runde < 100")
             End With
             DbTblToKon(tblTurnierrunden, TurnierrundenNr, "Nr")
             DbTblToKon(tblTurnierrunden, Zeile, "Zeile")

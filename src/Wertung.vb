@@ -9,7 +9,7 @@ Partial Module Wertung
     Private dsTemp As DAO.Recordset
 
     Private Startnummer() As Int16
-    Private Nr As Int16
+    Private Nr As Integer
     Private Zeile As Int16
     Private Runde As Int16
     Private WRichter As Int16

@@ -1,6 +1,6 @@
 Friend Class frmAbkuerzung
 	Inherits System.Windows.Forms.Form
-    Private myConnection As New OleDb.OleDbConnection
+    Private myConnection As OleDb.OleDbConnection
     Private abkBasisFelder As String
     Private abkArt As String
     Private abkTitel As String

@@ -73,7 +73,10 @@ Friend Class frmAblaufeingabe
         Utilities.FensterPosLesen(Me, Nothing, Nothing)
 		
 		' Gitter mit Daten laden
+        ' Columns are sized once bound: sizing all cells while the bound columns are added fails on Mono.
+        Me.DBGrid1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
         Me.DBGrid1.DataSource = Me.DS.Tables(0)
+        Me.DBGrid1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         ' The grid takes 97% of the window width and 80% of its height. For example, a 760 x 420
         ' window gives a 737 x 336 grid.
         Me.DBGrid1.Width = Me.Width * 0.97
@@ -142,7 +145,7 @@ Friend Class frmAblaufeingabe
 		Utilities.FensterPosSchreiben(Me, Nothing)
 	End Sub
 	
-	Private Sub DBGrid1_RowLeave(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+	Private Sub DBGrid1_RowLeave(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DBGrid1.RowLeave
 		
 	End Sub
 	

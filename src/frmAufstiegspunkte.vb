@@ -107,6 +107,7 @@ L0:
 	End Sub
 	
 	Private Sub cmdSpeichern_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSpeichern.Click
+		If NeuerSatz = 0 Then tblAufstiegspunkte.Edit()
 		VarToTblAufstiegspunkte()
 		DbXUpdate(tblAufstiegspunkte)
 		NeuerSatz = 0

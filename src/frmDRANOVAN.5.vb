@@ -693,7 +693,7 @@ Partial Friend Class frmDRANOVAN
             ' Setting Path throws ArgumentException if the folder does not exist. This happens
             ' outside the Try above, so an undefined PDASDKarteLaufwerk aborts the rest of Load.
             watcher.Path = PrivIniLesen("PDASDKarteLaufwerk", "***NICHTDEFINIERT***", "")
-            watcher.Filter = "\DRANOVAN-PDA.txt"
+            watcher.Filter = "DRANOVAN-PDA.txt"
 
             ' All three change kinds go to the same handler. FileSystemWatcher raises them on
             ' thread-pool threads, which relies on the cross-thread setting above.

@@ -14,6 +14,168 @@ Partial Friend Class frmDRANOVAN
 
     '############## AB HIER EVENTHANDLER ########################################
 
+    Public Sub mnuAblauf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAblauf.Click
+        frmTurnierabfolge.ShowDialog()
+    End Sub
+
+    Public Sub mnuAblaufanzeige_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAblaufanzeige.Click
+        frmAblaufanzeige.Show()
+    End Sub
+
+    Public Sub mnuAblaufeingabe_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAblaufeingabe.Click
+        frmAblaufeingabe.ShowDialog()
+    End Sub
+
+    Public Sub mnuAblaufErstellen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAblaufErstellen.Click
+        frmAblaufErstellen.ShowDialog()
+    End Sub
+
+    Public Sub mnuAlter_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAlter.Click
+        frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Alter", "Abkürzung;Alter", "AK")
+    End Sub
+
+    Public Sub mnuArt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuArt.Click
+        frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Turnierart", "Abkürzung;Turnierart", "A")
+    End Sub
+
+    Public Sub mnuArtAuswertung_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuArtAuswertung.Click
+        frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Art der Auswertung", "Abkürzung;Auswertung", "AA")
+    End Sub
+
+    Public Sub mnuArtWertung_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuArtWertung.Click
+        frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Art der Wertung", "Abkürzung;Wertung", "WA")
+    End Sub
+
+    Public Sub mnuAufstiegspunkte_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAufstiegspunkte.Click
+        frmAufstiegspunkte.ShowDialog()
+    End Sub
+
+    Public Sub mnuBackup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuBackup.Click
+        frmBackup.ShowDialog()
+    End Sub
+
+    Public Sub mnuBeenden_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuBeenden.Click
+        Me.Close()
+    End Sub
+
+    Public Sub mnuBundesland_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuBundesland.Click
+        frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Bundesland", "Abkürzung;Bundesland", "BL")
+    End Sub
+
+    Public Sub mnuDatenbankZuruecksetzen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDatenbankZuruecksetzen.Click
+        Datenbank_zuruecksetzen()
+    End Sub
+
+    Public Sub mnuDatenuebertragen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDatenuebertragen.Click
+        frmExport.DatenUebertragen()
+    End Sub
+
+    Public Sub mnuDbOeffnen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDbOeffnen.Click
+        dbDRANOVAN = DbXOpenDatabase(DRANOVANDbName & "DRANOVAN.MDB", Nothing, "DRANOVAN", "")
+    End Sub
+
+    Public Sub mnuDbPruefen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDbPruefen.Click
+        NeueDatenbankErstellen(DRANOVANDbName & "DRANOVAN.MDB", DBNull.Value, 11.15)
+    End Sub
+
+    Public Sub mnuDBRepair_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDBRepair.Click
+        DbXRepairDatabase(DRANOVANDbName & "DRANOVAN.MDB")
+    End Sub
+
+    Public Sub mnuDefault_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDefault.Click
+        frmDefault.ShowDialog()
+    End Sub
+
+    Public Sub mnuDiashow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDiashow.Click
+        frmDiashow.Show()
+    End Sub
+
+    Public Sub mnuDisziplin_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDisziplin.Click
+        frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Disziplinen", "Abkürzung;Disziplin", "D")
+    End Sub
+
+    Public Sub mnuDoppelstartsErmitteln_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDoppelstartsErmitteln.Click
+        frmDoppelstartsErmitteln.ShowDialog()
+    End Sub
+
+    Public Sub mnuEinzelpersonen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEinzelpersonen.Click
+        frmPersonen.ShowDialog()
+    End Sub
+
+    Public Sub mnuErgebnisFestschreiben_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuErgebnisFestschreiben.Click
+        frmErgebnisFestschreiben.ShowDialog()
+    End Sub
+
+    Public Sub mnuExport_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExport.Click
+        frmExport.ShowDialog()
+    End Sub
+
+    Public Sub mnuFreieStartnummern_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFreieStartnummern.Click
+        frmFreieStartnummern.ShowDialog()
+    End Sub
+
+    Public Sub mnuHeatanzeige_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHeatanzeige.Click
+        frmHeatanzeige.Show()
+    End Sub
+
+    Public Sub mnuImport_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuImport.Click
+        frmImport.ShowDialog()
+    End Sub
+
+    Public Sub mnuInfo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuInfo.Click
+        frmAbout.ShowDialog()
+    End Sub
+
+    Public Sub mnuKlasse_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuKlasse.Click
+        frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Klassen", "Abkürzung;Klasse", "K")
+    End Sub
+
+    Public Sub mnuKlubs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuKlubs.Click
+        frmKlubs.ShowDialog()
+    End Sub
+
+    Public Sub mnuListenDrucken_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuListenDrucken.Click
+        frmWertungDrucken.ShowDialog()
+    End Sub
+
+    Public Sub mnuNation_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuNation.Click
+        frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Nation", "Abkürzung;Nation", "NA")
+    End Sub
+
+    Public Sub mnuPaareerzeugen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPaareerzeugen.Click
+        frmTestPaareErzeugen.ShowDialog()
+    End Sub
+
+    Public Sub mnuPaareProKlasse_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPaareProKlasse.Click
+        frmPaareProKlasse.ShowDialog()
+    End Sub
+
+    Public Sub mnuPaareSortieren_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPaareSortieren.Click
+        frmPaareSortieren.openNr = Aktuell.Nr
+        frmPaareSortieren.openZeile = Aktuell.Zeile
+        frmPaareSortieren.ShowDialog()
+    End Sub
+
+    Public Sub mnuPunktelogik_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPunktelogik.Click
+        frmPunkteLogik.ShowDialog()
+    End Sub
+
+    Public Sub mnuRundenart_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuRundenart.Click
+        frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Rundenart", "Abkürzung;Rundenart", "RA")
+    End Sub
+
+    Public Sub mnuRundeRuecksetzen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuRundeRuecksetzen.Click
+        frmRundeSetzen.ShowDialog()
+    End Sub
+
+    Public Sub mnuSeriennummerErmitteln_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSeriennummerErmitteln.Click
+        frmSeriennummer.ShowDialog()
+    End Sub
+
+    Public Sub SDKartePrüfenToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SDKartePrüfenToolStripMenuItem.Click
+        SDKartePruefen()
+    End Sub
+
     Public Sub mnuSonderzustand_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSonderzustand.Click
         frmAbkuerzung.AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Sonderzustände", "Abkürzung;Beschreibung", "SZ")
     End Sub
@@ -173,11 +335,11 @@ Partial Friend Class frmDRANOVAN
     End Sub
 
 
-    Function Tag_Evt_Daten() As Object
+    Function Tag_Evt_Daten(ByRef xDaten As String) As Object
 
     End Function
 
-    Function Tag_Ewt_Daten() As Object
+    Function Tag_Ewt_Daten(ByRef xDaten As String) As Object
 
     End Function
 

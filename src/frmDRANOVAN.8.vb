@@ -6,7 +6,7 @@ Imports DRANOVAN.FTPClient
 Partial Friend Class frmDRANOVAN
 	Inherits System.Windows.Forms.Form
 
-	Private Sub mnuPDAPaarHinzufuegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPDAPaarHinzufuegen.Click, mnuPDABereinigen.Click, mnuPDAMarksAendern.Click, mnuPDAWertungDbLoeschen.Click
+	Private Sub mnuPDAPaarHinzufuegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPDAPaarHinzufuegen.Click, mnuPDABereinigen.Click, mnuPDAMarksAendern.Click, mnuPDAWertungDbLoeschen.Click, mnuMarksPlatzCheck.Click
 		
 		Dim objWR As New cTurnierwertungsrichter
 		Dim objKlasse As New cTurnierklassen
@@ -37,7 +37,7 @@ Partial Friend Class frmDRANOVAN
 		Dim objFTPclient As FTPClient.FTPclient
 		Dim ServerPDA As String
 		
-		strCmdZiel = PrivIniLesen("datadir", "***NICHTDEFINIERT***", "")
+		strCmdZiel = PrivIniLesen("DataDir", "***NICHTDEFINIERT***", "")
 		strCmdDatei = strCmdZiel & "DRANOVAN-CMD.txt"
 		
 		' At least one grid cell must be selected; only the first selected cell counts, and its
@@ -78,7 +78,7 @@ Partial Friend Class frmDRANOVAN
 					locs2 = "Soll wirklich für Zeile " & Zeile & " / Runde " & intGang & " für Wertungsrichter " & Trim(intAnzWR) & " bis " & Trim(intWR) & " das DRANOVAN-Verzeichnis bereinigt werden?"
 					locs3 = "WIRKLICH??? Zeile " & Zeile & " / Runde " & intGang & " für Wertungsrichter " & Trim(intAnzWR)
 					locs4 = "WIRKLICH??? Zeile " & Zeile & " / Runde " & intGang & " für Wertungsrichter " & Trim(intAnzWR) & " bis " & Trim(intWR)
-				Case "PDA: PDA WertungDb löschen"
+				Case "PDA: WertungDb löschen"
 					locs1 = "Sollen wirklich für Zeile " & Zeile & " / Runde " & intGang & " für Wertungsrichter " & Trim(intAnzWR) & " die WertungDb gelöscht werden?"
 					locs2 = "Soll wirklich für Zeile " & Zeile & " / Runde " & intGang & " für Wertungsrichter " & Trim(intAnzWR) & " bis " & Trim(intWR) & " die WertungDb gelöscht werden?"
 					locs3 = "WIRKLICH??? Zeile " & Zeile & " / Runde " & intGang & " für Wertungsrichter " & Trim(intAnzWR)

@@ -158,7 +158,7 @@ Partial Friend Class frmErgebnisse
 		DbTableToCombo(tblTurniere, cboTurnier, "Datum;Ort", "Nr", "", "")
 		DbTableToCombo(tblPersonen, cboHerr, "Zuname;Vorname", "Nr", "", "Geschlecht=M")
 		DbTableToCombo(tblPersonen, cboDame, "Zuname;Vorname", "Nr", "", "Geschlecht=W")
-		DbTableToCombo(rsKlubs, cboKlub, "Zuame", "Nr", "[kein]", "")
+		DbTableToCombo(rsKlubs, cboKlub, "Zuname", "Nr", "[kein]", "")
 		DbTableToCombo(tblAbkuerzung, cboLand, "Text", "Nr", "[kein]", "Art=NA")
 		
 		' An empty table starts with a blank form, because MoveFirst on an empty recordset raises

@@ -55,7 +55,7 @@ Friend Class frmKommunikation
 			cmdJoin.Enabled = False
 			txtIP.Enabled = False
 			Winsock.Close()
-			Winsock.Connect(txtIP.Text, 17901)
+			Winsock.Connect(txtIP.Text, 17951)
 			glbVerbindungAktiv = True
 		End If
 

@@ -25,12 +25,12 @@ Public Class frmKonfiguration
         txtNr.Text = PrivIniLesen("Nr", "1", "")
         txtZeile.Text = PrivIniLesen("Zeile", "1", "")
         txtRunde.Text = PrivIniLesen("Runde", "1", "")
-        txtStream.Text = PrivIniLesen("stream", "1", "")
+        txtStream.Text = PrivIniLesen("Stream", "1", "")
 
         ' --- Keine Ahnung, was die machen tun ;-) ?? ----------------------
-        txtTreeNrVon.Text = PrivIniLesen("treenrvon", "1", "")
+        txtTreeNrVon.Text = PrivIniLesen("TreeNrVon", "1", "")
         ' The tree range defaults to 1 through 99 when the keys are missing.
-        txtTreeNrBis.Text = PrivIniLesen("treenrbis", "99", "")
+        txtTreeNrBis.Text = PrivIniLesen("TreeNrBis", "99", "")
 
 
         ' --- Zur Feststellung, ob sich die Runde geändert hat -------------
@@ -198,32 +198,32 @@ Public Class frmKonfiguration
         PrivIniSchreiben(hZeichenkette, hZeichenkette1, hZeichenkette2)
         txtZeile.Text = hZeichenkette1
 
-        hZeichenkette = "runde"
+        hZeichenkette = "Runde"
         hZeichenkette1 = txtRunde.Text
         hZeichenkette2 = ""
         PrivIniSchreiben(hZeichenkette, hZeichenkette1, hZeichenkette2)
         txtRunde.Text = hZeichenkette1
 
-        hZeichenkette = "stream"
+        hZeichenkette = "Stream"
         hZeichenkette1 = txtStream.Text
         hZeichenkette2 = ""
         PrivIniSchreiben(hZeichenkette, hZeichenkette1, hZeichenkette2)
         txtStream.Text = hZeichenkette1
 
-        hZeichenkette = "treenrvon"
+        hZeichenkette = "TreeNrVon"
         hZeichenkette1 = txtTreeNrVon.Text
         hZeichenkette2 = ""
         PrivIniSchreiben(hZeichenkette, hZeichenkette1, hZeichenkette2)
         txtTreeNrVon.Text = hZeichenkette1
 
-        hZeichenkette = "treenrbis"
+        hZeichenkette = "TreeNrBis"
         hZeichenkette1 = txtTreeNrBis.Text
         hZeichenkette2 = ""
         PrivIniSchreiben(hZeichenkette, hZeichenkette1, hZeichenkette2)
         txtTreeNrBis.Text = hZeichenkette1
 
         ' --- Datenbank schreiben --------------------------------------------
-        hZeichenkette = "DbAnbindungsArt"
+        hZeichenkette = "DbAnbindungArt"
         hZeichenkette1 = txtDbAnbindungArt.Text
         hZeichenkette2 = ""
         PrivIniSchreiben(hZeichenkette, hZeichenkette1, hZeichenkette2)
@@ -416,43 +416,43 @@ Public Class frmKonfiguration
 
         ' --- Anzeigetafeln schreiben --------------------------------------------
         hZeichenkette = "RemoteAnzeigeDateinameLokal"
-        hZeichenkette1 = txtRemoteAnzeigeDateiname.Text
+        hZeichenkette1 = txtRemoteAnzeigeDateinameLokal.Text
         hZeichenkette2 = ""
         PrivIniSchreiben(hZeichenkette, hZeichenkette1, hZeichenkette2)
-        txtRemoteAnzeigeDateiname.Text = hZeichenkette1
+        txtRemoteAnzeigeDateinameLokal.Text = hZeichenkette1
 
         hZeichenkette2 = "RemoteAnzeigeDateiname"
-        hZeichenkette1 = "C:\\Daten\\DRANOVAN\\dranovan_anzeige.ini"
+        hZeichenkette1 = txtRemoteAnzeigeDateiname.Text
         hZeichenkette = ""
         PrivIniSchreiben(hZeichenkette2, hZeichenkette1, hZeichenkette)
 
         hZeichenkette2 = "RemoteAnzeigeDateinameGrafik"
-        hZeichenkette1 = "C:\\Daten\\DRANOVAN\\banner_2010.jpg"
+        hZeichenkette1 = txtRemoteAnzeigeDateinameGrafik.Text
         hZeichenkette = ""
         PrivIniSchreiben(hZeichenkette2, hZeichenkette1, hZeichenkette)
 
         hZeichenkette2 = "RemoteAnzeigeInterval"
-        hZeichenkette1 = "1"
+        hZeichenkette1 = txtRemoteAnzeigeInterval.Text
         hZeichenkette = ""
         PrivIniSchreiben(hZeichenkette2, hZeichenkette1, hZeichenkette)
 
         hZeichenkette2 = "HeatanzeigeBgColor"
-        hZeichenkette1 = "black"
+        hZeichenkette1 = txtHeatanzeigeBgColor.Text
         hZeichenkette = ""
         PrivIniSchreiben(hZeichenkette2, hZeichenkette1, hZeichenkette)
 
         hZeichenkette2 = "HeatanzeigeFontColor"
-        hZeichenkette1 = "white"
+        hZeichenkette1 = txtHeatanzeigeFontColor.Text
         hZeichenkette = ""
         PrivIniSchreiben(hZeichenkette2, hZeichenkette1, hZeichenkette)
 
         hZeichenkette2 = "RemoteAktuellDateinameLokal"
-        hZeichenkette1 = "C:\\Daten\\DRANOVAN\\dranovan_aktuell.ini"
+        hZeichenkette1 = txtRemoteAktuellDateinameLokal.Text
         hZeichenkette = ""
         PrivIniSchreiben(hZeichenkette2, hZeichenkette1, hZeichenkette)
 
         hZeichenkette2 = "RemoteAktuellDateiname"
-        hZeichenkette1 = "C:\\Daten\\DRANOVAN\\dranovan_aktuell.ini"
+        hZeichenkette1 = txtRemoteAktuellDateiname.Text
         hZeichenkette = ""
         PrivIniSchreiben(hZeichenkette2, hZeichenkette1, hZeichenkette)
 

@@ -177,10 +177,9 @@ Public Class frmPDAtauschen
         x = 0
         Dim myDirs() As String = Directory.GetDirectories(sDir, "*.*", SearchOption.TopDirectoryOnly)
         For x = 0 To myDirs.GetLength(0) - 1
-            ' Only the last six characters of the folder path are checked; a device folder must
-            ' end in "DRANOVAN" plus a three-digit number, e.g. "DRANOVAN012" gives 12.
-            sDateiName1 = Microsoft.VisualBasic.Right(myDirs(x), 6)
-            If Microsoft.VisualBasic.Left(sDateiName1, 3) = "DRANOVAN" Then
+            ' A device folder ends in "DRANOVAN" plus a three-digit number, e.g. "DRANOVAN012" gives 12.
+            sDateiName1 = Microsoft.VisualBasic.Right(myDirs(x), 11)
+            If Microsoft.VisualBasic.Left(sDateiName1, 8) = "DRANOVAN" Then
                 ' Val reads leading digits and returns 0 when there are none, so a non-numeric
                 ' suffix only matches a range that starts at 0.
                 iFt = Val(Microsoft.VisualBasic.Right(sDateiName1, 3))
@@ -222,8 +221,8 @@ Public Class frmPDAtauschen
         x = 0
         Dim myDirs() As String = Directory.GetDirectories(sDir, "*.*", SearchOption.TopDirectoryOnly)
         For x = 0 To myDirs.GetLength(0) - 1
-            sDateiName1 = Microsoft.VisualBasic.Right(myDirs(x), 6)
-            If Microsoft.VisualBasic.Left(sDateiName1, 3) = "DRANOVAN" Then
+            sDateiName1 = Microsoft.VisualBasic.Right(myDirs(x), 11)
+            If Microsoft.VisualBasic.Left(sDateiName1, 8) = "DRANOVAN" Then
                 ' Int converts the suffix string directly, and this line sits outside the Try
                 ' below, so only the upload steps are covered by the Catch.
                 iFt = Int(Microsoft.VisualBasic.Right(sDateiName1, 3))

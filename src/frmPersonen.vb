@@ -132,7 +132,10 @@ Friend Class frmPersonen
             ' A blank WDSF-MIN, or one of "99", is replaced by "8" and the Nr padded to seven
             ' digits. For example, Nr 42 gives "80000042".
             txtWDSFMIN.Text = "8" & savNr.ToString("D7")
+            tblPersonen.Edit()
             DbCtlToTbl(tblPersonen, txtWDSFMIN.Text, "wdsf_min")
+            DbXUpdate(tblPersonen)
+            tblPersonen.FindFirst("Nr=" & savNr)
         End If
 
 

@@ -129,6 +129,7 @@ L0:
 	End Sub
 	
 	Private Sub cmdSpeichern_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSpeichern.Click
+		If NeuerSatz = 0 Then tblPunkte_Logik.Edit()
 		Call VarToTblPunkte_Logik()
 		Call DbXUpdate(tblPunkte_Logik)
 		NeuerSatz = 0

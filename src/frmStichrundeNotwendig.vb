@@ -42,6 +42,8 @@ Friend Class frmStichrundeNotwendig
 
         ' Only the unbroken run of "x" rows from the top is counted. An "x" after a gap is
         ' ignored, and if the first row is not marked, stichIBis keeps its previous value.
+        ' The marks choose the couples only for "alle (markierten) Paare steigen auf".
+        If optAllePaare.Checked Then
         For ii = 0 To gridPaare.RowCount - 1
 
 
@@ -52,6 +54,7 @@ Friend Class frmStichrundeNotwendig
                 Exit For
             End If
         Next ii
+        End If
 
         tText = "weiter mit " & VB.Trim(CStr(Wertung.stichIBis)) & " Paaren"
         Call LogfileSchreiben("PW", tText, "", "", Aktuell.Nr, Aktuell.Zeile, Aktuell.Runde, 0)

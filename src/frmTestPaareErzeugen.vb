@@ -36,7 +36,8 @@ Friend Class frmTestPaareErzeugen
             ' Placing 0 and round 1 are the same values a newly generated couple gets.
             DbKonToTbl(tblTurnierteilnehmer, 0, "Platz")
             DbKonToTbl(tblTurnierteilnehmer, 1, "Runde")
-            DbXUpdate(tblTurnierteilnehmer)
+            ' Update keeps the walk's place (DbXUpdate requeries and would start again at the first row).
+            tblTurnierteilnehmer.Update()
             tblTurnierteilnehmer.MoveNext()
 
             If Not tblTurnierteilnehmer.EOF Then
@@ -119,8 +120,9 @@ Friend Class frmTestPaareErzeugen
             End If
         Next iPaar
 
-        ' The couple count goes into the current row of the Turnier_Klassen recordset opened on
+        ' The couple count goes into the class's row of the Turnier_Klassen recordset opened on
         ' Load.
+        tblTurnierklassen.FindFirst("Nr = " & Val(txtNr.Text) & " AND Zeile = " & Val(cboZeile.Text))
         tblTurnierklassen.Edit()
         DbCtlToTbl(tblTurnierklassen, txtAnzPaare, "Anz_Paare")
         DbXUpdate(tblTurnierklassen)

@@ -488,9 +488,9 @@ TTLFehler:
 		xLoeschen.openNr = CInt(hTreeNr)
 		xLoeschen.openZeile = CInt(hTreeZeile)
 		
-		' The delete runs on openNr and openZeile before the dialog is shown, so both must be set
-		' first.
-		Call xLoeschen.cmdLoeschen_Click(Nothing, New EventArgs())
+		' The delete runs on openNr and openZeile once Load has opened that class, before the
+		' dialog is shown, so both must be set first.
+		AddHandler xLoeschen.Load, Sub() xLoeschen.cmdLoeschen_Click(Nothing, New EventArgs())
 		
 		Call xLoeschen.ShowDialog()
 		xLoeschen.Dispose()

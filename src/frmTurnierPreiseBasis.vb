@@ -142,6 +142,7 @@ L0:
   End Sub
   Private Sub cmdSpeichern_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSpeichern.Click
 
+    If NeuerSatz = 0 Then tblTurnierPreisBasis.Edit()
     VarToTblTurnierPreiseBasis()
     NeuerSatz = 0
 
@@ -200,10 +201,9 @@ L0:
     DbXUpdate(tblTurnierPreisBasis)
 
     If NeuerSatz Then
-      ' After Update on a record made with AddNew, DAO goes back to the record that was current
-      ' before AddNew. Moving to LastModified makes the new record current again, so its Nr can be
-      ' read back.
-      tblTurnierPreisBasis.Move(0, tblTurnierPreisBasis.LastModified)
+      ' DbXUpdate requeries, which leaves no bookmark valid, so the new record is found again by
+      ' its key and made current, and its Nr can be read back.
+      tblTurnierPreisBasis.FindFirst("Platz = " & Val(txtPlatz.Text) & " AND Type = " & Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cboType, cboType.SelectedIndex))
       DbTblToCtl(tblTurnierPreisBasis, txtNr, "Nr")
     End If
 

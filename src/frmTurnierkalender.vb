@@ -178,6 +178,7 @@ Friend Class frmTurnierkalender
 	End Sub
 	
 	Private Sub VarToTblTurnierstammdaten()
+		If NeuerSatz = 0 Then tblTurnierstammdaten.Edit()
 		DbCtlToTbl(tblTurnierstammdaten, txtDatum, "Datum")
 		DbCtlToTbl(tblTurnierstammdaten, txtKlassen, "Klassen")
 		DbCtlToTbl(tblTurnierstammdaten, cboTurnierort, "Turnierort")

@@ -267,7 +267,7 @@ errHandler:
         FensterPosSchreiben(Me, Nothing)
     End Sub
 
-    Private Sub Grid1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Grid1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Grid1.Leave
         Dim Spalte, Zeile As Short
         Spalte = Grid1.CurrentCellAddress.X
         Zeile = Grid1.CurrentCellAddress.Y

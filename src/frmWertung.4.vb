@@ -69,7 +69,7 @@ Partial Friend Class frmWertung
 
         ' Grid-Zentrierung horizontal und vertikal
         '--------------
-        HFontCur = New DataGridViewCellStyle
+        HFontCur = New DataGridViewCellStyle(Grid1.DefaultCellStyle)
         With HFontCur
             .Alignment = DataGridViewContentAlignment.MiddleCenter
         End With

@@ -616,7 +616,7 @@ Fehlerbehandlung:
         LogfileSchreiben("WT", "", "", "", Aktuell.Nr, Aktuell.Zeile, Aktuell.Runde, 0)
 
         'Grid-Zentrieren
-        grid_style = New DataGridViewCellStyle()
+        grid_style = New DataGridViewCellStyle(Grid1.DefaultCellStyle)
         With grid_style
             .Alignment = DataGridViewContentAlignment.MiddleCenter
         End With

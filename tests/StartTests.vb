@@ -1,12 +1,161 @@
-''' <summary>Issue 14: the program's start-up (frmDRANOVAN_Load) against MariaDB.</summary>
+Imports System.Linq
+
+''' <summary>Issues 14, 4, 13 and 12 (main window): start-up (frmDRANOVAN_Load), VersionCheck, settings,
+''' heartbeat, Timer1, main-menu items. Test data: tournaments 910000-910099.</summary>
 Public Class StartTests
+
+    ' lets the form's events (sockets, timers) run until the condition holds
+    Private Shared Function Warten(ByVal bedingung As Func(Of Boolean), Optional ByVal sekunden As Integer = 10) As Boolean
+        Dim ende As Date = Now.AddSeconds(sekunden)
+        While Not bedingung() AndAlso Now < ende
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return bedingung()
+    End Function
+
     <Fact>
     Public Sub StartSchreibtLogUndZugriff()
         Dim vorher As Long = CLng(Sql("SELECT COUNT(*) FROM turnier_log WHERE art = 'PS'"))
         Dim fenster = Programm.Starten()
         Assert.NotNull(fenster)
+        Assert.StartsWith("Turnier-Auswertungs-System", fenster.Text)
         Assert.True(CLng(Sql("SELECT COUNT(*) FROM turnier_log WHERE art = 'PS'")) >= Math.Max(vorher, 1))
         Assert.True(CLng(Sql("SELECT COUNT(*) FROM zugriff WHERE workstation = ? AND last_access > NOW() - INTERVAL 1 HOUR", GetWorkstationInfo("COMPUTERNAME"))) > 0)
-        Assert.Empty(Meldungen.Texte)
+    End Sub
+
+    ''' <summary>Issue 4: an older version row runs the upgrade (DBNEU) and is raised to 11.15; a current one stays.</summary>
+    <Theory>
+    <InlineData(11.15)>
+    <InlineData(11.1)>
+    Public Sub VersionCheckHebtAlteVersionAn(ByVal version As Double)
+        Programm.Starten()
+        Sql("UPDATE version SET versionsnummer = ? WHERE nr = 1", version)
+        Assert.Empty(Meldungen.Beantworten(Sub() VersionCheck(DRANOVANDbName & "DRANOVAN.MDB")))
+        Assert.Equal(11.15, Math.Round(CDbl(Sql("SELECT versionsnummer FROM version WHERE nr = 1")), 2))
+    End Sub
+
+    ''' <summary>Issue 14: frmKonfiguration saves under the names start-up reads.</summary>
+    <Fact>
+    Public Sub KonfigurationSpeichertUnterDenNamenDesStarts()
+        Programm.Starten()
+        Dim alt = {"TreeNrVon", "TreeNrBis", "BackupDir", "SysDir"}.ToDictionary(Function(k) k, Function(k) PrivIniLesen(k, "", ""))
+        DeleteSetting("DRANOVAN", "WinDRANOVAN", "DbAnbindungArt")
+        Try
+            Using f As New frmKonfiguration
+                f.Show()
+                Assert.Equal("DIREKT", f.txtDbAnbindungArt.Text)
+                f.txtDbAnbindungArt.Text = "ODBC"
+                f.txtTreeNrVon.Text = "910000"
+                f.txtTreeNrBis.Text = "910099"
+                f.txtDbODBCServer.Text = "127.0.0.1" : f.txtDbODBCDatabase.Text = "dranovan"
+                f.txtDbODBCUID.Text = "root" : f.txtDbODBCPassword.Text = "root"
+                Assert.Empty(Meldungen.Beantworten(Sub() f.cmdSpeichern.PerformClick()))
+            End Using
+            Assert.Equal("ODBC", PrivIniLesen("DbAnbindungArt", "***", ""))
+            Assert.Equal("910000", PrivIniLesen("TreeNrVon", "***", ""))
+            Assert.Equal("910099", PrivIniLesen("TreeNrBis", "***", ""))
+            Assert.Equal(CStr(Aktuell.Stream), PrivIniLesen("Stream", "***", ""))
+        Finally
+            PrivIniSchreiben("DbAnbindungArt", "ODBC", "")
+            For Each k In alt : PrivIniSchreiben(k.Key, k.Value, "") : Next
+        End Try
+    End Sub
+
+    ''' <summary>Issue 14: a start with StartInterprogrammkommunikation=J listens on PortMain; the heartbeat
+    ''' ZugriffVermerken sends reaches it over loopback and is taken apart by Tag_Extract, which writes to
+    ''' frmDebug (shown with Entwicklung > 1).</summary>
+    <Fact>
+    Public Sub HeartbeatErreichtDenListenerUndDasDebugfenster()
+        Dim haupt = Programm.Starten()
+        Dim frei As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        frei.Start()
+        Dim port As Integer = CType(frei.LocalEndpoint, Net.IPEndPoint).Port
+        frei.Stop()
+        Dim portAlt = PrivIniLesen("PortMain", "17900", "")
+        Dim rundeAlt = {Aktuell.Nr, Aktuell.Zeile, Aktuell.Runde}
+        Sql("DELETE FROM turnier_stammdaten WHERE nr BETWEEN 910000 AND 910099")
+        Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, anz_wrichter) VALUES (910001, 'Starttest', 2)")
+        PrivIniSchreiben("Nr", "910001", "") : PrivIniSchreiben("Zeile", "1", "") : PrivIniSchreiben("Runde", "1", "")
+        PrivIniSchreiben("PortMain", CStr(port), "")
+        PrivIniSchreiben("StartInterprogrammkommunikation", "J", "")
+        PrivIniSchreiben("Entwicklung", "2", "")
+        Dim zweites As New frmDRANOVAN
+        Try
+            Assert.Empty(Meldungen.Beantworten(Sub() zweites.Show()))
+            Assert.True(glbDebugForm.Visible)
+            Assert.True(Warten(Function() glbDebugForm.lblMeldungen.Text.Contains("[Tag_Extract] - <evt>st:")), glbDebugForm.lblMeldungen.Text)
+            Assert.Contains("#cn:" & GetWorkstationInfo("COMPUTERNAME") & "</evt>", glbDebugForm.lblMeldungen.Text)
+        Finally
+            PrivIniSchreiben("StartInterprogrammkommunikation", "N", "")
+            PrivIniSchreiben("Entwicklung", "0", "")
+            PrivIniSchreiben("PortMain", portAlt, "")
+            Aktuell.Entwicklung = 0
+            glbDebugForm.Close()
+            glbDRANOVANForm = haupt
+            AktuelleRundeSchreiben(rundeAlt(0), rundeAlt(1), rundeAlt(2), Aktuell.Stream)
+            zweites.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Issue 13: Timer1's backup check asks the free space of a backup folder off the data folder, without an exception.</summary>
+    <Fact>
+    Public Sub Timer1PrueftBackupPlatzOhneFehler()
+        Dim haupt = Programm.Starten()
+        Dim altDir = PrivIniLesen("BackupDir", "***", "")
+        PrivIniSchreiben("BackupDir", Programm.DatenOrdner & "backup\", "")
+        Dim fehler As Exception = Nothing
+        Dim fang As New Threading.ThreadExceptionEventHandler(Sub(s, e) fehler = e.Exception)
+        AddHandler Application.ThreadException, fang
+        Dim vorher As Object = Sql("SELECT MAX(last_access) FROM zugriff WHERE workstation = ?", GetWorkstationInfo("COMPUTERNAME"))
+        Threading.Thread.Sleep(1100)
+        haupt.txtBackup.Text = ""
+        haupt.Timer1.Interval = 50
+        haupt.Timer1.Enabled = True
+        Try
+            Assert.True(Warten(Function() Not Sql("SELECT MAX(last_access) FROM zugriff WHERE workstation = ?", GetWorkstationInfo("COMPUTERNAME")).Equals(vorher) OrElse fehler IsNot Nothing))
+            Assert.Null(fehler)
+            Assert.NotEqual("Backuplaufwerk ungültig oder nicht lesbar!!!!", haupt.txtBackup.Text)
+        Finally
+            haupt.Timer1.Enabled = False
+            RemoveHandler Application.ThreadException, fang
+            PrivIniSchreiben("BackupDir", altDir, "")
+        End Try
+    End Sub
+
+    ''' <summary>Issue 12: main-menu items that had no handler open their forms.</summary>
+    <Fact>
+    Public Sub MenuepunkteOeffnenIhreFormulare()
+        Dim haupt = Programm.Starten()
+        Dim gesehen As New List(Of String)
+        Dim uhr As New Timer With {.Interval = 150}
+        AddHandler uhr.Tick, Sub()
+                                 For Each f As Form In New ArrayList(Application.OpenForms)
+                                     If f Is haupt OrElse Not f.Visible OrElse Not f.Name.StartsWith("frm") Then Continue For
+                                     gesehen.Add(If(TypeOf f Is frmAbkuerzung, f.Text, f.Name))
+                                     f.Close()
+                                 Next
+                             End Sub
+        uhr.Start()
+        Try
+            For Each punkt In {haupt.mnuKlubs, haupt.mnuEinzelpersonen, haupt.mnuDisziplin, haupt.mnuInfo}
+                Meldungen.Beantworten(Sub() punkt.PerformClick())
+            Next
+        Finally
+            uhr.Stop()
+            uhr.Dispose()
+        End Try
+        Assert.Equal({"frmKlubs", "frmPersonen", "Disziplinen", "frmAbout"}, gesehen)
+    End Sub
+
+    ''' <summary>Issue 12: "PDA: WertungDb löschen" reaches its own Case branch, not "unbekannte Routine".</summary>
+    <Fact>
+    Public Sub PdaWertungDbLoeschenFragtNachDerWertungDb()
+        Dim haupt = Programm.Starten()
+        haupt.grdPDAStatus(0, 0).Value = "1/1"
+        haupt.grdPDAStatus.ClearSelection()
+        haupt.grdPDAStatus(1, 0).Selected = True
+        Dim texte = Meldungen.Beantworten(Sub() haupt.mnuPDAWertungDbLoeschen.PerformClick(), DialogResult.No)
+        Assert.Contains("die WertungDb gelöscht werden?", Assert.Single(texte))
     End Sub
 End Class

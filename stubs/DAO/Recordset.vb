@@ -58,12 +58,14 @@ Namespace DAO
         Private _closed As Boolean
         Private _fields As Fields
         Private _index As String = ""
+        Private ReadOnly _params As IList(Of Object)
 
-        Friend Sub New(ByVal db As Database, ByVal source As String, ByVal type As Integer, ByVal options As Integer)
+        Friend Sub New(ByVal db As Database, ByVal source As String, ByVal type As Integer, ByVal options As Integer, Optional ByVal params As IList(Of Object) = Nothing)
             _db = db
             _source = If(source, "")
             _type = type
             _options = options
+            _params = params
             Prepare()
             Load()
         End Sub
@@ -110,7 +112,7 @@ Namespace DAO
             Dim cols As New List(Of ColumnMeta)
             Dim rows As New List(Of RowEntry)
             Try
-                Using cmd As OdbcCommand = _db.NewCommand(_sql)
+                Using cmd As OdbcCommand = _db.NewCommand(_sql, _params)
                     Using reader As OdbcDataReader = cmd.ExecuteReader()
                         Dim schema As DataTable = Nothing
                         Try
@@ -128,13 +130,17 @@ Namespace DAO
                                 If schema.Columns.Contains("BaseTableName") AndAlso Not IsDBNull(r("BaseTableName")) Then c.TableName = CStr(r("BaseTableName"))
                             End If
                             SetDaoType(c, size)
+                            ' Jet's Yes/No field is TINYINT(1) here: the driver gives 0/1, DAO gave Boolean (True = -1).
+                            If c.ClrType Is GetType(Short) AndAlso size = 1 AndAlso String.Equals(reader.GetDataTypeName(i), "tinyint", StringComparison.OrdinalIgnoreCase) Then
+                                c.ClrType = GetType(Boolean) : c.DaoType = DataTypeEnum.dbBoolean
+                            End If
                             cols.Add(c)
                         Next
                         While reader.Read()
                             Dim e As New RowEntry()
                             ReDim e.Values(cols.Count - 1)
                             For i As Integer = 0 To cols.Count - 1
-                                e.Values(i) = ReadValue(reader, i)
+                                e.Values(i) = ReadValue(reader, i, cols(i))
                             Next
                             e.Id = _nextId : _nextId += 1
                             rows.Add(e)
@@ -158,8 +164,9 @@ Namespace DAO
             End If
         End Sub
 
-        Private Shared Function ReadValue(ByVal reader As OdbcDataReader, ByVal i As Integer) As Object
+        Private Shared Function ReadValue(ByVal reader As OdbcDataReader, ByVal i As Integer, Optional ByVal c As ColumnMeta = Nothing) As Object
             If reader.IsDBNull(i) Then Return DBNull.Value
+            If c IsNot Nothing AndAlso c.DaoType = DataTypeEnum.dbBoolean Then Return CBool(reader.GetValue(i))
             Dim v As Object
             Try
                 v = reader.GetValue(i)
@@ -520,7 +527,7 @@ Namespace DAO
                         If r.Read() Then
                             For j As Integer = 0 To r.FieldCount - 1
                                 Dim ord As Integer = BaseOrdinal(r.GetName(j))
-                                If ord >= 0 Then e.Values(ord) = ReadValue(r, j)
+                                If ord >= 0 Then e.Values(ord) = ReadValue(r, j, _cols(ord))
                             Next
                             Return
                         End If

@@ -324,10 +324,10 @@ Namespace DAO
             Return list
         End Function
 
-        Public Sub Execute(Optional ByVal Options As Object = Nothing)
+        ' the SQL with each parameter replaced by ?, and the parameters' values in that order
+        Private Function Bound(ByVal values As List(Of Object)) As String
             If _closed Then DaoErrors.Raise(3420, "Object invalid or no longer set.")
             Dim sql As String = _sql
-            Dim values As New List(Of Object)
             Dim names As List(Of Match) = Me.Words()
             For k As Integer = names.Count - 1 To 0 Step -1
                 Dim p As Parameter = _parameters.Find(names(k).Value)
@@ -336,7 +336,21 @@ Namespace DAO
                     values.Insert(0, p.Value)
                 End If
             Next
-            sql = JetSql.Translate(sql)
+            Return sql
+        End Function
+
+        ' OpenRecordset(Type, Options, LockEdit): the rows of the query with the current parameter values.
+        Public Function OpenRecordset(Optional ByVal Type As Object = Nothing, Optional ByVal Options As Object = Nothing, Optional ByVal LockEdit As Object = Nothing) As Recordset
+            Dim values As New List(Of Object)
+            Dim sql As String = Bound(values)
+            Dim t As Integer = Database.OptionValue(Type)
+            If t = 0 Then t = RecordsetTypeEnum.dbOpenDynaset
+            Return New Recordset(_db, sql, t, Database.OptionValue(Options), values)
+        End Function
+
+        Public Sub Execute(Optional ByVal Options As Object = Nothing)
+            Dim values As New List(Of Object)
+            Dim sql As String = JetSql.Translate(Bound(values))
             Try
                 Using cmd As OdbcCommand = _db.NewCommand(sql, values)
                     cmd.ExecuteNonQuery()

@@ -1,0 +1,244 @@
+Imports System.Reflection
+Imports DRANOVAN
+Imports Xunit
+
+''' <summary>
+''' Entries, imports (frmImport) and check-in (frmCheckIn, the check-in hub), tournaments 940000-940099.
+''' </summary>
+Public Class NennungenTests
+
+    Private Const TNr As Integer = 940001
+
+    Public Sub New()
+        Programm.Starten()
+        For Each t In {"turnier_teilnehmer", "turnier_klassen", "turnier_stammdaten", "turnier_wertungsrichter"}
+            Sql("DELETE FROM " & t & " WHERE nr BETWEEN 940000 AND 940099")
+        Next
+        Sql("DELETE FROM einzelperson WHERE zuname LIKE 'Nt%'")
+        Sql("DELETE FROM person WHERE zuname LIKE 'Nt%'")
+        Sql("DELETE FROM import_teilnehmer")
+        Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, nenngeld) VALUES (?, 'Nennungen-Test', 0)", TNr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang, flaeche, zusammen_mit) VALUES (?, 1, 'Nt Klasse 1', 1, 0)", TNr)
+        PrivIniSchreiben("Nr", CStr(TNr), "")
+        Aktuell.Nr = TNr
+    End Sub
+
+    ''' <summary>Runs a handler the form keeps private, as the control's event would.</summary>
+    Private Shared Sub Ausloesen(ByVal f As Object, ByVal handler As String)
+        f.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Runs the action; the first open form of type T that it shows modally gets pruefen and is closed.</summary>
+    Private Shared Function MitDialog(Of T As Form)(ByVal aktion As Action, ByVal pruefen As Action(Of T)) As Boolean
+        Dim gesehen As Boolean
+        Dim uhr As New Timer With {.Interval = 200}
+        AddHandler uhr.Tick, Sub()
+                                 For Each f As Form In New ArrayList(Application.OpenForms)
+                                     If TypeOf f Is T AndAlso f.Modal AndAlso Not gesehen Then
+                                         gesehen = True
+                                         uhr.Stop()
+                                         Try
+                                             pruefen(DirectCast(f, T))
+                                         Finally
+                                             f.Close()
+                                         End Try
+                                     End If
+                                 Next
+                             End Sub
+        uhr.Start()
+        Try
+            Meldungen.Beantworten(aktion)
+        Finally
+            uhr.Stop()
+            uhr.Dispose()
+        End Try
+        Return gesehen
+    End Function
+
+    Private Shared Sub PaarAnlegen(ByVal paar As Integer, ByVal herr As String, ByVal dame As String)
+        Sql("INSERT INTO einzelperson (zuname, vorname, geschlecht) VALUES (?, 'Hans', 'M')", herr)
+        Dim h = Sql("SELECT MAX(nr) FROM einzelperson WHERE zuname = ?", herr)
+        Sql("INSERT INTO einzelperson (zuname, vorname, geschlecht) VALUES (?, 'Eva', 'W')", dame)
+        Dim d = Sql("SELECT MAX(nr) FROM einzelperson WHERE zuname = ?", dame)
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, checkedin, entschuldigt) VALUES (?, 1, ?, ?, ?, 0, 0)", TNr, paar, h, d)
+    End Sub
+
+    Private Shared Sub NennungsDb(ByVal text As String, ByVal ParamArray werte() As Object)
+        Using con As New Odbc.OdbcConnection("DSN=Nennungen_MySQL;UID=root;PWD=root")
+            con.Open()
+            Using cmd As New Odbc.OdbcCommand(text, con)
+                For Each w In werte
+                    cmd.Parameters.AddWithValue("p" & cmd.Parameters.Count, w)
+                Next
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImportAusNennungsDbFuelltImportTeilnehmer()
+        NennungsDb("DELETE FROM T_Paar_Turnier WHERE Turniername LIKE 'Nt-%'")
+        NennungsDb("DELETE FROM T_Turniere WHERE Turnier LIKE 'Nt-%'")
+        NennungsDb("DELETE FROM T_Paar WHERE Paar_ID LIKE 'Nt-%'")
+        NennungsDb("DELETE FROM klubs WHERE name LIKE 'Nt%'")
+        NennungsDb("INSERT INTO T_Turniere (Turnier, TurnierNr, DRANOVANNr) VALUES ('Nt-Standard', 1, ?)", TNr)
+        NennungsDb("INSERT INTO klubs (name, fremdkey01) VALUES ('Nt TSC', '940077')")
+        NennungsDb("INSERT INTO T_Paar (Paar_ID, HNachname, HVorname, DNachname, DVorname, klub) VALUES ('Nt-1', 'Ntmaier', 'Karl', 'Ntmaier', 'Anna', 'Nt TSC')")
+        NennungsDb("INSERT INTO T_Paar (Paar_ID, HNachname, HVorname, DNachname, DVorname, klub) VALUES ('Nt-2', 'Ntberg', 'Olaf', 'Ntberg', 'Ida', 'Nt Unbekannt')")
+        NennungsDb("INSERT INTO T_Paar_Turnier (Turniername, Paar_ID, Startnummer, eingecheckt) VALUES ('Nt-Standard', 'Nt-1', 17, 1)")
+        NennungsDb("INSERT INTO T_Paar_Turnier (Turniername, Paar_ID, Startnummer, eingecheckt) VALUES ('Nt-Standard', 'Nt-2', 1001, 0)")
+        Sql("INSERT INTO person (zuname, code_1, code_6) VALUES ('Nt TSC', 1, 940077)")
+        Dim klub = Sql("SELECT nr FROM person WHERE zuname = 'Nt TSC'")
+
+        Using f As New frmImport
+            f.Show()
+            f.cmdImportNennungsDB.PerformClick()
+        End Using
+
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM import_teilnehmer")))
+        Assert.Equal(klub, Sql("SELECT klub_nr FROM import_teilnehmer WHERE herr_zuname = 'Ntmaier' AND startnummer = 17 AND startklasse_nr = 1 AND eingecheckt = 1"))
+        ' an unknown club stays 0 for the mapping; start number 1001 becomes the first free 2001
+        Assert.Equal(0, CInt(Sql("SELECT klub_nr FROM import_teilnehmer WHERE herr_zuname = 'Ntberg' AND startnummer = 2001")))
+    End Sub
+
+    <Fact>
+    Public Sub ZuordnenStartnummernUndStartLegenPaareAn()
+        Sql("INSERT INTO person (zuname, code_1) VALUES ('Nt Klub', 1)")
+        Dim klub = Sql("SELECT nr FROM person WHERE zuname = 'Nt Klub'")
+        Sql("INSERT INTO import_teilnehmer (herr_zuname, herr_vorname, dame_zuname, dame_vorname, klub_name, klub_nr, startklasse, startklasse_nr, startnummer) VALUES ('NTHUBER', 'MAX', 'NTHUBER', 'LEA', 'Nt Klub', 0, 'Standard A', 0, 0)")
+        Sql("INSERT INTO import_teilnehmer (herr_zuname, herr_vorname, klub_name, klub_nr, startklasse, startklasse_nr, startnummer) VALUES ('Ntohne', 'Tom', 'Nt Klub', 0, 'Latein', 0, 0)")
+
+        Using f As New frmImport
+            f.Show()
+            f.cmdKlassen.PerformClick()
+            ' grdQuelle lists 'Latein', 'Standard A'; grdZiel the class (Zeile 1)
+            f.grdQuelle.Row = 1
+            f.grdZiel.Row = 0
+            f.cmdZuordnen.PerformClick()
+            f.cmdKlubs.PerformClick()
+            f.grdQuelle.Row = 0
+            For i = 0 To f.grdZiel.Rows - 1
+                f.grdZiel.Row = i : f.grdZiel.Col = 1
+                If f.grdZiel.Text = CStr(klub) Then Exit For
+            Next
+            f.cmdZuordnen.PerformClick()
+            f.cmdStartnummernVergeben.PerformClick()
+            f.txtNr.Text = CStr(TNr)
+            f.cmdStart.PerformClick()
+            Assert.Contains("1 ohne Klasse", f.stbMeldung.Text)
+        End Using
+
+        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ?", TNr)))
+        Assert.Equal(klub, Sql("SELECT tt.club FROM turnier_teilnehmer tt JOIN einzelperson h ON h.nr = tt.herr JOIN einzelperson d ON d.nr = tt.dame WHERE tt.nr = ? AND tt.zeile = 1 AND tt.paar >= 1 AND h.zuname = 'Nthuber' AND h.vorname = 'Max' AND d.vorname = 'Lea'", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub DateiImportNachFeldzuordnung()
+        Sql("DELETE FROM interface_feld WHERE nr = 940001")
+        Sql("DELETE FROM interface_stammdaten WHERE nr = 940001")
+        Sql("INSERT INTO interface_stammdaten (nr, name, type) VALUES (940001, 'ÖTSV-Nennungen', 2)")
+        Sql("INSERT INTO interface_feld (nr, zeile, ziel_tabelle, ziel_feld, quell_start, beginn_bedingung, ende_bedingung) VALUES (940001, 1, 'Import_Teilnehmer', 'Startnummer', 1, 'BEGINN', 'ENDE')")
+        Sql("INSERT INTO interface_feld (nr, zeile, ziel_tabelle, ziel_feld, quell_start) VALUES (940001, 2, 'Import_Teilnehmer', 'Herr_Zuname', 2)")
+        Sql("INSERT INTO interface_feld (nr, zeile, ziel_tabelle, ziel_feld, quell_start, normalisieren, norm_tabelle, norm_feld, norm_key) VALUES (940001, 3, 'Import_Teilnehmer', 'Klub_Nr', 3, 'J', 'Person', 'Zuname', 'Nr')")
+        Sql("INSERT INTO person (zuname, code_1) VALUES ('Nt Datei-Klub', 1)")
+        Dim klub = Sql("SELECT nr FROM person WHERE zuname = 'Nt Datei-Klub'")
+        Dim datei = IO.Path.Combine(DatenOrdner, "nt-nennungen.csv")
+        IO.File.WriteAllLines(datei, {"Kopf;Zeile", "BEGINN", "31;Ntdatei;Nt Datei-Klub", "32;Ntzwei;", "ENDE", "33;Ntnachende;"})
+
+        Using f As New frmImport
+            f.Show()
+            f.txtDateiname.Text = datei
+            Meldungen.Beantworten(Sub() f.cmdDateiImportieren.PerformClick())
+        End Using
+
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM import_teilnehmer")))
+        Assert.Equal(klub, Sql("SELECT klub_nr FROM import_teilnehmer WHERE startnummer = 31 AND herr_zuname = 'Ntdatei'"))
+    End Sub
+
+    <Fact>
+    Public Sub WertungsrichterImportAusDatei()
+        Dim datei = IO.Path.Combine(DatenOrdner, "nt-wr.csv")
+        IO.File.WriteAllLines(datei, {"Buchstabe;Zuname;Vorname", "A;Ntrichter;Rita", "C;Ntrichterb;Bert;2"})
+        Using f As New frmImport
+            f.Show()
+            f.txtWRImportierenDateiname.Text = datei
+            f.cmdWRImportieren.PerformClick()
+        End Using
+        Assert.Equal("Ntrichter", Sql("SELECT e.zuname FROM turnier_wertungsrichter w JOIN einzelperson e ON e.nr = w.name WHERE w.nr = ? AND w.zeile = 0 AND w.flaeche = 1 AND w.buchstabe = 1", TNr))
+        Assert.Equal("Ntrichterb", Sql("SELECT e.zuname FROM turnier_wertungsrichter w JOIN einzelperson e ON e.nr = w.name WHERE w.nr = ? AND w.flaeche = 2 AND w.buchstabe = 3", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInEinesPaaresUeberDasGrid()
+        PaarAnlegen(5, "Ntcheck", "Ntcheck")
+        PaarAnlegen(6, "Ntzweit", "Ntzweit")
+        Aktuell.CheckInType = 1
+        glbCheckInZeile = 1
+        Dim f As New frmCheckIn
+        Try
+            f.Show()
+            ' row 1 is couple 5 (sorted by Paar): check in, then excuse couple 6
+            f.grdPaare.Row = 1 : f.grdPaare.Col = 4
+            Ausloesen(f, "grdPaare_ClickEvent")
+            f.grdPaare.Row = 2 : f.grdPaare.Col = 5
+            Ausloesen(f, "grdPaare_ClickEvent")
+            Assert.StartsWith("1 + 0", f.lblEingecheckt.Text)
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal(1, CInt(Sql("SELECT checkedin FROM turnier_teilnehmer WHERE nr = ? AND paar = 5", TNr)))
+        Assert.Equal(0, CInt(Sql("SELECT entschuldigt FROM turnier_teilnehmer WHERE nr = ? AND paar = 5", TNr)))
+        Assert.Equal(1, CInt(Sql("SELECT entschuldigt FROM turnier_teilnehmer WHERE nr = ? AND paar = 6", TNr)))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInTyp2OeffnetDieNennungenDesPaares()
+        PaarAnlegen(7, "Ntgross", "Ntgross")
+        Aktuell.CheckInType = 2
+        glbCheckInZeile = 1
+        Dim f As New frmCheckIn
+        Try
+            f.Show()
+            f.grdPaare.Row = 1 : f.grdPaare.Col = 1
+            Dim tag As String = Nothing
+            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "grdPaare_ClickEvent"), Sub(n) tag = CStr(n.Tag)))
+            Assert.StartsWith("Ntgross", tag)
+        Finally
+            Aktuell.CheckInType = 1
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartnummernAusDemCheckInHub()
+        PaarAnlegen(12, "Ntstart", "Ntstart")
+        Sql("DELETE FROM startnummernbasis WHERE startnummer = 12")
+        Sql("INSERT INTO startnummernbasis (startnummer) VALUES (12)")
+        Dim hub As New frmCheckInEntryNeu
+        Try
+            hub.Show()
+            Assert.True(MitDialog(Of frmStartnummernlisteBefuellen)(Sub() hub.cmdStartnummern.PerformClick(),
+                                                                    Sub(s) s.cmdStarten.PerformClick()))
+        Finally
+            hub.Close()
+        End Try
+        Assert.Equal("Nt Klasse 1", Sql("SELECT bewerb FROM startnummernbasis WHERE startnummer = 12"))
+    End Sub
+
+    <Fact>
+    Public Sub NennungenSortierenAusDemTurnierbaum()
+        PaarAnlegen(3, "Ntzorro", "Ntzorro")
+        PaarAnlegen(4, "Ntanton", "Ntanton")
+        Dim baum As New frmTreeTurniere
+        Try
+            baum.GetType().GetField("hTreeNr", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(baum, CStr(TNr))
+            baum.GetType().GetField("hTreeZeile", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(baum, "1")
+            Assert.True(MitDialog(Of frmPaareSortieren)(Sub() Ausloesen(baum, "mnuNennungenSortieren_Click"),
+                                                        Sub(s) s.cmdSortieren.PerformClick()))
+        Finally
+            baum.Dispose()
+        End Try
+        Assert.Equal(1, CInt(Sql("SELECT reihenfolge FROM turnier_teilnehmer WHERE nr = ? AND paar = 4", TNr)))
+        Assert.Equal(2, CInt(Sql("SELECT reihenfolge FROM turnier_teilnehmer WHERE nr = ? AND paar = 3", TNr)))
+    End Sub
+End Class

@@ -1,0 +1,294 @@
+Imports System.Linq
+
+''' <summary>Issue 15: master data (code lists, dances per class, clubs, persons, points, schedule,
+''' calendar, prize basis) and the helper dialogs frmBrowseDaten, frmDate, frmNewPath.
+''' Test data: numeric keys 920000-920099, text keys starting with 'T15'.</summary>
+Public Class StammdatenTests
+
+    ''' <summary>Opens a modal form through its caller, runs the work on it once it shows, then closes it.</summary>
+    Private Shared Sub ImDialog(Of T As Form)(ByVal oeffnen As Action, ByVal arbeit As Action(Of T))
+        Dim fehler As Exception = Nothing
+        Dim uhr As New Timer With {.Interval = 150}
+        AddHandler uhr.Tick, Sub()
+                                 Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                 If f Is Nothing OrElse Not f.Visible Then Return
+                                 uhr.Stop()
+                                 Try
+                                     arbeit(f)
+                                 Catch ex As Exception
+                                     fehler = ex
+                                 End Try
+                                 f.Close()
+                             End Sub
+        uhr.Start()
+        Try
+            oeffnen()
+        Finally
+            uhr.Stop()
+            uhr.Dispose()
+        End Try
+        If fehler IsNot Nothing Then Throw New Exception("im Dialog: " & fehler.Message, fehler)
+    End Sub
+
+    ' ---- code lists (frmAbkuerzung through the main window's menu handlers) ----
+
+    <Fact>
+    Public Sub TanzNeuSpeichernBlaetternLoeschen()
+        Dim haupt = Programm.Starten()
+        Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
+        Sql("INSERT INTO abkuerzung (abk, text, art) VALUES ('T15A', 'T15 Erster', 'T'), ('T15C', 'T15 Dritter', 'T')")
+        Dim texte = Meldungen.Beantworten(
+            Sub() ImDialog(Of frmAbkuerzung)(Sub() haupt.mnuTaenze_Click(Nothing, Nothing),
+                Sub(f)
+                    Assert.Equal("Tänze", f.Text)
+                    f.cmdLast.PerformClick()
+                    Assert.Equal("T15C", f.txtAbk.Text)
+                    f.cmdNext.PerformClick()
+                    Assert.Equal("T15C", f.txtAbk.Text)
+                    f.cmdPrev.PerformClick()
+                    Assert.Equal("T15A", f.txtAbk.Text)
+                    f.txtText.Text = "T15 Erster geändert"
+                    f.cmdNext.PerformClick()
+                    f.cmdLoeschen.PerformClick()
+                    Assert.Equal("T15A", f.txtAbk.Text)
+                    f.cmdNeu.PerformClick()
+                    Assert.Equal("T", f.txtArt.Text)
+                    f.txtAbk.Text = "T15B"
+                    f.txtText.Text = "T15 Zweiter"
+                    f.txtTextEN.Text = "T15 second"
+                    f.cmdSpeichern.PerformClick()
+                End Sub))
+        Assert.Equal("T15 Erster geändert", CStr(Sql("SELECT text FROM abkuerzung WHERE art = 'T' AND abk = 'T15A'")))
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM abkuerzung WHERE abk = 'T15C'")))
+        Assert.Equal("T15 second", CStr(Sql("SELECT texten FROM abkuerzung WHERE art = 'T' AND abk = 'T15B'")))
+        Assert.Contains("I31007: Kein weiterer Datensatz vorhanden", texte)
+        Assert.Contains("Q31003: Datensatz wirklich löschen?", texte)
+    End Sub
+    ''' <summary>Makes one code of each Art and returns their Nr by Art.</summary>
+    Private Shared Function Codes(ByVal ParamArray arten() As String) As Dictionary(Of String, Integer)
+        Dim nr As New Dictionary(Of String, Integer)
+        For Each art In arten
+            Sql("INSERT INTO abkuerzung (abk, text, art) VALUES (?, ?, ?)", "T15" & art, "T15 Code " & art, art)
+            nr(art) = CInt(Sql("SELECT nr FROM abkuerzung WHERE art = ? AND abk = ?", art, "T15" & art))
+        Next
+        Return nr
+    End Function
+
+    Private Shared Sub Waehlen(ByVal cbo As ComboBox, ByVal text As String)
+        cbo.SelectedIndex = cbo.FindStringExact(text)
+        Assert.True(cbo.SelectedIndex >= 0, text)
+    End Sub
+
+    ' ---- dances per class (frmTaenze, frmTaenzeBrowse) ----
+
+    <Fact>
+    Public Sub TanzProKlasseSpeichernNurMitAllenFeldern()
+        Dim haupt = Programm.Starten()
+        Sql("DELETE t FROM taenze t JOIN abkuerzung a ON a.nr = t.tanz WHERE a.abk LIKE 'T15%'")
+        Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
+        Dim nr = Codes("AK", "K", "D", "A", "T")
+        Sql("INSERT INTO taenze (nr, zeile, tanz, alternr, klasse, disziplin, turnierart) VALUES (920000, 1, ?, ?, ?, ?, ?)", nr("T"), nr("AK"), nr("K"), nr("D"), nr("A"))
+        Dim texte = Meldungen.Beantworten(
+            Sub() ImDialog(Of frmTaenze)(Sub() haupt.mnuTaenzeKlasse_Click(Nothing, Nothing),
+                Sub(f)
+                    f.cmdNeu.PerformClick()
+                    f.txtZeile.Text = "3"
+                    Waehlen(f.cboAlter, "T15 Code AK")
+                    Waehlen(f.cboKlasse, "T15 Code K")
+                    Waehlen(f.cboDisziplin, "T15 Code D")
+                    Waehlen(f.cboTurnierart, "T15 Code A")
+                    f.cboTanz.SelectedIndex = -1
+                    f.cmdSpeichern.PerformClick()
+                    Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM taenze WHERE alternr = ?", nr("AK"))))
+                    Waehlen(f.cboTanz, "T15 Code T")
+                    f.cmdSpeichern.PerformClick()
+                End Sub))
+        Assert.Equal({"Zumindest ein Feld ist nicht ausgefüllt, Datensatz wurde daher nicht gespeichert!"}, texte.ToArray())
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM taenze WHERE nr = 920001 AND zeile = 3 AND tanz = ? AND alternr = ? AND klasse = ? AND disziplin = ? AND turnierart = ?",
+                                  nr("T"), nr("AK"), nr("K"), nr("D"), nr("A"))))
+        Sql("DELETE FROM taenze WHERE nr BETWEEN 920000 AND 920099")
+    End Sub
+    ' ---- clubs and persons ----
+
+    <Fact>
+    Public Sub KlubNeuUndAendern()
+        Programm.Starten()
+        Sql("DELETE FROM person WHERE vorname LIKE 'T15%'")
+        Dim f As New frmKlubs
+        Dim texte = Meldungen.Beantworten(
+            Sub()
+                f.Show()
+                f.cmdNeu.PerformClick()
+                f.txtVorname.Text = "T15 TSC"
+                f.txtName.Text = "T15 Grün-Gold"
+                f.cmdSpeichern.PerformClick()
+                Assert.Equal(CLng(Sql("SELECT nr FROM person WHERE vorname = 'T15 TSC'")), CLng(f.txtNr.Text))
+                f.txtName.Text = "T15 Blau-Weiß"
+                f.cmdSpeichern.PerformClick()
+                f.Close()
+            End Sub)
+        ' the form's own recordset, opened before the save, does not hold the new club yet
+        Assert.Equal({"I31010: Datensatz nicht gefunden"}, texte.ToArray())
+        Assert.Equal("T15 Blau-Weiß", CStr(Sql("SELECT zuname FROM person WHERE vorname = 'T15 TSC'")))
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM person WHERE vorname = 'T15 TSC'")))
+    End Sub
+
+    <Fact>
+    Public Sub PersonNeuMitKlubBundeslandUndNation()
+        Programm.Starten()
+        Sql("DELETE FROM einzelperson WHERE zuname LIKE 'T15%'")
+        Sql("DELETE FROM person WHERE vorname LIKE 'T15%'")
+        Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
+        Dim nr = Codes("BL", "NA")
+        Sql("INSERT INTO person (zuname, vorname) VALUES ('T15 Klub Personen', 'T15 TC')")
+        Dim klub = CLng(Sql("SELECT nr FROM person WHERE vorname = 'T15 TC'"))
+        Dim f As New frmPersonen
+        Dim texte = Meldungen.Beantworten(
+            Sub()
+                f.Show()
+                f.cmdNeu.PerformClick()
+                f.txtZuname.Text = "T15Muster"
+                f.txtVorname.Text = "Erika"
+                f.txtGeschlecht.Text = "w"
+                Waehlen(f.cboKlub, "T15 Klub Personen")
+                Waehlen(f.cboBundesland, "T15 Code BL")
+                Waehlen(f.cboNation, "T15 Code NA")
+                f.cmdSpeichern.PerformClick()
+                f.Close()
+            End Sub)
+        Assert.Empty(texte)
+        Dim nrPerson = CLng(Sql("SELECT nr FROM einzelperson WHERE zuname = 'T15Muster'"))
+        Assert.Equal("W", CStr(Sql("SELECT geschlecht FROM einzelperson WHERE nr = ?", nrPerson)))
+        Assert.Equal(CStr(klub), CStr(Sql("SELECT klub FROM einzelperson WHERE nr = ?", nrPerson)))
+        Assert.Equal(nr("BL"), CInt(Sql("SELECT bundesland FROM einzelperson WHERE nr = ?", nrPerson)))
+        Assert.Equal(CStr(nr("NA")), CStr(Sql("SELECT nation FROM einzelperson WHERE nr = ?", nrPerson)))
+        Assert.Equal("8" & nrPerson.ToString("D7"), CStr(Sql("SELECT wdsf_min FROM einzelperson WHERE nr = ?", nrPerson)))
+        Assert.Equal(-1, CInt(Sql("SELECT tanzt_mit FROM einzelperson WHERE nr = ?", nrPerson)))
+    End Sub
+
+    ' ---- promotion points, points logic ----
+
+    <Fact>
+    Public Sub AufstiegspunkteNeu()
+        Programm.Starten()
+        Sql("DELETE a FROM aufstiegspunkte a JOIN abkuerzung k ON k.nr = a.alternr WHERE k.abk LIKE 'T15%'")
+        Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
+        Dim nr = Codes("AK", "K", "D")
+        Dim f As New frmAufstiegspunkte
+        Dim texte = Meldungen.Beantworten(
+            Sub()
+                f.Show()
+                f.cmdNeu.PerformClick()
+                Waehlen(f.cboAlter, "T15 Code AK")
+                Waehlen(f.cboKlasse, "T15 Code K")
+                Waehlen(f.cboDisziplin, "T15 Code D")
+                f.txtPunkte.Text = "12"
+                f.cmdSpeichern.PerformClick()
+                f.Close()
+            End Sub)
+        Assert.Empty(texte)
+        Assert.Equal(12.0, CDbl(Sql("SELECT punkte FROM aufstiegspunkte WHERE alternr = ? AND klasse = ? AND disziplin = ?", nr("AK"), nr("K"), nr("D"))))
+    End Sub
+
+    <Fact>
+    Public Sub PunktelogikNeu()
+        Programm.Starten()
+        Sql("DELETE FROM punkte_logik WHERE bezeichnung LIKE 'T15%'")
+        Dim f As New frmPunkteLogik
+        Dim texte = Meldungen.Beantworten(
+            Sub()
+                f.Show()
+                f.cmdNeu.PerformClick()
+                f.txtBezeichnung.Text = "T15 Punkte"
+                f.txtMaxPunkte.Text = "20"
+                f.txtMaxPlatz.Text = "10"
+                f.txtPunkteProPaar.Text = "1"
+                f.txtGleichheit.Text = "1"
+                f.cmdSpeichern.PerformClick()
+                f.Close()
+            End Sub)
+        Assert.Empty(texte)
+        Assert.Equal(20.0, CDbl(Sql("SELECT maxpunkte FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
+        Assert.Equal(10, CInt(Sql("SELECT maxplatz FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
+    End Sub
+    ' ---- schedule entry grid, tournament calendar, prize basis ----
+
+    <Fact>
+    Public Sub AblaufeingabeSpeichertUeberDataAdapter()
+        Programm.Starten()
+        Sql("DELETE FROM turnier_abfolge WHERE nr = 920000")
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (920000, 1, 1, 1, 1, 10), (920000, 2, 1, 1, 2, 12), (920000, 3, 1, 0, 3, 5)")
+        Dim alt = Global_Renamed.Aktuell.Nr
+        Global_Renamed.Aktuell.Nr = 920000
+        Try
+            Dim f As New frmAblaufeingabe
+            Dim texte = Meldungen.Beantworten(
+                Sub()
+                    f.Show()
+                    Assert.Equal(2, f.DBGrid1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+                    f.DBGrid1.CurrentCell = f.DBGrid1.Rows(0).Cells("dauer")
+                    f.DBGrid1.BeginEdit(False)
+                    f.DBGrid1.CurrentCell.Value = 25
+                    f.DBGrid1.CurrentCell = f.DBGrid1.Rows(1).Cells("dauer")
+                    f.cmdSpeichern.PerformClick()
+                    f.Close()
+                End Sub)
+            Assert.Empty(texte)
+        Finally
+            Global_Renamed.Aktuell.Nr = alt
+        End Try
+        Assert.Equal(25.0, CDbl(Sql("SELECT dauer FROM turnier_abfolge WHERE nr = 920000 AND zeile = 1")))
+        Assert.Equal(12.0, CDbl(Sql("SELECT dauer FROM turnier_abfolge WHERE nr = 920000 AND zeile = 2")))
+    End Sub
+
+    <Fact>
+    Public Sub TurnierkalenderAendertTurnier()
+        Dim haupt = Programm.Starten()
+        Sql("DELETE FROM turnier_stammdaten WHERE nr = 920000")
+        Sql("DELETE FROM adresse WHERE name1 LIKE 'T15%'")
+        Sql("INSERT INTO turnier_stammdaten (nr, ort, datum, klassen) VALUES (920000, 'T15 Ort', '2025-03-01', 'D C')")
+        Sql("INSERT INTO adresse (name1, plz) VALUES ('T15 Halle', 4020), ('T15 Saal', 1010)")
+        Dim halle = CLng(Sql("SELECT nr FROM adresse WHERE name1 = 'T15 Halle'"))
+        Dim alt = Global_Renamed.Aktuell.Nr
+        Global_Renamed.Aktuell.Nr = 920000
+        Try
+            Dim texte = Meldungen.Beantworten(
+                Sub() ImDialog(Of frmTurnierkalender)(Sub() haupt.mnuTurnierkalender_Click(Nothing, Nothing),
+                    Sub(f)
+                        Assert.Equal("920000", f.txtNr.Text)
+                        Assert.Equal("D C", f.txtKlassen.Text)
+                        f.txtKlassen.Text = "D C B"
+                        f.txtPLZ.Text = "4020"
+                        f.cboTurnierort.Focus()
+                        Assert.Equal(-1, f.cboTurnierort.FindStringExact("T15 Saal"))
+                        Waehlen(f.cboTurnierort, "T15 Halle")
+                        f.cmdSpeichern.PerformClick()
+                    End Sub))
+            Assert.Empty(texte)
+        Finally
+            Global_Renamed.Aktuell.Nr = alt
+        End Try
+        Assert.Equal("D C B", CStr(Sql("SELECT klassen FROM turnier_stammdaten WHERE nr = 920000")))
+        Assert.Equal(CStr(halle), CStr(Sql("SELECT turnierort FROM turnier_stammdaten WHERE nr = 920000")))
+    End Sub
+
+    <Fact>
+    Public Sub PreisbasisNeuUndAendern()
+        Programm.Starten()
+        Sql("DELETE FROM turnier_preisebasis WHERE nr = 920000")
+        Global.DRANOVAN.My.MyProject.Forms.frmTurnierstammdaten.txtNr.Text = "920000"
+        Dim texte = Meldungen.Beantworten(
+            Sub() ImDialog(Of frmTurnierPreiseBasis)(Sub() Global.DRANOVAN.My.MyProject.Forms.frmTurnierPreiseBasis.ShowDialog(),
+                Sub(f)
+                    Assert.Equal("920000", f.txtNr.Text)
+                    Waehlen(f.cboType, "erhalten alle Finalisten")
+                    f.txtPlatz.Text = "1"
+                    f.txtText.Text = "T15 Pokal"
+                    f.cmdSpeichern.PerformClick()
+                    f.txtText.Text = "T15 Pokal und Urkunde"
+                    f.cmdSpeichern.PerformClick()
+                End Sub))
+        Assert.Empty(texte)
+        Assert.Equal("T15 Pokal und Urkunde", CStr(Sql("SELECT text FROM turnier_preisebasis WHERE nr = 920000 AND platz = 1 AND type = 2")))
+    End Sub
+End Class

@@ -1,0 +1,234 @@
+Imports System.Reflection
+Imports DRANOVAN
+
+''' <summary>Issue 22: tools and administration (jobs 76-85), tournaments 980000-980099.</summary>
+Public Class ToolsTests
+
+    ' a handler of the form, as its control raises it
+    Private Shared Sub Ereignis(ByVal f As Form, ByVal name As String, ByVal e As EventArgs)
+        Try
+            f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, New Object() {f, e})
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Sub
+
+    ' lets the form's events (sockets, timers) run until the condition holds
+    Private Shared Function Warten(ByVal bedingung As Func(Of Boolean), Optional ByVal sekunden As Integer = 10) As Boolean
+        Dim ende As Date = Now.AddSeconds(sekunden)
+        While Not bedingung() AndAlso Now < ende
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return bedingung()
+    End Function
+
+    ''' <summary>Testhilfen > Paare erzeugen (issues 3 and 8): couples from the persons read with DbTblToKon, written with DbXUpdate.</summary>
+    <Fact>
+    Public Sub TestpaareErzeugenUndRuecksetzen()
+        Programm.Starten()
+        Const Nr As Integer = 980001
+        Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", Nr)
+        Sql("DELETE FROM turnier_klassen WHERE nr = ?", Nr)
+        Sql("DELETE FROM einzelperson WHERE nr BETWEEN 980000 AND 989999")
+        Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, min_startnummer, anz_paare) VALUES (?, 1, -1, -1, -1, -1, 100, 0)", Nr)
+        ' each couple takes at least one person: with more of ours than couples, the last couples are ours
+        Dim andere As Integer = CInt(Sql("SELECT COUNT(*) FROM einzelperson"))
+        Dim anzahl As Integer = andere + 3
+        For i As Integer = 0 To anzahl
+            Sql("INSERT INTO einzelperson (nr, zuname, geschlecht, klub, bundesland, tanzt_mit) VALUES (?, 'Herr', 'M', ?, 7, ?)", 980000 + 2 * i + 1, CStr(40 + i), 980000 + 2 * i + 2)
+            Sql("INSERT INTO einzelperson (nr, zuname, geschlecht) VALUES (?, 'Dame', 'W')", 980000 + 2 * i + 2)
+        Next
+        Dim f As New frmTestPaareErzeugen
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  f.txtNr.Text = CStr(Nr)
+                                                  Ereignis(f, "txtNr_Leave", EventArgs.Empty)
+                                                  f.cboZeile.SelectedIndex = 0
+                                                  f.txtAnzPaare.Text = CStr(anzahl)
+                                                  f.cmdStart.PerformClick()
+                                              End Sub)
+            Assert.Empty(texte)
+            Assert.Equal(CLng(anzahl + 1), CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar BETWEEN 100 AND ? AND platz = 0 AND runde = 1", Nr, 100 + anzahl)))
+            Assert.Equal(CLng(anzahl), CLng(Sql("SELECT anz_paare FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
+            ' our men bring their partner, club and state
+            Assert.True(CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr >= 980000 AND t.dame = h.tanzt_mit AND t.club = h.klub AND t.bundesland = h.bundesland", Nr)) >= 2)
+            Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr >= 980000 AND NOT (t.dame = h.tanzt_mit AND t.club = h.klub)", Nr)))
+
+            Sql("UPDATE turnier_teilnehmer SET platz = 5, runde = 3 WHERE nr = ?", Nr)
+            Meldungen.Beantworten(Sub() f.cmdRuecksetzen.PerformClick())
+            Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND (platz <> 0 OR runde <> 1)", Nr)))
+        Finally
+            f.Close()
+            Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", Nr)
+            Sql("DELETE FROM turnier_klassen WHERE nr = ?", Nr)
+            Sql("DELETE FROM einzelperson WHERE nr BETWEEN 980000 AND 989999")
+        End Try
+    End Sub
+
+    ''' <summary>Tools > Testdaten löschen: the scores of the current tournament, class and round go, others stay.</summary>
+    <Fact>
+    Public Sub TestdatenLoeschenUeberDasMenue()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 980002
+        For Each t In {"wertung", "turnier_ergebnisprotanz", "turnier_ergebnisr10r11", "stichrunde_teilnehmer"}
+            Sql("DELETE FROM " & t & " WHERE nr = ?", Nr)
+        Next
+        For Each runde In {1, 2}
+            Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, mark) VALUES (?, 1, ?, 1, 101, 1)", Nr, runde)
+            Sql("INSERT INTO turnier_ergebnisprotanz (nr, zeile, runde, startnummer, tanz) VALUES (?, 1, ?, 101, 1)", Nr, runde)
+            Sql("INSERT INTO turnier_ergebnisr10r11 (nr, zeile, runde, startnummer) VALUES (?, 1, ?, 101)", Nr, runde)
+            Sql("INSERT INTO stichrunde_teilnehmer (nr, zeile, startnummer, stichrunde) VALUES (?, 1, ?, ?)", Nr, 100 + runde, runde)
+        Next
+        Dim alt = Global_Renamed.Aktuell
+        Global_Renamed.Aktuell.Nr = Nr : Global_Renamed.Aktuell.Zeile = 1 : Global_Renamed.Aktuell.Runde = 2
+        Dim meldung As String = Nothing
+        Dim uhr As New Timer With {.Interval = 200}
+        AddHandler uhr.Tick, Sub()
+                                 For Each f As Form In New ArrayList(Application.OpenForms)
+                                     If TypeOf f Is frmWertungLoeschen Then
+                                         uhr.Stop()
+                                         Dim w = DirectCast(f, frmWertungLoeschen)
+                                         w.cmdLoeschen.PerformClick()
+                                         meldung = w.lblMeldung.Text
+                                         w.cmdAbbrechen.PerformClick()
+                                     End If
+                                 Next
+                             End Sub
+        Try
+            uhr.Start()
+            haupt.mnuTestdatenLoeschen_Click(Nothing, Nothing)
+            Assert.Contains("980002", meldung)
+            For Each t In {"wertung", "turnier_ergebnisprotanz", "turnier_ergebnisr10r11"}
+                Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM " & t & " WHERE nr = ? AND runde = 2", Nr)))
+                Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM " & t & " WHERE nr = ? AND runde = 1", Nr)))
+            Next
+            Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM stichrunde_teilnehmer WHERE nr = ? AND stichrunde = 2", Nr)))
+            Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM stichrunde_teilnehmer WHERE nr = ? AND stichrunde = 1", Nr)))
+        Finally
+            uhr.Dispose()
+            Global_Renamed.Aktuell = alt
+            For Each t In {"wertung", "turnier_ergebnisprotanz", "turnier_ergebnisr10r11", "stichrunde_teilnehmer"}
+                Sql("DELETE FROM " & t & " WHERE nr = ?", Nr)
+            Next
+        End Try
+    End Sub
+
+    ''' <summary>frmKommunikation: one form hosts, a second joins the port the host shows; they talk over loopback.</summary>
+    <Fact>
+    Public Sub KommunikationHostUndJoin()
+        Dim host As New frmKommunikation
+        Dim gast As New frmKommunikation
+        Try
+            host.Show() : gast.Show()
+            host.cmdHost.PerformClick()
+            Assert.Equal("Cancel ...", host.cmdHost.Text)
+            gast.txtIP.Text = host.txtIP.Text
+            gast.cmdJoin.PerformClick()
+            Assert.True(Warten(Function() gast.Text = "Connected ... Outgoing" AndAlso host.txtChat.Text = "Y"), "Verbindung: " & gast.Text & " / " & host.Text & " / " & host.txtChat.Text)
+            Assert.Equal("Connected ... Incoming", host.Text)
+            Assert.Equal("Disconnect", gast.cmdHost.Text)
+            gast.txtSend.Text = "Hallo"
+            Ereignis(gast, "txtSend_KeyPress", New KeyPressEventArgs(Chr(13)))
+            Assert.Equal("", gast.txtSend.Text)
+            Assert.True(Warten(Function() host.txtChat.Text = "Opponent:  Hallo"), host.txtChat.Text)
+        Finally
+            host.Winsock.Close() : gast.Winsock.Close()
+            host.Close() : gast.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Testhilfen > Seriennummer: the serial is stored with the check digit the form computes, and read back.</summary>
+    <Fact>
+    Public Sub SeriennummerMitPruefziffer()
+        Programm.Starten()
+        Dim altSerie = PrivIniLesen("Seriennummer", "", "")
+        Dim altKey = PrivIniLesen("Key", "", "")
+        Try
+            Dim f As New frmSeriennummer
+            f.Show()
+            f.txtSeriennummer.Text = "1234567"
+            f.txtKey.Text = " 12 "
+            f.cmdSpeichern.PerformClick()
+            Assert.False(f.Visible)
+            ' key "12": digit sums of 5*1 and 6*2 are 5 and 3, of "53" 8
+            Assert.Equal("12345678", PrivIniLesen("Seriennummer", "", ""))
+            Assert.Equal("12", PrivIniLesen("Key", "", ""))
+            Dim g As New frmSeriennummer
+            g.Show()
+            Assert.Equal("1234567", g.txtSeriennummer.Text)
+            Assert.Equal("12", g.txtKey.Text)
+            g.Close()
+            ' the placeholder serial shows empty fields
+            PrivIniSchreiben("Seriennummer", "11111111", "")
+            Dim h As New frmSeriennummer
+            h.Show()
+            Assert.Equal("", h.txtSeriennummer.Text & h.txtKey.Text)
+            h.Close()
+        Finally
+            PrivIniSchreiben("Seriennummer", altSerie, "")
+            PrivIniSchreiben("Key", altKey, "")
+        End Try
+    End Sub
+
+    ''' <summary>frmIni: a chosen key is shown and saved; without a key nothing is saved.</summary>
+    <Fact>
+    Public Sub IniEditorZeigtUndSpeichert()
+        Programm.Starten()
+        Dim alt = PrivIniLesen("MinutenDbBackup", "***", "")
+        Dim f As New frmIni
+        Try
+            f.Show()
+            Assert.Contains("DbODBCDatabase", f.cboParameter.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+            Assert.Equal("", f.txtInhalt.Text)
+            f.txtInhalt.Text = "99"
+            f.cmdSpeichern.PerformClick()
+            PrivIniSchreiben("MinutenDbBackup", "17", "")
+            f.cboParameter.SelectedItem = "MinutenDbBackup"
+            Ereignis(f, "cboParameter_Leave", EventArgs.Empty)
+            Assert.Equal("17", f.txtInhalt.Text)
+            f.txtInhalt.Text = "23"
+            f.cmdSpeichern.PerformClick()
+            Assert.Equal("23", PrivIniLesen("MinutenDbBackup", "***", ""))
+        Finally
+            f.Close()
+            PrivIniSchreiben("MinutenDbBackup", alt, "")
+        End Try
+    End Sub
+
+    ''' <summary>Copy.CopyFile (frmBackup): a copy, and the message when the source is missing.</summary>
+    <Fact>
+    Public Sub BackupKopiert()
+        Programm.Starten()
+        Dim von = IO.Path.Combine(IO.Path.GetTempPath(), "dranovan-backup-von")
+        Dim nach = IO.Path.Combine(IO.Path.GetTempPath(), "dranovan-backup-nach")
+        IO.Directory.CreateDirectory(von) : IO.Directory.CreateDirectory(nach)
+        IO.File.WriteAllText(IO.Path.Combine(von, "DRANOVAN.MDB"), "Daten")
+        IO.File.Delete(IO.Path.Combine(nach, "DRANOVAN.MDB"))
+        Assert.True(Copy.CopyFile(von, nach & "/", "DRANOVAN.MDB", "DRANOVAN.MDB"))
+        Assert.Equal("Daten", IO.File.ReadAllText(IO.Path.Combine(nach, "DRANOVAN.MDB")))
+        ' the form's fixed network drive is not there: the copy reports it
+        Dim f As New frmBackup
+        f.Show()
+        Dim texte = Meldungen.Beantworten(Sub() f.cmdKopieren.PerformClick(), DialogResult.OK)
+        Assert.Single(texte)
+        f.Close()
+    End Sub
+
+    ''' <summary>Hilfe > Info: name, version and serial; the system information tool is looked up in the registry.</summary>
+    <Fact>
+    Public Sub InfoZeigtProgrammUndSeriennummer()
+        Programm.Starten()
+        Dim f As New frmAbout
+        f.Show()
+        Assert.Equal(New ApplicationServices.AssemblyInfo(GetType(frmAbout).Assembly).ProductName, f.ProgName.Text)
+        Assert.StartsWith("Version ", f.ProgVersion.Text)
+        Assert.EndsWith(" vom 06. 10. 2014", f.ProgVersion.Text)
+        Assert.StartsWith("Seriennummer: ", f.lblSeriennummer.Text)
+        ' no such key here: QueryValueEx's error path gives Nothing
+        Assert.Null(RegistryHandling.RegistryQueryValue("Software\Microsoft\shared tools\MSINFO", "Path"))
+        f.OK.PerformClick()
+        Assert.False(f.Visible)
+    End Sub
+End Class

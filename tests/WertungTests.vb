@@ -1,0 +1,397 @@
+Imports DRANOVAN
+
+''' <summary>
+''' Issue 18: running a tournament and scoring (frmWertung and the Wertung module). The rounds
+''' are small and made up; the right result of each is worked out by hand in its comment.
+''' Tournament numbers 950000-950099.
+''' </summary>
+Public Class WertungTests
+
+    ''' <summary>Number of an abbreviation (Art, Abk), made if missing.</summary>
+    Private Shared Function Abk(ByVal art As String, ByVal kurz As String, Optional ByVal nr As Object = Nothing) As Integer
+        Sql("INSERT IGNORE INTO abkuerzung (nr, art, abk, text) VALUES (?, ?, ?, ?)", nr, art, kurz, kurz)
+        Return CInt(Sql("SELECT nr FROM abkuerzung WHERE art = ? AND abk = ?", art, kurz))
+    End Function
+
+    ''' <summary>A tournament with one class of the given judges and couples, all in round 1.</summary>
+    Private Shared Sub Turnier(ByVal nr As Integer, ByVal anzWR As Integer, ByVal paare() As Integer)
+        For Each t In {"wertung", "turnier_teilnehmer", "turnier_runden", "turnier_abfolge", "turnier_klassen", "turnier_stammdaten",
+                       "stichrunde_teilnehmer", "turnier_ergebnisprotanz", "turnier_ergebnisr10r11", "turnier_wertungsrichter",
+                       "turnier_rundeneinteilung", "turnier_heats"}
+            Sql("DELETE FROM " & t & " WHERE nr = ?", nr)
+        Next
+        Sql("INSERT INTO turnier_stammdaten (nr, ort, sprache) VALUES (?, 'Testort', ?)", nr, Abk("SP", "DE"))
+        Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, anz_wrichter, flaeche, punktemethode, stream, anz_runden) VALUES (?, 1, ?, ?, ?, ?, ?, 1, -1, 1, 1)",
+            nr, Abk("AL", "JUN"), Abk("KL", "D"), Abk("DI", "TEST"), Abk("TU", "OFFEN", 9501), anzWR)
+        For b = 1 To anzWR
+            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name) VALUES (?, 0, 1, ?, ?)", nr, b, "WR " & Chr(64 + b))
+        Next
+        For i = 0 To paare.Length - 1
+            Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde, herr, dame, reihenfolge) VALUES (?, 1, ?, 1, ?, ?, ?)", nr, paare(i), 950500 + i, 950600 + i, i + 1)
+        Next
+    End Sub
+
+    ''' <summary>A round of the class: kind (F, V, S), entry and evaluation method, marks, couples on.</summary>
+    Private Shared Sub Runde(ByVal nr As Integer, ByVal runde As Integer, ByVal art As String, ByVal wtg As String, ByVal auswtg As String,
+                             ByVal marks As Integer, ByVal weiter As Integer, ByVal taenze() As String)
+        Dim liste As String = ""
+        For Each t In taenze
+            liste &= Abk("TA", t) & ";"
+        Next
+        Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_runde, art_wtg, art_auswtg, anz_vergebene_marks, paare_weiter, runden_weiter, taenze_in_runde) VALUES (?, 1, ?, ?, ?, ?, ?, ?, 1, ?)",
+            nr, runde, Abk("RA", art), Abk("WA", wtg), Abk("AA", auswtg), marks, weiter, liste & "=")
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, status) VALUES (?, 1, ?, 1, ?, '')", nr, runde, runde)
+        Sql("UPDATE turnier_klassen SET anz_runden = (SELECT COUNT(*) FROM turnier_runden WHERE nr = ? AND zeile = 1) WHERE nr = ? AND zeile = 1", nr, nr)
+    End Sub
+
+    ''' <summary>Places of one judge for one couple, one per dance (Paarwertung).</summary>
+    Private Shared Sub Plaetze(ByVal nr As Integer, ByVal runde As Integer, ByVal wr As Integer, ByVal paar As Integer, ByVal ParamArray platz() As Integer)
+        Dim felder As String = "", werte As String = ""
+        Dim args As New List(Of Object) From {nr, runde, wr, paar}
+        For t = 1 To platz.Length
+            felder &= ", platz_" & t.ToString("00")
+            werte &= ", ?"
+            args.Add(platz(t - 1))
+        Next
+        Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, art, mark" & felder & ") VALUES (?, 1, ?, ?, ?, 'P', 0" & werte & ")", args.ToArray())
+    End Sub
+
+    ''' <summary>Crosses of one judge in a mark round: the couples he marks get 1, the others 0.</summary>
+    Private Shared Sub Kreuze(ByVal nr As Integer, ByVal runde As Integer, ByVal wr As Integer, ByVal paare() As Integer, ByVal ParamArray gekreuzt() As Integer)
+        For Each p In paare
+            Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, art, mark) VALUES (?, 1, ?, ?, ?, 'M', ?)", nr, runde, wr, p, If(Array.IndexOf(gekreuzt, p) >= 0, 1, 0))
+        Next
+    End Sub
+
+    ''' <summary>Makes the given round current, as the tree does before frmWertung opens.</summary>
+    Private Shared Sub Aktuell(ByVal nr As Integer, ByVal runde As Short, ByVal anzPaare As Short, Optional ByVal weiter As Short = 0)
+        Programm.Starten()
+        PrivIniSchreiben("RemoteAktuellDateiname", DatenOrdner & "RemoteAktuell.ini", "")
+        Global_Renamed.Aktuell.Nr = nr
+        Global_Renamed.Aktuell.Zeile = 1
+        Global_Renamed.Aktuell.Runde = runde
+        Global_Renamed.Aktuell.Stream = 1
+        Global_Renamed.Aktuell.AnzPaare = anzPaare
+        Global_Renamed.Aktuell.PaareWeiter = weiter
+        Global_Renamed.Aktuell.RundenWeiter = "1"
+        Global_Renamed.Aktuell.Stichrunde = 0
+    End Sub
+
+    ''' <summary>Interim skating result as frmWertung's "Zwischenwertung" asks for it: start number → total place.</summary>
+    Private Shared Function Zwischenergebnis(ByVal anzPaare As Integer) As Dictionary(Of Integer, Double)
+        Dim erg(99, 99) As Double
+        Dim texte = Meldungen.Beantworten(Sub() Wertung.SkatingWertung("ZWISCHENERGEBNIS", erg))
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Dim plaetze As New Dictionary(Of Integer, Double)
+        For i = 1 To anzPaare
+            plaetze(CInt(erg(i, 0))) = erg(i, Wertung.AnzTaenze + 1)
+        Next
+        Return plaetze
+    End Function
+
+    ' ---------------------------------------------------------------------------------------------
+    ' Skating (finals)
+    ' ---------------------------------------------------------------------------------------------
+
+    ''' <summary>
+    ''' One dance, three judges. 101: 1,1,2 has the majority (2 of 3) for 1st; 102: 2,2,1 reaches
+    ''' it at 2nd; 103: 3,3,3 is 3rd.
+    ''' </summary>
+    <Fact>
+    Public Sub SkatingKlareMehrheit()
+        Const nr As Integer = 950001
+        Turnier(nr, 3, {101, 102, 103})
+        Runde(nr, 1, "F", "P", "S", 0, 0, {"LW"})
+        Plaetze(nr, 1, 1, 101, 1) : Plaetze(nr, 1, 2, 101, 1) : Plaetze(nr, 1, 3, 101, 2)
+        Plaetze(nr, 1, 1, 102, 2) : Plaetze(nr, 1, 2, 102, 2) : Plaetze(nr, 1, 3, 102, 1)
+        Plaetze(nr, 1, 1, 103, 3) : Plaetze(nr, 1, 2, 103, 3) : Plaetze(nr, 1, 3, 103, 3)
+        Aktuell(nr, 1, 3)
+        Dim p = Zwischenergebnis(3)
+        Assert.Equal(1.0, p(101))
+        Assert.Equal(2.0, p(102))
+        Assert.Equal(3.0, p(103))
+    End Sub
+
+    ''' <summary>
+    ''' Three dances, places per dance (all judges agree): 201: 1,1,4 = 6; 202: 2,2,2 = 6;
+    ''' 203: 3,3,1 = 7; 204: 4,4,3 = 11. 201 and 202 tie on 6 for 1st; rule 10 counts the 1st
+    ''' places: 201 has two, 202 none, so 201 is 1st and 202 2nd.
+    ''' </summary>
+    <Fact>
+    Public Sub SkatingRegel10()
+        Const nr As Integer = 950002
+        Turnier(nr, 3, {201, 202, 203, 204})
+        Runde(nr, 1, "F", "P", "S", 0, 0, {"LW", "T", "WW"})
+        For wr = 1 To 3
+            Plaetze(nr, 1, wr, 201, 1, 1, 4)
+            Plaetze(nr, 1, wr, 202, 2, 2, 2)
+            Plaetze(nr, 1, wr, 203, 3, 3, 1)
+            Plaetze(nr, 1, wr, 204, 4, 4, 3)
+        Next
+        Aktuell(nr, 1, 4)
+        Dim p = Zwischenergebnis(4)
+        Assert.Equal(1.0, p(201))
+        Assert.Equal(2.0, p(202))
+        Assert.Equal(3.0, p(203))
+        Assert.Equal(4.0, p(204))
+    End Sub
+
+    ''' <summary>
+    ''' Two dances, three judges. Dance 1: 301 gets 1,1,1, 302 2,2,2. Dance 2: 302 gets 1,1,2,
+    ''' 301 2,2,1. So 301 and 302 have places 1+2 = 3 each and one 1st place each (rule 10 ties).
+    ''' Rule 11 takes all six marks as one dance (majority 4): 301 has four 1sts, 302 two, so 301
+    ''' is 1st. 303 (all 3rd) is 3rd.
+    ''' </summary>
+    <Fact>
+    Public Sub SkatingRegel11()
+        Const nr As Integer = 950003
+        Turnier(nr, 3, {301, 302, 303})
+        Runde(nr, 1, "F", "P", "S", 0, 0, {"LW", "T"})
+        Plaetze(nr, 1, 1, 301, 1, 2) : Plaetze(nr, 1, 2, 301, 1, 2) : Plaetze(nr, 1, 3, 301, 1, 1)
+        Plaetze(nr, 1, 1, 302, 2, 1) : Plaetze(nr, 1, 2, 302, 2, 1) : Plaetze(nr, 1, 3, 302, 2, 2)
+        For wr = 1 To 3
+            Plaetze(nr, 1, wr, 303, 3, 3)
+        Next
+        Aktuell(nr, 1, 3)
+        Dim p = Zwischenergebnis(3)
+        Assert.Equal(1.0, p(301))
+        Assert.Equal(2.0, p(302))
+        Assert.Equal(3.0, p(303))
+    End Sub
+
+    ' ---------------------------------------------------------------------------------------------
+    ' Mark rounds (preliminary rounds): crosses and who goes on
+    ' ---------------------------------------------------------------------------------------------
+
+    ''' <summary>Six couples, three judges with three crosses each, three couples to go on; round 2 is the final.</summary>
+    Private Shared ReadOnly Sechs() As Integer = {401, 402, 403, 404, 405, 406}
+
+    Private Shared Sub Vorrunde(ByVal nr As Integer)
+        Turnier(nr, 3, Sechs)
+        Abk("RA", "S")
+        Runde(nr, 1, "V", "M", "M", 3, 3, {"LW"})
+        Runde(nr, 2, "F", "P", "S", 0, 0, {"LW"})
+        Sql("UPDATE turnier_runden SET bez_runde = 'Finale' WHERE nr = ? AND runde = 2", nr)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the evaluation as frmWertung's "Wertung starten" does for a mark round; a tie dialog
+    ''' (frmStichrundeNotwendig) is answered with the given choice and OK.
+    ''' </summary>
+    Private Shared Function Markwertung(Optional ByVal wahl As String = "") As List(Of String)
+        Dim dialog As String = Nothing
+        Dim uhr As New Timer With {.Interval = 200}
+        AddHandler uhr.Tick, Sub()
+                                 For Each f As Form In New ArrayList(Application.OpenForms)
+                                     Dim d = TryCast(f, frmStichrundeNotwendig)
+                                     If d Is Nothing OrElse Not d.Visible Then Continue For
+                                     dialog = d.lblText1.Text
+                                     Select Case wahl
+                                         Case "A" : d.optAllePaare.Checked = True
+                                         Case "K" : d.optKeinPaar.Checked = True
+                                         Case "S" : d.optStichrunde.Checked = True
+                                     End Select
+                                     d.cmdOK.PerformClick()
+                                 Next
+                             End Sub
+        uhr.Start()
+        Try
+            Dim texte = Meldungen.Beantworten(Sub() Wertung.MarkWertung(), DialogResult.No)
+            If wahl = "" Then Assert.Null(dialog) Else Assert.True(dialog IsNot Nothing, String.Join(" | ", texte))
+            Return texte
+        Finally
+            uhr.Dispose()
+        End Try
+    End Function
+
+    Private Shared Function Teilnehmer(ByVal nr As Integer, ByVal paar As Integer) As String
+        Return CStr(Sql("SELECT CONCAT(runde, '/', IFNULL(platz, 0), '-', IFNULL(platzbis, 0)) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar = ?", nr, paar))
+    End Function
+
+    ''' <summary>
+    ''' Crosses: 401 3, 402 3, 403 2, 404 1, 405 0, 406 0. The cut after the 3rd couple falls
+    ''' between 2 and 1 crosses: 401-403 go on to round 2, 404 is 4th, 405 and 406 share 5th-6th.
+    ''' The round is marked scored and round 2 becomes current.
+    ''' </summary>
+    <Fact>
+    Public Sub MarkwertungKreuzeUndWeitergekommene()
+        Const nr As Integer = 950010
+        Vorrunde(nr)
+        Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
+        Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
+        Kreuze(nr, 1, 3, Sechs, 401, 402, 403)
+        Aktuell(nr, 1, 6, 3)
+        Dim texte = Markwertung()
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Assert.Equal("2/0-0", Teilnehmer(nr, 401))
+        Assert.Equal("2/0-0", Teilnehmer(nr, 402))
+        Assert.Equal("2/0-0", Teilnehmer(nr, 403))
+        Assert.Equal("1/4-4", Teilnehmer(nr, 404))
+        Assert.Equal("1/5-6", Teilnehmer(nr, 405))
+        Assert.Equal("1/5-6", Teilnehmer(nr, 406))
+        Assert.Equal("W", CStr(Sql("SELECT status FROM turnier_abfolge WHERE nr = ? AND zeile = 1 AND runde = 1", nr)))
+        Assert.Equal(2S, Global_Renamed.Aktuell.Runde)
+    End Sub
+
+    ''' <summary>
+    ''' Crosses: 401 3, 402 2, 403 2, 404 2, 405 0, 406 0. Three go on, but 402-404 tie at the cut
+    ''' (places 2-4). The dialog is answered "all tied couples go on": 401-404 reach round 2,
+    ''' 405 and 406 share 5th-6th.
+    ''' </summary>
+    <Fact>
+    Public Sub MarkwertungGleichstandAmSchnittAlleWeiter()
+        Const nr As Integer = 950011
+        Vorrunde(nr)
+        Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
+        Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
+        Kreuze(nr, 1, 3, Sechs, 401, 403, 404)
+        Aktuell(nr, 1, 6, 3)
+        Dim texte = Markwertung("A")
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        For Each p In {401, 402, 403, 404}
+            Assert.Equal("2/0-0", Teilnehmer(nr, p))
+        Next
+        Assert.Equal("1/5-6", Teilnehmer(nr, 405))
+        Assert.Equal("1/5-6", Teilnehmer(nr, 406))
+    End Sub
+
+    ''' <summary>
+    ''' The same tie answered "Stichrunde": a tie-break round is put in as round 2 (the final moves
+    ''' to round 3), 401 goes straight to the final, 402-404 dance the tie-break for the
+    ''' 3 - 2 + 1 = 2 places left, 405 and 406 share 5th-6th.
+    ''' </summary>
+    <Fact>
+    Public Sub MarkwertungStichrunde()
+        Const nr As Integer = 950012
+        Vorrunde(nr)
+        Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
+        Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
+        Kreuze(nr, 1, 3, Sechs, 401, 403, 404)
+        Aktuell(nr, 1, 6, 3)
+        Dim texte = Markwertung("S")
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Assert.Equal("Finale", CStr(Sql("SELECT bez_runde FROM turnier_runden WHERE nr = ? AND zeile = 1 AND runde = 3", nr)))
+        Assert.Equal(Abk("RA", "S"), CInt(Sql("SELECT art_runde FROM turnier_runden WHERE nr = ? AND zeile = 1 AND runde = 2", nr)))
+        Assert.Equal(2, CInt(Sql("SELECT paare_weiter FROM turnier_runden WHERE nr = ? AND zeile = 1 AND runde = 2", nr)))
+        Assert.Equal("3/0-0", Teilnehmer(nr, 401))
+        Assert.Equal("402,403,404", CStr(Sql("SELECT GROUP_CONCAT(startnummer ORDER BY startnummer) FROM stichrunde_teilnehmer WHERE nr = ? AND zeile = 1 AND stichrunde = 2", nr)))
+        Assert.Equal("1/5-6", Teilnehmer(nr, 405))
+        Assert.Equal("1/5-6", Teilnehmer(nr, 406))
+    End Sub
+
+    ' ---------------------------------------------------------------------------------------------
+    ' frmWertung: enter, save and evaluate a round as the tree's "Wertung erfassen" opens it
+    ' ---------------------------------------------------------------------------------------------
+
+    ''' <summary>Opens frmWertung on the given round as frmTreeTurniere does (current round, then the form).</summary>
+    Private Shared Function WertungOeffnen(ByVal nr As Integer, ByVal runde As Short) As frmWertung
+        Aktuell(nr, runde, 0)
+        Dim f As frmWertung = Nothing
+        Dim texte = Meldungen.Beantworten(Sub()
+                                              AktuelleRundeSchreiben(nr, 1S, runde, 1S)
+                                              f = New frmWertung
+                                              f.Show()
+                                          End Sub)
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' The judges' crosses typed into the grid (a row per judge, a column per couple), saved and
+    ''' evaluated with "Wertung starten": 401 3, 402 3, 403 2, 404 1, 405 and 406 none; three go on.
+    ''' </summary>
+    <Fact>
+    Public Sub FrmWertungKreuzeSpeichernUndWerten()
+        Const nr As Integer = 950020
+        Vorrunde(nr)
+        Dim f = WertungOeffnen(nr, 1)
+        Try
+            Assert.Equal("6", f.txtAnzPaare.Text)
+            Dim kreuze = {({401, 402, 403}), ({401, 402, 404}), ({401, 402, 403})}
+            For wr = 0 To 2
+                For c = 1 To 6
+                    Dim paar = CInt(Val(f.Grid1.Columns(c).HeaderText))
+                    f.Grid1(c, wr).Value = If(Array.IndexOf(kreuze(wr), paar) >= 0, "1", "0")
+                Next
+            Next
+            ' saving asks whether to start the evaluation, and Yes runs "Wertung starten"
+            Dim texte = Meldungen.Beantworten(Sub() f.cmdSpeichern.PerformClick(), DialogResult.Yes)
+            Assert.Equal({"Q31059: Alle Wertungen sind erfasst - Wertung starten?"}, texte.ToArray())
+            Assert.Equal(9.0, CDbl(Sql("SELECT SUM(mark) FROM wertung WHERE nr = ? AND zeile = 1 AND runde = 1", nr)))
+            Assert.Equal(3.0, CDbl(Sql("SELECT SUM(mark) FROM wertung WHERE nr = ? AND zeile = 1 AND runde = 1 AND startnummer = 401", nr)))
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("2/0-0", Teilnehmer(nr, 403))
+        Assert.Equal("1/4-4", Teilnehmer(nr, 404))
+        Assert.Equal("1/5-6", Teilnehmer(nr, 405))
+        Assert.Equal("W", CStr(Sql("SELECT status FROM turnier_abfolge WHERE nr = ? AND zeile = 1 AND runde = 1", nr)))
+    End Sub
+
+    ''' <summary>
+    ''' Issue 10's frmMeldung: in a final entered by places (a row per couple, a column per judge),
+    ''' judge A giving place 1 to two couples opens frmMeldung with the doubled mark.
+    ''' </summary>
+    <Fact>
+    Public Sub FrmWertungDoppelteWertungZeigtFrmMeldung()
+        Const nr As Integer = 950021
+        Turnier(nr, 3, {101, 102, 103})
+        Runde(nr, 1, "F", "PO", "S", 0, 0, {"LW"})
+        Dim f = WertungOeffnen(nr, 1)
+        Dim meldung As String = Nothing
+        Dim uhr As New Timer With {.Interval = 200}
+        AddHandler uhr.Tick, Sub()
+                                 For Each m As Form In New ArrayList(Application.OpenForms)
+                                     Dim d = TryCast(m, frmMeldung)
+                                     If d Is Nothing OrElse Not d.Visible Then Continue For
+                                     meldung = d.lblMeldung.Text
+                                     d.cmdOK.PerformClick()
+                                 Next
+                             End Sub
+        Dim pruefen = GetType(frmWertung).GetMethod("Grid1_CellValidated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        uhr.Start()
+        Try
+            f.Grid1(1, 0).Value = "1"
+            pruefen.Invoke(f, {f.Grid1, New DataGridViewCellEventArgs(1, 0)})
+            Assert.Null(meldung)
+            f.Grid1(1, 1).Value = "1"
+            pruefen.Invoke(f, {f.Grid1, New DataGridViewCellEventArgs(1, 1)})
+        Finally
+            uhr.Dispose()
+            f.Close()
+        End Try
+        Assert.NotNull(meldung)
+        Assert.StartsWith("(1) Doppelte Wertung gefunden: LW /  1. Paar / WR A", meldung)
+    End Sub
+
+    ''' <summary>Tools > Ergebnis festschreiben copies the tournament's couples with their names and places into Ergebnisse.</summary>
+    <Fact>
+    Public Sub ErgebnisFestschreibenSchreibtErgebnisse()
+        Const nr As Integer = 950030
+        Turnier(nr, 3, {101, 102})
+        Runde(nr, 1, "F", "PO", "S", 0, 0, {"LW"})
+        Sql("DELETE FROM ergebnisse WHERE turnier = ?", nr)
+        Sql("DELETE FROM einzelperson WHERE nr BETWEEN 950500 AND 950699")
+        For Each p In {950500, 950501, 950600, 950601}
+            Sql("INSERT INTO einzelperson (nr, vorname, zuname) VALUES (?, ?, ?)", p, "V" & p, "Z" & p)
+        Next
+        Sql("UPDATE turnier_teilnehmer SET platz = 1 WHERE nr = ? AND paar = 101", nr)
+        Sql("UPDATE turnier_teilnehmer SET platz = 2 WHERE nr = ? AND paar = 102", nr)
+        Aktuell(nr, 1, 2)
+        PrivIniSchreiben("Nr", CStr(nr), "")
+        PrivIniSchreiben("Zeile", "1", "")
+        Dim f As New frmErgebnisFestschreiben
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  f.cmdStarten.PerformClick()
+                                              End Sub)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("V950500 Z950500 / V950600 Z950600 / 1", CStr(Sql("SELECT CONCAT(strherrvorname, ' ', strherrzuname, ' / ', strdamevorname, ' ', strdamezuname, ' / ', platz) FROM ergebnisse WHERE turnier = ? ORDER BY platz LIMIT 1", nr)))
+        Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM ergebnisse WHERE turnier = ?", nr)))
+    End Sub
+
+End Class
