@@ -12,24 +12,30 @@ Public Class DruckTests
         Next
         Sql("DELETE FROM einzelperson WHERE nr BETWEEN 960000 AND 960099")
         Sql("DELETE FROM person WHERE nr BETWEEN 960000 AND 960099")
-        Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 960000 AND 960099")
+        Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 9600 AND 9699")
+        Sql("DELETE FROM taenze WHERE nr BETWEEN 9600 AND 9699")
+        Sql("DELETE FROM turnier_wr_klasse WHERE nr BETWEEN 960000 AND 960099")
         ' age, class, discipline, kind, language, state
-        Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (960001, 'ALLG', 'Allgemein', 'Adult', 'DRUCKTEST'), (960002, 'A', 'A-Klasse', 'A class', 'DRUCKTEST'), " &
-            "(960003, 'STD', 'Standard', 'Standard', 'DRUCKTEST'), (960004, 'OP', 'Open', 'Open', 'DRUCKTEST'), (960005, 'DE', 'Deutsch', 'German', 'DRUCKTEST'), (960006, 'STMK', 'Steiermark', 'Styria', 'DRUCKTEST')")
-        Sql("INSERT INTO turnier_stammdaten (nr, sprache, bezeichnung, ort, veranstaltungsort, datum, veranstalter, anz_wrichter, anzflaechen) VALUES (?, 960005, 'Drucktest-Turnier', 'Graz', 'Stadthalle', '2024-05-04', 'TSC Graz', 3, 1)", Nr)
-        Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, bezeichnung_lang, bezeichnung_kurz, anz_runden, anz_paare, anz_taenze, anz_wrichter, flaeche) VALUES (?, 1, 960001, 960002, 960003, 960004, 'Allgemeine A Standard', 'A STD', 1, 3, 2, 3, 1)", Nr)
+        Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (9601, 'ALLG', 'Allgemein', 'Adult', 'DRUCKTEST'), (9602, 'A', 'A-Klasse', 'A class', 'DRUCKTEST'), " &
+            "(9603, 'STD', 'Standard', 'Standard', 'DRUCKTEST'), (9604, 'OP', 'Open', 'Open', 'DRUCKTEST'), (9605, 'DE', 'Deutsch', 'German', 'DRUCKTEST'), (9606, 'STMK', 'Steiermark', 'Styria', 'DRUCKTEST')")
+        Sql("INSERT INTO turnier_stammdaten (nr, sprache, bezeichnung, ort, veranstaltungsort, datum, veranstalter, anz_wrichter, anzflaechen) VALUES (?, 9605, 'Drucktest-Turnier', 'Graz', 'Stadthalle', '2024-05-04', 'TSC Graz', 3, 1)", Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, bezeichnung_lang, bezeichnung_kurz, anz_runden, anz_paare, anz_taenze, anz_wrichter, flaeche, bezeichnung_lang_en) VALUES (?, 1, 9601, 9602, 9603, 9604, 'Allgemeine A Standard', 'A STD', 1, 3, 2, 3, 1, 'Adult A Standard')", Nr)
         Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_runde, art_wtg, art_auswtg, bez_runde, taenze_in_runde, paare_weiter, anz_paare_gestartet, anz_paare_im_finale) VALUES (?, 1, 1, ?, ?, ?, 'Finale', ?, 0, 3, 3)",
-            Nr, Abk("RA", "F", "Finale", 960010), Abk("WA", "A", "Platzierung", 960011), Abk("AA", "S", "Skating", 960012), Abk("TA", "LW", "Langsamer Walzer", 960013) & ";" & Abk("TA", "TG", "Tango", 960014))
+            Nr, Abk("RA", "F", "Finale", 9610), Abk("WA", "A", "Platzierung", 9611), Abk("AA", "S", "Skating", 9612), Abk("TA", "LW", "Langsamer Walzer", 9613) & ";" & Abk("TA", "TG", "Tango", 9614))
+        Sql("INSERT INTO taenze (nr, zeile, tanz, alternr, klasse, disziplin, turnierart) VALUES (9601, 1, ?, 9601, 9602, 9603, 9604), (9602, 2, ?, 9601, 9602, 9603, 9604)", Abk("TA", "LW", "", 9613), Abk("TA", "TG", "", 9614))
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, uhrzeit, dauer, stream, reihenfolge, anz_paare_runde) VALUES (?, 1, 1, '2024-05-04 14:00', 10, 1, 1, 3)", Nr)
         Sql("INSERT INTO person (nr, zuname, vorname) VALUES (960001, 'TSC Graz', ''), (960002, 'TC Linz', '')")
         For i = 1 To 3
             Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht, nation) VALUES (?, ?, 'Hans', 'M', 'AUT')", 960000 + i, "Herr" & i)
             Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht, nation) VALUES (?, ?, 'Eva', 'W', 'AUT')", 960010 + i, "Dame" & i)
-            Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, club, bundesland, platz, platzbis, runde, aufstieg, reihenfolge, anwesend, checkedin) VALUES (?, 1, ?, ?, ?, ?, 960006, ?, ?, 1, ?, ?, 1, 1)",
+            Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, club, bundesland, platz, platzbis, runde, aufstieg, reihenfolge, anwesend, checkedin) VALUES (?, 1, ?, ?, ?, ?, 9606, ?, ?, 1, ?, ?, 1, 1)",
                 Nr, 100 + i, 960000 + i, 960010 + i, If(i = 2, 960002, 960001), i, i, If(i = 1, "J", "N"), i)
+            Sql("INSERT INTO turnier_rundeneinteilung (nr, zeile, runde, tanz, heat, startnummer, reihenfolge) VALUES (?, 1, 1, 1, 1, ?, ?), (?, 1, 1, 2, 1, ?, ?)", Nr, 100 + i, i, Nr, 100 + i, i)
         Next
         For w = 1 To 3
             Sql("INSERT INTO einzelperson (nr, zuname, vorname, nation) VALUES (?, ?, 'Richter', 'AUT')", 960020 + w, "Richter" & Chr(64 + w))
             Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name) VALUES (?, 1, 1, ?, ?)", Nr, w, 960020 + w)
+            Sql("INSERT INTO turnier_wr_klasse (nr, zeile, wrichter) VALUES (?, 1, ?)", Nr, w)
             For i = 1 To 3
                 Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, mark, platz_01, platz_02) VALUES (?, 1, 1, ?, ?, 0, ?, ?)", Nr, w, 100 + i, i, i)
             Next
@@ -136,5 +142,120 @@ Public Class DruckTests
         Assert.Equal({101, 102, 103}, b(0).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("paar"))).OrderBy(Function(x) x).ToArray())
         Assert.True(Meldungen.Texte.Count = 0, String.Join(" | ", Meldungen.Texte))
         Meldungen.Texte.Clear()
+    End Sub
+
+    <Fact>
+    Public Sub DatenexportSchreibtDateienUndUebertraegtSie()
+        TurnierAnlegen()
+        Aktuell.Nr = Nr
+        Dim ftpOrdner = "/srv/dranovan-ftp/verband/960001"
+        Dim archiv = Programm.DatenOrdner & "HTMLArchiv/960001"
+        For Each d In {ftpOrdner, archiv}
+            If IO.Directory.Exists(d) Then IO.Directory.Delete(d, True)
+        Next
+        For Each d In IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_960001_*")
+            IO.File.Delete(d)
+        Next
+        PrivIniSchreiben("ExportFTPAdresse", "ftp://127.0.0.1:2021/", "")
+        PrivIniSchreiben("OffsetNennungsDb", "0", "")
+        Dim f As New frmExport
+        Dim texte = Meldungen.Beantworten(Sub()
+                                  f.Show()
+                                  f.chkNennungsmodulDRANOVAN.Checked = True
+                                  f.chkHTMLNews.Checked = True
+                                  f.chkProDanceTeilnehmer.Checked = True
+                                  f.chkGartaFenTurnierkartei.Checked = True
+                                  f.chkHTMLDatenUebertragen.Checked = True
+                                  f.txtOETSVTKID.Text = "4711"
+                                  f.cmdStart.PerformClick()
+                              End Sub)
+        ' the tournament card number is kept with the tournament
+        Assert.Equal("4711", CStr(Sql("SELECT oetsvtkid FROM turnier_stammdaten WHERE nr = ?", Nr)))
+        Assert.Empty(IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_960001_*"))
+        Dim hochgeladen = IO.Directory.GetFiles(ftpOrdner).Select(Function(d) IO.Path.GetFileName(d)).ToList()
+        Assert.Contains("DRANOVAN_960001_Nennungsmodul.csv", hochgeladen)
+        Assert.Contains("DRANOVAN_960001_ProDance_Teilnehmer.csv", hochgeladen)
+        Assert.Contains("DRANOVAN_960001_gartafen_ergebnis_4711.csv", hochgeladen)
+        Assert.Contains("ALLG A STD;", IO.File.ReadAllText(ftpOrdner & "/DRANOVAN_960001_Nennungsmodul.csv"))
+        Dim news = IO.File.ReadAllText(ftpOrdner & "/DRANOVAN_960001_News.HTM")
+        Assert.Contains("Herr1", news)
+        Assert.Equal(hochgeladen.Count, IO.Directory.GetFiles(archiv).Length)
+        Assert.Empty(texte)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ReportStartDrucktAufDemStandarddrucker()
+        TurnierAnlegen()
+        ' cups-pdf, the default printer, writes each job as a PDF file into ~/PDF
+        Dim pdf = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim vorher = If(IO.Directory.Exists(pdf), IO.Directory.GetFiles(pdf).Length, 0)
+        Dim p As Utilities.ReportParameter
+        p.SQLStmt = "SELECT * FROM qTurnierteilnehmer WHERE Nr = " & Nr
+        p.ReportName = DRANOVANReportPfad & "tu-paare.rpt"
+        p.WindowTitel = "Starterliste"
+        p.ReportDestination = "1"
+        p.FreieParameter = ""
+        Dim texte = Meldungen.Beantworten(Sub() ReportStart(p))
+        Assert.Empty(texte)
+        Dim bis = Now.AddSeconds(30)
+        Do While (Not IO.Directory.Exists(pdf) OrElse IO.Directory.GetFiles(pdf).Length = vorher) AndAlso Now < bis
+            Threading.Thread.Sleep(500)
+        Loop
+        Assert.True(IO.Directory.GetFiles(pdf).Length > vorher)
+    End Sub
+
+    <Fact>
+    Public Sub WdsfExportMeldetTeilnehmerUndErgebnisse()
+        TurnierAnlegen()
+        Sql("UPDATE turnier_klassen SET wdsf_competition_id = '55501' WHERE nr = ?", Nr)
+        Sql("UPDATE turnier_teilnehmer SET wdsf_paar_id = CONCAT('rls-', paar) WHERE nr = ? AND paar < 103", Nr)
+        Aktuell.Nr = Nr
+        Aktuell.Zeile = 1
+        Using dienst As New WDSF.WdsfDienst
+            PrivIniSchreiben("wdsfresturi", dienst.Adresse, "")
+            Dim f As New frmExportWDSF
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  f.cmdTeilnehmer.PerformClick()
+                                                  f.cmdErgebnis.PerformClick()
+                                                  f.cmdStatus.PerformClick()
+                                              End Sub)
+            Assert.Empty(texte)
+            ' couples with a WDSF id are registered; the id the service gave is kept with the couple
+            Assert.Equal(2, dienst.Teilnehmer.Count)
+            Dim id = CStr(Sql("SELECT wdsf_paar_id_temp FROM turnier_teilnehmer WHERE nr = ? AND paar = 102", Nr))
+            Assert.True(dienst.Teilnehmer.ContainsKey(id))
+            Assert.Equal("2", dienst.Teilnehmer(id).GetElementsByTagName("rank")(0).InnerText)
+            Assert.Equal("rls-102", dienst.Teilnehmer(id).GetElementsByTagName("coupleId")(0).InnerText)
+            Assert.Equal("Closed", dienst.Bewerbsstatus("55501"))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ErgebnisdruckPaarFuegtHtmlListenZusammen()
+        TurnierAnlegen()
+        IO.File.Copy(Programm.ReportOrdner & "DRANOVAN_DECKBLATT_TEMPLATE.HTM", Programm.DatenOrdner & "DRANOVAN_DECKBLATT_TEMPLATE.HTM", True)
+        ' the HTML lists: judges' marks and skating of the final (13), overall result of all couples (32)
+        ListeDrucken(13, "1", 0, 0)
+        ListeDrucken(32, "1", 0, 0)
+        Assert.Contains("Richter RichterB", IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_960001_WE_01_01.HTM"))
+        Assert.Contains("Hans Herr3 Eva Dame3 (103)", IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_960001_WG_01.HTM"))
+        PrivIniSchreiben("VeranstaltungMehrtaegig", Nr & "T0T0", "")
+        Dim f As New frmErgebnisEinzelpaarAusdrucken
+        Dim texte = Meldungen.Beantworten(Sub()
+                                              f.Show()
+                                              f.txtStartnummer1.Text = "102"
+                                              f.cmdBewerbErmitteln1.PerformClick()
+                                              f.chkGanzerBewerb1.Checked = True
+                                              f.cmdDrucken1.PerformClick()
+                                          End Sub)
+        Assert.Empty(texte)
+        Dim gesamt = IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_960001_01_GESAMTERGEBNIS.HTM")
+        Assert.Contains("<h1 style=""text-align:center; margin-top:30%"">Adult A Standard</h1>", gesamt)
+        Assert.Contains("Hans Herr3 Eva Dame3 (103)", gesamt)
+        Assert.True(gesamt.IndexOf("Adult A Standard") < gesamt.IndexOf("page-break-before"))
+        f.Close()
     End Sub
 End Class

@@ -227,8 +227,8 @@ Public Class StammdatenTests
                     f.Show()
                     Assert.Equal(2, f.DBGrid1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
                     f.DBGrid1.CurrentCell = f.DBGrid1.Rows(0).Cells("dauer")
-                    f.DBGrid1.BeginEdit(False)
-                    f.DBGrid1.CurrentCell.Value = 25
+                    f.DBGrid1.BeginEdit(True)
+                    f.DBGrid1.EditingControl.Text = "25"
                     f.DBGrid1.CurrentCell = f.DBGrid1.Rows(1).Cells("dauer")
                     f.cmdSpeichern.PerformClick()
                     f.Close()

@@ -93,7 +93,7 @@ Public Class StartTests
             Aktuell.Entwicklung = 0
             glbDebugForm.Close()
             glbDRANOVANForm = haupt
-            AktuelleRundeSchreiben(rundeAlt(0), rundeAlt(1), rundeAlt(2), Aktuell.Stream)
+            Aktuell.Nr = rundeAlt(0) : Aktuell.Zeile = rundeAlt(1) : Aktuell.Runde = rundeAlt(2)
             zweites.Close()
         End Try
     End Sub
