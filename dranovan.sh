@@ -8,7 +8,7 @@ SUDO=""; [ "$(id -u)" = 0 ] || SUDO=sudo
 
 install_packages() {
   local need=()
-  for p in mono-complete mariadb-server odbc-mariadb unixodbc xvfb xauth vsftpd; do
+  for p in mono-complete mariadb-server odbc-mariadb unixodbc xvfb xauth vsftpd cups cups-client printer-driver-cups-pdf; do
     dpkg -s "$p" >/dev/null 2>&1 || need+=("$p")
   done
   if [ ${#need[@]} -gt 0 ]; then
@@ -64,8 +64,17 @@ register_odbc() {
   fi
 }
 
+start_printer() {
+  # the printer: CUPS with a PDF printer (files in ~/PDF)
+  pgrep -x cupsd >/dev/null || $SUDO cupsd
+  for _ in $(seq 20); do lpstat -r >/dev/null 2>&1 && break; sleep 0.5; done
+  lpstat -p PDF >/dev/null 2>&1 || $SUDO lpadmin -p PDF -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd -E
+  $SUDO lpadmin -d PDF
+}
+
 setup() {
   install_packages
+  start_printer
   $SUDO stubs/ftp/setup-ftp.sh >/dev/null
   start_mariadb
   register_odbc

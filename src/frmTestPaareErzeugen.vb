@@ -273,7 +273,7 @@ Friend Class frmTestPaareErzeugen
         tbl.Close()
         tblDummy.Close()
 
-        tblWertung.Close()
+        ' tblWertung was closed by DbXCloseRecordset in the loop.
         tblTurnierteilnehmer.Close()
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default

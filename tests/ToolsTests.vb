@@ -67,6 +67,42 @@ Public Class ToolsTests
         End Try
     End Sub
 
+    ''' <summary>Testhilfen > Paare erzeugen, "Wertung erzeugen": each judge marks every couple of the round within the round's budget.</summary>
+    <Fact>
+    Public Sub TestwertungErzeugen()
+        Programm.Starten()
+        Const Nr As Integer = 980003
+        For Each t In {"turnier_teilnehmer", "turnier_klassen", "turnier_runden", "wertung"}
+            Sql("DELETE FROM " & t & " WHERE nr = ?", Nr)
+        Next
+        Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 980000 AND 980099")
+        Sql("INSERT INTO abkuerzung (nr, text, abk, art) VALUES (980031, 'Langsamer Walzer', 'LW', 'T'), (980032, 'Tango', 'TG', 'T')")
+        Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, anz_wrichter) VALUES (?, 1, -1, -1, -1, -1, 3)", Nr)
+        Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_runde, art_wtg, art_auswtg, anz_vergebene_marks, taenze_in_runde) VALUES (?, 1, 1, -1, -1, -1, 3, '980031;980032')", Nr)
+        For paar = 101 To 104
+            Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde) VALUES (?, 1, ?, 1)", Nr, paar)
+        Next
+        Dim f As New frmTestPaareErzeugen
+        Try
+            f.Show()
+            f.txtNr.Text = CStr(Nr)
+            Ereignis(f, "txtNr_Leave", EventArgs.Empty)
+            f.cboZeile.SelectedIndex = 0
+            f.txtRunde.Text = "1"
+            Dim texte = Meldungen.Beantworten(Sub() f.cmdWertungErzeugen.PerformClick())
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+            Assert.Equal(12L, CLng(Sql("SELECT COUNT(*) FROM wertung WHERE nr = ? AND zeile = 1 AND runde = 1 AND wrichter BETWEEN 1 AND 3 AND startnummer BETWEEN 101 AND 104 AND mark BETWEEN 0 AND 2", Nr)))
+            ' 2 dances, 3 marks each: no judge gives more than 6
+            Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM (SELECT wrichter FROM wertung WHERE nr = ? GROUP BY wrichter HAVING SUM(mark) > 6 OR SUM(mark) < 4) j", Nr)))
+        Finally
+            f.Close()
+            For Each t In {"turnier_teilnehmer", "turnier_klassen", "turnier_runden", "wertung"}
+                Sql("DELETE FROM " & t & " WHERE nr = ?", Nr)
+            Next
+            Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 980000 AND 980099")
+        End Try
+    End Sub
+
     ''' <summary>Tools > Testdaten löschen: the scores of the current tournament, class and round go, others stay.</summary>
     <Fact>
     Public Sub TestdatenLoeschenUeberDasMenue()
