@@ -649,7 +649,7 @@ Partial Friend Class frmWertungDrucken
 
             Case 35 'Starter (Bundesland & Club)
                 Dim objThread As New System.Threading.Thread(AddressOf ReportStart)
-                rptparam.ReportName = DRANOVANDbName & "TU-P-BLV-FORM.RPT"
+                rptparam.ReportName = DRANOVANReportPfad & "TU-P-BLV-FORM.RPT"
 
                 If VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) = -1 Then
                     rptparam.SQLStmt = "SELECT * FROM qTurnierteilnehmer WHERE Nr = " & txtNr.Text & " ORDER BY Reihenfolge, Paar;"

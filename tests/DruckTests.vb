@@ -34,9 +34,10 @@ Public Class DruckTests
                 Nr, 100 + i, 960000 + i, 960010 + i, If(i = 2, 960002, 960001), i, i, If(i = 1, "J", "N"), i)
             Sql("INSERT INTO turnier_rundeneinteilung (nr, zeile, runde, tanz, heat, startnummer, reihenfolge) VALUES (?, 1, 1, 1, 1, ?, ?), (?, 1, 1, 2, 1, ?, ?)", Nr, 100 + i, i, Nr, 100 + i, i)
         Next
+        ' judges are kept per tournament and area (Zeile 0), as frmTurnierWertungsrichter stores them
         For w = 1 To 3
-            Sql("INSERT INTO einzelperson (nr, zuname, vorname, nation) VALUES (?, ?, 'Richter', 'AUT')", 960020 + w, "Richter" & Chr(64 + w))
-            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name) VALUES (?, 1, 1, ?, ?)", Nr, w, 960020 + w)
+            Sql("INSERT INTO einzelperson (nr, zuname, vorname, nation, klub, bundesland) VALUES (?, ?, 'Richter', 'AUT', 960001, 9606)", 960020 + w, "Richter" & Chr(64 + w))
+            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name, sprache_nr) VALUES (?, 0, 1, ?, ?, 9605)", Nr, w, 960020 + w)
             Sql("INSERT INTO turnier_wr_klasse (nr, zeile, wrichter) VALUES (?, 1, ?)", Nr, w)
             For i = 1 To 3
                 Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, mark, platz_01, platz_02) VALUES (?, 1, 1, ?, ?, 0, ?, ?)", Nr, w, 100 + i, i, i)
@@ -68,6 +69,8 @@ Public Class DruckTests
                                      Aktivieren(f)
                                      f.txtRunde.Text = runde
                                      f.cboListen.SelectedIndex = liste
+                                     ' the user leaves the list box for the start button
+                                     GetType(Control).GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.cboListen, {EventArgs.Empty})
                                      f.cmdStart_Click(Nothing, Nothing)
                                      Dim bis = Now.AddSeconds(warten)
                                      Do While gefunden.Count < berichte AndAlso Now < bis
@@ -237,5 +240,79 @@ Public Class DruckTests
         Assert.Contains("Herr3", gesamt)
         Assert.True(gesamt.IndexOf("Adult A Standard") < gesamt.IndexOf("page-break-before"))
         f.Close()
+    End Sub
+    <Fact>
+    Public Sub WertungsrichterzettelFuerJedenRichter()
+        TurnierAnlegen()
+        ' leaving the list box sets the dances 1 to 99; the sheets need heats (turnier_rundeneinteilung)
+        Dim b = ListeDrucken(8)
+        Assert.Single(b)
+        Dim zeilen = b(0).Rows.Cast(Of DataRow)()
+        Assert.Equal(15, zeilen.Count())
+        Assert.Equal({1, 2, 3}, zeilen.Select(Function(r) CInt(r("wertungsrichter"))).Distinct().OrderBy(Function(x) x).ToArray())
+        Assert.Contains(zeilen, Function(r) CStr(r("wertungsrichter_name")) = "B - Richter RichterB" AndAlso CStr(r("tanz_name")) = "Tango" AndAlso CStr(r("paar_03")) = "103")
+        Assert.True(Meldungen.Texte.Count = 0, String.Join(" | ", Meldungen.Texte))
+    End Sub
+
+    <Fact>
+    Public Sub FormationslisteUndStatistikZeigenDieTeilnehmer()
+        TurnierAnlegen()
+        ' 35: its report lies with the other reports; 40: qStatistik with the partners' nations
+        For Each liste In {35, 40}
+            Dim b = ListeDrucken(liste)
+            Assert.Single(b)
+            Assert.Equal({101, 102, 103}, b(0).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("paar"))).OrderBy(Function(x) x).ToArray())
+        Next
+        Assert.True(Meldungen.Texte.Count = 0, String.Join(" | ", Meldungen.Texte))
+    End Sub
+
+    <Fact>
+    Public Sub StartnummernAusDerBefuelltenStartnummernliste()
+        TurnierAnlegen()
+        Sql("DELETE FROM startnummernbasis WHERE startnummer BETWEEN 101 AND 104")
+        Sql("INSERT INTO startnummernbasis (startnummer) VALUES (101), (102), (103), (104)")
+        Aktuell.Nr = Nr
+        Dim f As New frmStartnummernlisteBefuellen
+        Meldungen.Beantworten(Sub()
+                                  f.Show()
+                                  f.txtNr.Text = CStr(Nr)
+                                  f.txtAnzReserve.Text = "0"
+                                  f.txtLeereNummern.Text = "0"
+                                  f.cmdStarten.PerformClick()
+                                  f.Close()
+                              End Sub)
+        Meldungen.Texte.Clear()
+        Dim b = ListeDrucken(45)
+        Assert.Single(b)
+        Dim zeilen = b(0).Rows.Cast(Of DataRow)().Where(Function(r) CInt(r("startnummer")) > 100 AndAlso CInt(r("startnummer")) < 105).ToList()
+        ' a number without a couple and without reserve stays off the list
+        Assert.Equal({101, 102, 103}, zeilen.Select(Function(r) CInt(r("startnummer"))).ToArray())
+        Assert.All(zeilen, Sub(r) Assert.Equal("Allgemeine A Standard", CStr(r("bewerb"))))
+        Assert.All(zeilen, Sub(r) Assert.Equal("Drucktest-Turnier", CStr(r("turnierbezeichnung"))))
+        Sql("DELETE FROM startnummernbasis WHERE startnummer BETWEEN 101 AND 104")
+    End Sub
+
+    <Fact>
+    Public Sub ProDanceExportSchreibtDieRundeNachTaenzen()
+        TurnierAnlegen()
+        Dim datei = Programm.DatenOrdner & "DRANOVAN_960001_ProDance_Ergebnis_01_01.csv"
+        If IO.File.Exists(datei) Then IO.File.Delete(datei)
+        Sql("DELETE FROM turnier_ergebnisprotanz WHERE nr = ?", Nr)
+        ' the places per dance as the skating evaluation keeps them
+        For i = 1 To 3
+            Sql("INSERT INTO turnier_ergebnisprotanz (nr, zeile, runde, startnummer, tanz, plazierung, tanz_str) VALUES (?, 1, 1, ?, 1, ?, 'LW'), (?, 1, 1, ?, 2, ?, 'TG')", Nr, 100 + i, CStr(i), Nr, 100 + i, CStr(i))
+        Next
+        PrivIniSchreiben("OffsetNennungsDb", "0", "")
+        ' without a round nothing is written
+        ListeDrucken(46, "", 0, 0)
+        Assert.False(IO.File.Exists(datei))
+        Assert.Single(Meldungen.Texte)
+        Meldungen.Texte.Clear()
+        ListeDrucken(46, "1", 0, 0)
+        Dim zeilen = IO.File.ReadAllLines(datei)
+        Assert.Equal(7, zeilen.Length)
+        Assert.Contains("960001;1;1;102;2;TG;2", zeilen)
+        Assert.Empty(Meldungen.Texte)
+        Sql("DELETE FROM turnier_ergebnisprotanz WHERE nr = ?", Nr)
     End Sub
 End Class

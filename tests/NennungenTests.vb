@@ -25,7 +25,7 @@ Public Class NennungenTests
 
     ''' <summary>Runs a handler the form keeps private, as the control's event would.</summary>
     Private Shared Sub Ausloesen(ByVal f As Object, ByVal handler As String)
-        f.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty})
+        Meldungen.Beantworten(Sub() f.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty}))
     End Sub
 
     ''' <summary>Runs the action; the first open form of type T that it shows modally gets pruefen and is closed.</summary>
@@ -91,7 +91,7 @@ Public Class NennungenTests
         Dim klub = Sql("SELECT nr FROM person WHERE zuname = 'Nt TSC'")
 
         Using f As New frmImport
-            f.Show()
+            Meldungen.Beantworten(Sub() f.Show())
             f.cmdImportNennungsDB.PerformClick()
         End Using
 
@@ -109,7 +109,7 @@ Public Class NennungenTests
         Sql("INSERT INTO import_teilnehmer (herr_zuname, herr_vorname, klub_name, klub_nr, startklasse, startklasse_nr, startnummer) VALUES ('Ntohne', 'Tom', 'Nt Klub', 0, 'Latein', 0, 0)")
 
         Using f As New frmImport
-            f.Show()
+            Meldungen.Beantworten(Sub() f.Show())
             f.cmdKlassen.PerformClick()
             ' grdQuelle lists 'Latein', 'Standard A'; grdZiel the class (Zeile 1)
             f.grdQuelle.Row = 1
@@ -146,7 +146,7 @@ Public Class NennungenTests
         IO.File.WriteAllLines(datei, {"Kopf;Zeile", "BEGINN", "31;Ntdatei;Nt Datei-Klub", "32;Ntzwei;", "ENDE", "33;Ntnachende;"})
 
         Using f As New frmImport
-            f.Show()
+            Meldungen.Beantworten(Sub() f.Show())
             f.txtDateiname.Text = datei
             Meldungen.Beantworten(Sub() f.cmdDateiImportieren.PerformClick())
         End Using
@@ -160,7 +160,7 @@ Public Class NennungenTests
         Dim datei = IO.Path.Combine(DatenOrdner, "nt-wr.csv")
         IO.File.WriteAllLines(datei, {"Buchstabe;Zuname;Vorname", "A;Ntrichter;Rita", "C;Ntrichterb;Bert;2"})
         Using f As New frmImport
-            f.Show()
+            Meldungen.Beantworten(Sub() f.Show())
             f.txtWRImportierenDateiname.Text = datei
             f.cmdWRImportieren.PerformClick()
         End Using
@@ -176,7 +176,7 @@ Public Class NennungenTests
         glbCheckInZeile = 1
         Dim f As New frmCheckIn
         Try
-            f.Show()
+            Meldungen.Beantworten(Sub() f.Show())
             ' row 1 is couple 5 (sorted by Paar): check in, then excuse couple 6
             f.grdPaare.Row = 1 : f.grdPaare.Col = 4
             Ausloesen(f, "grdPaare_ClickEvent")
@@ -198,7 +198,7 @@ Public Class NennungenTests
         glbCheckInZeile = 1
         Dim f As New frmCheckIn
         Try
-            f.Show()
+            Meldungen.Beantworten(Sub() f.Show())
             f.grdPaare.Row = 1 : f.grdPaare.Col = 1
             Dim tag As String = Nothing
             Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "grdPaare_ClickEvent"), Sub(n) tag = CStr(n.Tag)))
@@ -216,7 +216,7 @@ Public Class NennungenTests
         Sql("INSERT INTO startnummernbasis (startnummer) VALUES (12)")
         Dim hub As New frmCheckInEntryNeu
         Try
-            hub.Show()
+            Meldungen.Beantworten(Sub() hub.Show())
             Assert.True(MitDialog(Of frmStartnummernlisteBefuellen)(Sub() hub.cmdStartnummern.PerformClick(),
                                                                     Sub(s) s.cmdStarten.PerformClick()))
         Finally

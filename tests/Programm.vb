@@ -18,6 +18,7 @@ Friend Module Programm
         PrivIniSchreiben("DataDir", DatenOrdner, "")
         PrivIniSchreiben("ReportDir", ReportOrdner, "")
         PrivIniSchreiben("DbAnbindungArt", "ODBC", "")
+        PrivIniSchreiben("DbODBCDriver", "{MySQL ODBC 5.1 Driver}", "")
         ' a server named by address: start-up then skips its Windows service check, as with MYSQLOK
         PrivIniSchreiben("DbODBCServer", "127.0.0.1", "")
         PrivIniSchreiben("DebugLevel", "0", "")

@@ -18,7 +18,14 @@ Public Class StammdatenTests
                                  Catch ex As Exception
                                      fehler = ex
                                  End Try
-                                 f.Close()
+                                 Console.WriteLine("closing " & If(fehler Is Nothing, "", fehler.ToString()))
+                                 Try
+                                     f.ActiveControl = Nothing
+                                     f.Close()
+                                 Catch ex As Exception
+                                     If fehler Is Nothing Then fehler = ex
+                                     f.Dispose()
+                                 End Try
                              End Sub
         uhr.Start()
         Try
@@ -257,9 +264,12 @@ Public Class StammdatenTests
                     Sub(f)
                         Assert.Equal("920000", f.txtNr.Text)
                         Assert.Equal("D C", f.txtKlassen.Text)
+                        Console.WriteLine("T1")
                         f.txtKlassen.Text = "D C B"
                         f.txtPLZ.Text = "4020"
-                        f.cboTurnierort.Focus()
+                        Console.WriteLine("T2")
+                        f.ActiveControl = f.cboTurnierort
+                        Console.WriteLine("T3")
                         Assert.Equal(-1, f.cboTurnierort.FindStringExact("T15 Saal"))
                         Waehlen(f.cboTurnierort, "T15 Halle")
                         f.cmdSpeichern.PerformClick()

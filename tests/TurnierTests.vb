@@ -4,13 +4,18 @@ Imports System.Linq
 ''' frmTurnierklassen handlers of issue 12. Test data: tournament numbers 930000-930099.</summary>
 Public Class TurnierTests
 
-    ''' <summary>Opens a modal form through its caller, runs the work on it once it shows, then closes it.</summary>
+    ''' <summary>Opens a modal form through its caller, runs the work on it once it shows and no
+    ''' message box of its Load is open any more, then closes it.</summary>
     Private Shared Sub ImDialog(Of T As Form)(ByVal oeffnen As Action, ByVal arbeit As Action(Of T))
         Dim fehler As Exception = Nothing
+        Dim ruhig As Integer = 0
         Dim uhr As New Timer With {.Interval = 150}
         AddHandler uhr.Tick, Sub()
                                  Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                 If f Is Nothing OrElse Not f.Visible Then Return
+                                 Dim meldung = Application.OpenForms.Cast(Of Form)().Any(Function(m) m.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) IsNot Nothing)
+                                 If f Is Nothing OrElse Not f.Visible OrElse meldung Then ruhig = 0 : Return
+                                 ruhig += 1
+                                 If ruhig < 2 Then Return
                                  uhr.Stop()
                                  Try
                                      arbeit(f)
@@ -38,9 +43,10 @@ Public Class TurnierTests
         Next
     End Sub
 
-    ''' <summary>The round codes of the rounds grid (code lists WA, AA, RA).</summary>
-    Private Shared Function Code(ByVal art As String, ByVal abk As String) As Integer
-        Sql("INSERT IGNORE INTO abkuerzung (abk, text, art) VALUES (?, ?, ?)", abk, art & " " & abk, art)
+    ''' <summary>A code of the code lists (rounds grid: WA, AA, RA). The program keeps code numbers
+    ''' in Short, so a missing code is made with a small number of its own.</summary>
+    Private Shared Function Code(ByVal art As String, ByVal abk As String, ByVal nr As Integer) As Integer
+        Sql("INSERT IGNORE INTO abkuerzung (nr, abk, text, art) VALUES (?, ?, ?, ?)", nr, abk, art & " " & abk, art)
         Return CInt(Sql("SELECT nr FROM abkuerzung WHERE art = ? AND abk = ?", art, abk))
     End Function
 
@@ -49,7 +55,7 @@ Public Class TurnierTests
         Sql("INSERT INTO turnier_stammdaten (nr, ort, anz_wrichter, anzflaechen, datum) VALUES (?, 'T16 Ort', 5, 1, '2030-05-01')", nr)
         Sql("INSERT INTO turnier_klassen (nr, zeile, anz_runden, anz_paare, flaeche, stream, bezeichnung_lang) VALUES (?, 1, 1, 0, 1, 1, 'T16 Klasse')", nr)
         Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_wtg, art_auswtg, art_runde, anz_vergebene_marks) VALUES (?, 1, 1, ?, ?, ?, 0)",
-            nr, Code("WA", "M"), Code("AA", "M"), Code("RA", "F"))
+            nr, Code("WA", "A", 31611), Code("AA", "S", 31612), Code("RA", "F", 31610))
     End Sub
 
     ' ---- classes of a tournament (job 19, issue 9) ----
@@ -60,8 +66,8 @@ Public Class TurnierTests
         Const Nr As Integer = 930001
         TurnierMitKlasse(Nr)
         ' the tree's "Aktuelles Turnier (= Default)": a new class goes to the current tournament
-        AktuelleRundeSchreiben(Nr, 1, 1, 1)
-        Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
             Sub()
                 Dim f As New frmTurnierklassen With {.openNr = Nr, .openZeile = 1}
                 f.ShowDialog()
@@ -81,8 +87,8 @@ Public Class TurnierTests
             End Sub))
         Assert.Equal(7, CInt(Sql("SELECT anz_max_heat FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
         Assert.Equal("T16 geändert", CStr(Sql("SELECT bezeichnung_lang FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
-        Assert.Equal(CStr(Code("RA", "F")), CStr(Sql("SELECT art_runde FROM turnier_runden WHERE nr = ? AND zeile = 1 AND runde = 1", Nr)).Trim())
-        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM turnier_abfolge WHERE nr = ? AND zeile = 1 AND runde = 1", Nr)))
+        Assert.Equal(CStr(Code("RA", "F", 31610)), CStr(Sql("SELECT art_runde FROM turnier_runden WHERE nr = ? AND zeile = 1 AND runde = 1", Nr)).Trim())
+        Assert.True(1L = CLng(Sql("SELECT COUNT(*) FROM turnier_abfolge WHERE nr = ? AND zeile = 1 AND runde = 1", Nr)), String.Join("|", texte))
         Assert.Equal("T16 neu", CStr(Sql("SELECT bezeichnung_lang FROM turnier_klassen WHERE nr = ? AND zeile = 2", Nr)))
     End Sub
 
@@ -162,7 +168,7 @@ Public Class TurnierTests
         Dim haupt = Programm.Starten()
         Const Nr As Integer = 930010
         Aufraeumen(Nr)
-        Sql("INSERT IGNORE INTO abkuerzung (abk, text, art) VALUES ('DE', 'Deutsch', 'SP')")
+        Code("SP", "T16", 31613)
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierstammdaten)(
             Sub() haupt.mnuTurniere_Click(Nothing, Nothing),
             Sub(f)
@@ -172,6 +178,8 @@ Public Class TurnierTests
                 f.txtOrt.Text = "T16 Neustadt"
                 f.txtDatum.Text = "01.06.2030"
                 f.txtAnzWRichter.Text = "5"
+                f.cboSprache.SelectedIndex = f.cboSprache.FindStringExact("SP T16")
+                Assert.True(f.cboSprache.SelectedIndex > 0, String.Join("|", f.cboSprache.Items.Cast(Of Object).Select(Function(i) i.ToString())))
                 f.cmdSpeichern.PerformClick()
                 Assert.Equal("T16 Neustadt", CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = ?", Nr)))
                 Sql("INSERT INTO turnier_klassen (nr, zeile) VALUES (?, 1)", Nr)
