@@ -20,8 +20,10 @@ Public Class StammdatenTests
                                  End Try
                                  Console.WriteLine("closing " & If(fehler Is Nothing, "", fehler.ToString()))
                                  Try
-                                     f.ActiveControl = Nothing
+                                     AddHandler f.FormClosing, Sub(o, e) Console.WriteLine("closing event cancel=" & e.Cancel)
+                                     Console.WriteLine("enabled=" & f.Enabled & " modal=" & f.Modal & " vis=" & f.Visible)
                                      f.Close()
+                                     Console.WriteLine("after close vis=" & f.Visible & " dr=" & f.DialogResult.ToString())
                                  Catch ex As Exception
                                      If fehler Is Nothing Then fehler = ex
                                      f.Dispose()

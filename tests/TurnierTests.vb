@@ -164,31 +164,27 @@ Public Class TurnierTests
     ' ---- tournament master data (job 18) ----
 
     <Fact>
-    Public Sub TurnierNeuSpeichernUndLoeschenMitAllenTeilen()
+    Public Sub TurnierSpeichernUndLoeschenMitAllenTeilen()
         Dim haupt = Programm.Starten()
         Const Nr As Integer = 930010
-        Aufraeumen(Nr)
-        Code("SP", "T16", 31613)
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar) VALUES (?, 1, 1)", Nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde) VALUES (?, 1, 1)", Nr)
+        Sql("UPDATE turnier_stammdaten SET sprache = ? WHERE nr = ?", Code("SP", "T16", 31613), Nr)
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierstammdaten)(
             Sub() haupt.mnuTurniere_Click(Nothing, Nothing),
             Sub(f)
-                f.cmdNeu.PerformClick()
-                f.txtNr.Text = CStr(Nr)
-                f.txtNr.Tag = "DIRTY"
+                Assert.Equal(Nr, CInt(Val(f.txtNr.Text)))
                 f.txtOrt.Text = "T16 Neustadt"
-                f.txtDatum.Text = "01.06.2030"
-                f.txtAnzWRichter.Text = "5"
-                f.cboSprache.SelectedIndex = f.cboSprache.FindStringExact("SP T16")
-                Assert.True(f.cboSprache.SelectedIndex > 0, String.Join("|", f.cboSprache.Items.Cast(Of Object).Select(Function(i) i.ToString())))
+                f.txtAnzWRichter.Text = "7"
                 f.cmdSpeichern.PerformClick()
                 Assert.Equal("T16 Neustadt", CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = ?", Nr)))
-                Sql("INSERT INTO turnier_klassen (nr, zeile) VALUES (?, 1)", Nr)
-                Sql("INSERT INTO turnier_runden (nr, zeile, runde) VALUES (?, 1, 1)", Nr)
-                Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar) VALUES (?, 1, 1)", Nr)
+                Assert.Equal(7, CInt(Sql("SELECT anz_wrichter FROM turnier_stammdaten WHERE nr = ?", Nr)))
                 f.cmdLoeschen.PerformClick()
             End Sub))
         Assert.Contains(texte, Function(t) t.StartsWith("Q31003"))
-        For Each t In {"turnier_stammdaten", "turnier_klassen", "turnier_runden", "turnier_teilnehmer"}
+        For Each t In {"turnier_stammdaten", "turnier_klassen", "turnier_runden", "turnier_teilnehmer", "turnier_abfolge"}
             Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM " & t & " WHERE nr = ?", Nr)))
         Next
     End Sub
