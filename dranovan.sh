@@ -41,9 +41,9 @@ create_databases() {
   if [ -f stubs/nennungen/nennungen.sql ] && ! mysql -uroot -proot -e 'use nennungen' >/dev/null 2>&1; then
     mysql -uroot -proot -e 'CREATE DATABASE nennungen CHARACTER SET utf8mb4'
     mysql -uroot -proot nennungen < stubs/nennungen/nennungen.sql
-    # the login frmImport sends to the entries server
-    mysql -uroot -proot -e "CREATE USER IF NOT EXISTS '<db-user>'@'localhost' IDENTIFIED BY '<db-password>'; GRANT SELECT ON nennungen.* TO '<db-user>'@'localhost';"
   fi
+  # the login frmImport sends to the entries server
+  mysql -uroot -proot -e "CREATE USER IF NOT EXISTS '<db-user>'@'localhost' IDENTIFIED BY '<db-password>'; GRANT SELECT ON nennungen.* TO '<db-user>'@'localhost';"
 }
 
 register_odbc() {

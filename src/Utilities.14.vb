@@ -153,8 +153,8 @@ Partial Module Utilities
 						If xGrid.columns(xCol).Name = "" Then
 							xGrid.columns(xCol).Name = xHeader
 						End If
-						xGrid.Columns(xCol).Width = xWidth
-						' A width of 0 hides the column as well as shrinking it.
+						' A width of 0 hides the column; a DataGridView column cannot be narrower than its MinimumWidth.
+						If xWidth <> 0 Then xGrid.Columns(xCol).Width = xWidth
 						If xWidth = 0 Then
 							xGrid.Columns(xCol).Visible = False
 						End If

@@ -158,7 +158,7 @@ Err_Renamed:
         MsgBox("[DbVarToTbl]: " + CStr(Err.Number) + ": " + Err.Description)
         ' The type, the value and the error text are passed to DoMsg. On a retry, xVar now holds
         ' this message.
-        xVar = "[" & xType & "]: " & xVar & " - " & Err.Number & ": " & Err.Description
+        xVar = "[" & xType & "]: " & xVar.ToString & " - " & Err.Number & ": " & Err.Description
         HWS.Antwort = DoMsg(31067, xVar, Nothing)
         HWS.Antwort = DoMsg(31051, Nothing, Nothing)
         If HWS.Antwort = vbYes Then

@@ -155,17 +155,20 @@ Partial Friend Class frmImport
 		DbXCloseRecordset(rsImport)
 		If nStartnummer > nMax Then nMax = nStartnummer
 
-		rsImport = DbXOpenRecordset(dbDRANOVAN, "SELECT * FROM Import_Teilnehmer WHERE Startnummer = 0 OR Startnummer IS NULL ORDER BY Startklasse_Nr, Herr_Zuname, Herr_Vorname;", DAO.RecordsetTypeEnum.dbOpenDynaset, Me, Nothing, 0, Nothing)
+		rsImport = DbXOpenRecordset(dbDRANOVAN, "SELECT Nr FROM Import_Teilnehmer WHERE Startnummer = 0 OR Startnummer IS NULL ORDER BY Startklasse_Nr, Herr_Zuname, Herr_Vorname;", DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, Nothing, 0, Nothing)
+		qd = dbDRANOVAN.CreateQueryDef("", "UPDATE Import_Teilnehmer SET Startnummer = pStartnummer WHERE Nr = pNr;")
 		nAnz = 0
 		Do Until rsImport.EOF
 			nMax = nMax + 1
 			nAnz = nAnz + 1
-			DbXEdit(rsImport)
-			DbKonToTbl(rsImport, nMax, "Startnummer")
-			DbXUpdate(rsImport)
+			DbTblToKon(rsImport, nStartnummer, "Nr")
+			qd.Parameters("pStartnummer").Value = nMax
+			qd.Parameters("pNr").Value = nStartnummer
+			qd.Execute()
 			rsImport.MoveNext()
 		Loop
 		DbXCloseRecordset(rsImport)
+		qd.Close()
 		stbMeldung.Text = nAnz & " Startnummern vergeben"
 	End Sub
 

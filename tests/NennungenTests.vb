@@ -30,12 +30,12 @@ Public Class NennungenTests
 
     ''' <summary>Runs the action; the first open form of type T that it shows modally gets pruefen and is closed.</summary>
     Private Shared Function MitDialog(Of T As Form)(ByVal aktion As Action, ByVal pruefen As Action(Of T)) As Boolean
-        Dim gesehen As Boolean
+        Dim gesehen As Form = Nothing
         Dim uhr As New Timer With {.Interval = 200}
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf f Is T AndAlso f.Modal AndAlso Not gesehen Then
-                                         gesehen = True
+                                     If TypeOf f Is T AndAlso f.Modal AndAlso gesehen Is Nothing Then
+                                         gesehen = f
                                          uhr.Stop()
                                          Try
                                              pruefen(DirectCast(f, T))
@@ -52,7 +52,9 @@ Public Class NennungenTests
             uhr.Stop()
             uhr.Dispose()
         End Try
-        Return gesehen
+        ' a dialog's form is not disposed by Close; left to the finalizer it would reach its disposed owner
+        If gesehen IsNot Nothing Then gesehen.Dispose()
+        Return gesehen IsNot Nothing
     End Function
 
     Private Shared Sub PaarAnlegen(ByVal paar As Integer, ByVal herr As String, ByVal dame As String)
@@ -108,8 +110,9 @@ Public Class NennungenTests
         Sql("INSERT INTO import_teilnehmer (herr_zuname, herr_vorname, dame_zuname, dame_vorname, klub_name, klub_nr, startklasse, startklasse_nr, startnummer) VALUES ('NTHUBER', 'MAX', 'NTHUBER', 'LEA', 'Nt Klub', 0, 'Standard A', 0, 0)")
         Sql("INSERT INTO import_teilnehmer (herr_zuname, herr_vorname, klub_name, klub_nr, startklasse, startklasse_nr, startnummer) VALUES ('Ntohne', 'Tom', 'Nt Klub', 0, 'Latein', 0, 0)")
 
-        Using f As New frmImport
-            Meldungen.Beantworten(Sub() f.Show())
+        Meldungen.Beantworten(Sub()
+          Using f As New frmImport
+            f.Show()
             f.cmdKlassen.PerformClick()
             ' grdQuelle lists 'Latein', 'Standard A'; grdZiel the class (Zeile 1)
             f.grdQuelle.Row = 1
@@ -126,7 +129,8 @@ Public Class NennungenTests
             f.txtNr.Text = CStr(TNr)
             f.cmdStart.PerformClick()
             Assert.Contains("1 ohne Klasse", f.stbMeldung.Text)
-        End Using
+          End Using
+        End Sub)
 
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ?", TNr)))
         Assert.Equal(klub, Sql("SELECT tt.club FROM turnier_teilnehmer tt JOIN einzelperson h ON h.nr = tt.herr JOIN einzelperson d ON d.nr = tt.dame WHERE tt.nr = ? AND tt.zeile = 1 AND tt.paar >= 1 AND h.zuname = 'Nthuber' AND h.vorname = 'Max' AND d.vorname = 'Lea'", TNr))

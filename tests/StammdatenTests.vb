@@ -11,6 +11,7 @@ Public Class StammdatenTests
         Dim uhr As New Timer With {.Interval = 150}
         AddHandler uhr.Tick, Sub()
                                  Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                 Console.WriteLine("tick " & If(f Is Nothing, "-", f.Visible & " " & f.Enabled))
                                  If f Is Nothing OrElse Not f.Visible Then Return
                                  uhr.Stop()
                                  Try
@@ -18,12 +19,8 @@ Public Class StammdatenTests
                                  Catch ex As Exception
                                      fehler = ex
                                  End Try
-                                 Console.WriteLine("closing " & If(fehler Is Nothing, "", fehler.ToString()))
                                  Try
-                                     AddHandler f.FormClosing, Sub(o, e) Console.WriteLine("closing event cancel=" & e.Cancel)
-                                     Console.WriteLine("enabled=" & f.Enabled & " modal=" & f.Modal & " vis=" & f.Visible)
                                      f.Close()
-                                     Console.WriteLine("after close vis=" & f.Visible & " dr=" & f.DialogResult.ToString())
                                  Catch ex As Exception
                                      If fehler Is Nothing Then fehler = ex
                                      f.Dispose()
@@ -266,12 +263,9 @@ Public Class StammdatenTests
                     Sub(f)
                         Assert.Equal("920000", f.txtNr.Text)
                         Assert.Equal("D C", f.txtKlassen.Text)
-                        Console.WriteLine("T1")
                         f.txtKlassen.Text = "D C B"
                         f.txtPLZ.Text = "4020"
-                        Console.WriteLine("T2")
                         f.ActiveControl = f.cboTurnierort
-                        Console.WriteLine("T3")
                         Assert.Equal(-1, f.cboTurnierort.FindStringExact("T15 Saal"))
                         Waehlen(f.cboTurnierort, "T15 Halle")
                         f.cmdSpeichern.PerformClick()
