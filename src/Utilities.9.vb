@@ -141,7 +141,7 @@ DbTableToMenu_Fehler:
                 ' For a plain value rather than a control, Int16 and Int32 are reset to 0 and
                 ' everything else to "".
                 Select Case xCtl.GetType.Name
-                    Case "Int16", "Int32"
+                    Case "Int16", "Int32", "Int64"
                         xCtl = 0
                     Case Else
                         xCtl = ""
@@ -195,7 +195,7 @@ DbTableToMenu_Fehler:
                             End Select
 
                         Case 12
-                            xCtl.MaximumSize = 32000
+                            xCtl.MaxLength = 32000
                     End Select
                 End If
                 Select Case xArt

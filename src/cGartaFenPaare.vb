@@ -41,8 +41,8 @@ Class cGartaFenPaare
     Private hZeile As String
     Public Function OpenFile()
         xNr = Aktuell.Nr
-        ' The file must sit in the same folder as the tournament database.
-        xDateiname = ExtractPfad(DRANOVANDbName) & "\gartafen_paare.csv"
+        ' The file is read from the data folder (DataDir) the download writes it to.
+        xDateiname = DRANOVANDbName & "gartafen_paare.csv"
         hDateiNr = SeqFileOpen(xDateiname, "INPUT", "READ")
         ' Reads the first record right away, so the fields hold record 1 after opening. For an
         ' empty file, OePEOF is already True.

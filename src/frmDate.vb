@@ -278,27 +278,27 @@ Friend Class frmDate
                 tmpFirstWkDay = Val("1" & WinDatTZ & VB6.Format(Str(Month(DateInfo.thisDate)) & WinDatTZ & Str(Year(DateInfo.thisDate)), "w")) - 1
             Case "mdy"
                 tmpFirstWkDay = Val(VB6.Format(Str(Month(DateInfo.thisDate)) & WinDatTZ & "1" & WinDatTZ & Str(Year(DateInfo.thisDate)), "w")) - 1
-            Case "dmy"
+            Case "ymd"
                 tmpFirstWkDay = Val(VB6.Format(Str(Year(DateInfo.thisDate)) & WinDatTZ & Str(Month(DateInfo.thisDate)) & WinDatTZ & "1", "w")) - 1
             Case Else
                 X = DoMsg(31010, "", Nothing)
         End Select
 
         'Remove the select box of old day
-        lblDay(tmpFirstWkDay + DateAndTime.Day(DateInfo.thisDate) - 1).BorderStyle = Windows.Forms.BorderStyle.None
+        lblDay(curIndex).BorderStyle = Windows.Forms.BorderStyle.None
 
         Select Case WinDatRF
             Case "dmy"
                 DateInfo.thisDate = lblDay(Index).Text & WinDatTZ & Str(Month(DateInfo.thisDate)) & WinDatTZ & Str(Year(DateInfo.thisDate))
             Case "mdy"
                 DateInfo.thisDate = Str(Month(DateInfo.thisDate)) & WinDatTZ & lblDay(Index).Text & WinDatTZ & Str(Year(DateInfo.thisDate))
-            Case "dmy"
+            Case "ymd"
                 DateInfo.thisDate = Str(Year(DateInfo.thisDate)) & WinDatTZ & Str(Month(DateInfo.thisDate)) & WinDatTZ & lblDay(Index).Text
             Case Else
                 X = DoMsg(31010, "", Nothing)
         End Select
 
-        lblDay(tmpFirstWkDay + Val(lblDay(Index).Text) - 1).BorderStyle = Windows.Forms.BorderStyle.Fixed3D
+        lblDay(Index).BorderStyle = Windows.Forms.BorderStyle.Fixed3D
 
 
         curIndex = Index

@@ -336,4 +336,105 @@ Public Class GeraeteTests
         Assert.Contains(vbCrLf & "12 - ", f.lblAnzeige.Text)
         f.Close()
     End Sub
+
+    ''' <summary>Runs the board's timer once, as its interval would.</summary>
+    Private Shared Function TafelTick(ByVal tafel As frmAnzeigetafel) As List(Of String)
+        Return Meldungen.Beantworten(Sub() tafel.GetType().GetMethod("timerAnzeigetafel_Tick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tafel, {Nothing, EventArgs.Empty}))
+    End Function
+
+    <Fact>
+    Public Sub AnzeigetafelWechseltZwischenLayouts()
+        Dim haupt = TurnierAnlegen()
+        Dim datei = Programm.DatenOrdner & "anzeige.ini"
+        PrivIniSchreiben("RemoteAnzeigeDateinameLokal", datei, "")
+        PrivIniSchreiben("RemoteAktuellDateinameLokal", Programm.DatenOrdner & "keine-aktuell.ini", "")
+        File.Delete(Programm.DatenOrdner & "anzeige.lock")
+        File.WriteAllLines(datei, {"FORM=frmAnzeigetafel002", "TITLE1=Ergebnis", "P01=1. Paar 11", "P02=2. Paar 12"})
+        haupt.AnzeigetafelToolStripMenuItem.PerformClick()
+        Dim tafel = Application.OpenForms.OfType(Of frmAnzeigetafel)().Single()
+        Dim texte = TafelTick(tafel)
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Dim b2 = Application.OpenForms.OfType(Of frmAnzeigetafel002)().Single()
+        Assert.Equal("Ergebnis", b2.lblTitel1.Text)
+        Assert.Equal("2. Paar 12", CStr(b2.gridAnzeige1.Item("TEXT", 1).Value))
+        ' a new file naming layout 004 closes 002 and fills the three blocks of 004
+        File.WriteAllLines(datei, {"FORM=frmAnzeigetafel004", "TITLE3=Runde 2", "CT3_1=Paar", "C3_1=11;12"})
+        File.SetLastWriteTime(datei, Date.Now.AddMinutes(1))
+        texte = TafelTick(tafel)
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Assert.Empty(Application.OpenForms.OfType(Of frmAnzeigetafel002)())
+        Dim b4 = Application.OpenForms.OfType(Of frmAnzeigetafel004)().Single()
+        Assert.Equal("Runde 2", b4.lblTitel3.Text)
+        Assert.Equal("Paar", CStr(b4.gridAnzeige3.Item("CT1", 0).Value))
+        Assert.Equal("12", CStr(b4.gridAnzeige3.Item(2, 0).Value))
+        tafel.Close() : b4.Close() : Application.OpenForms.OfType(Of frmAnzeigetafel003)().Single().Close()
+    End Sub
+
+    <Fact>
+    Public Sub HeatanzeigeZeigtPaarUndLogosJeZeile()
+        Dim haupt = TurnierAnlegen()
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde, reihenfolge) VALUES (?, 1, 11, 1, 1), (?, 1, 12, 1, 2)", Nr, Nr)
+        BilderAnlegen("heats")
+        ' logo 1 in the top row, logo 2 in the bottom row
+        Sql("UPDATE grafik SET `heats-zeile` = IF(heats = 1, 1, 4) WHERE turnier = ?", Nr)
+        Dim texte = Meldungen.Beantworten(Sub() haupt.mnuHeatanzeige.PerformClick())
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Dim f = Application.OpenForms.OfType(Of frmHeatanzeige)().Single()
+        Assert.Equal("11", f.lblText2.Text)
+        Assert.Equal(80, f.imgLogos01(1).Image.Width)
+        Assert.True(f.imgLogos01(0).Top < f.lblText1.Top AndAlso f.imgLogos01(1).Top > f.lblText2.Top)
+        f.Close()
+    End Sub
+
+    ' ---- jobs 61, 69: reading a judge's scores from the SD card and from the net share ----
+
+    ''' <summary>The score file's records hold the tournament number in four digits.</summary>
+    Private Const KurzNr As Integer = 9750
+
+    ''' <summary>The test tournament under a four-digit number with two couples and two dances; judge 1's
+    ''' score file written by the program's own writer with preset marks (couple 11 gets 1, 12 gets 2).</summary>
+    Private Shared Function WertungDbErzeugen() As String
+        TurnierAnlegen()
+        For Each t In {"turnier_stammdaten", "turnier_klassen", "turnier_runden", "turnier_abfolge", "turnier_wertungsrichter", "turnier_wr_aktion", "turnier_wr_aktion_tanz", "wertung", "turnier_teilnehmer"}
+            Sql("DELETE FROM " & t & " WHERE nr = ?", KurzNr)
+            Sql("UPDATE " & t & " SET nr = ? WHERE nr = ?", KurzNr, Nr)
+        Next
+        Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (970051, 'LW', 'Langsamer Walzer', 'Slow Waltz', 'GERAETETEST'), (970052, 'T', 'Tango', 'Tango', 'GERAETETEST')")
+        Sql("UPDATE turnier_runden SET taenze_in_runde = '970051;970052' WHERE nr = ?", KurzNr)
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde, reihenfolge) VALUES (?, 1, 11, 1, 1), (?, 1, 12, 1, 2)", KurzNr, KurzNr)
+        Aktuell.Nr = KurzNr : PrivIniSchreiben("Nr", CStr(KurzNr), "")
+        Aktuell.PDAWertungenErzeugen = "J"
+        PDA.WertungDbSchreibenGesamt(KurzNr, 1, 1, 1, 1, 1, 2, 0, 0, New frmPDAtauschen)
+        Aktuell.PDAWertungenErzeugen = "N"
+        ' the judge has scored: the card is to be read back
+        Sql("UPDATE turnier_wr_aktion SET aktion = 2 WHERE nr = ? AND wrichter = 1", KurzNr)
+        Return Programm.DatenOrdner & KurzNr & "010101DRANOVAN_WertungDB.txt"
+    End Function
+
+    <Fact>
+    Public Sub SdKarteLiestWertungenEin()
+        Dim datei = WertungDbErzeugen()
+        File.Copy(datei, Karte & "DRANOVAN_WertungDB.txt", True)
+        File.WriteAllText(Karte & "DRANOVAN-PDA.txt", "")
+        File.WriteAllText(Karte & "WR0101.txt", "")
+        Dim texte = Meldungen.Beantworten(Sub() PDA.SDKarteScannen("ONCE", False, 0))
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Assert.Equal(1.0, CDbl(Sql("SELECT platz_01 FROM wertung WHERE nr = ? AND wrichter = 1 AND startnummer = 11", KurzNr)))
+        Assert.Equal(2.0, CDbl(Sql("SELECT platz_02 FROM wertung WHERE nr = ? AND wrichter = 1 AND startnummer = 12", KurzNr)))
+        Assert.Equal(99, CInt(Sql("SELECT aktion FROM turnier_wr_aktion WHERE nr = ? AND wrichter = 1", KurzNr)))
+    End Sub
+
+    <Fact>
+    Public Sub NetShareLiestWertungsdateiEin()
+        Dim datei = WertungDbErzeugen()
+        For Each d In Directory.GetFiles(NetShare) : File.Delete(d) : Next
+        Dim name = NetShare & "Net_WDb_" & KurzNr & "_001_001_001_01"
+        File.Copy(datei, name & ".txt")
+        File.WriteAllText(name & ".lock", "")
+        Dim texte = Meldungen.Beantworten(Sub() PDA.NetShareScannen("ONCE", False, 0, 1))
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Assert.Equal(1.0, CDbl(Sql("SELECT platz_02 FROM wertung WHERE nr = ? AND wrichter = 1 AND startnummer = 11", KurzNr)))
+        Assert.Equal(2.0, CDbl(Sql("SELECT platz_01 FROM wertung WHERE nr = ? AND wrichter = 1 AND startnummer = 12", KurzNr)))
+        Assert.False(File.Exists(name & ".lock"))
+    End Sub
 End Class

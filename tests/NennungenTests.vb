@@ -3,19 +3,21 @@ Imports DRANOVAN
 Imports Xunit
 
 ''' <summary>
-''' Entries, imports (frmImport) and check-in (frmCheckIn, the check-in hub), tournaments 940000-940099.
+''' Entries, imports (frmImport) and check-in (frmCheckIn, the check-in hub), tournaments 31300-31399 (persons, clubs and abbreviations with ids 31300-31399).
 ''' </summary>
 Public Class NennungenTests
 
-    Private Const TNr As Integer = 940001
+    Private Const TNr As Integer = 31301
 
     Public Sub New()
         Programm.Starten()
-        For Each t In {"turnier_teilnehmer", "turnier_klassen", "turnier_stammdaten", "turnier_wertungsrichter"}
-            Sql("DELETE FROM " & t & " WHERE nr BETWEEN 940000 AND 940099")
+        For Each t In {"turnier_teilnehmer", "turnier_klassen", "turnier_stammdaten", "turnier_wertungsrichter", "turnier_abfolge", "einzelperson", "person", "abkuerzung"}
+            Sql("DELETE FROM " & t & " WHERE nr BETWEEN 31300 AND 31399")
         Next
         Sql("DELETE FROM einzelperson WHERE zuname LIKE 'Nt%'")
         Sql("DELETE FROM person WHERE zuname LIKE 'Nt%'")
+        Sql("DELETE FROM wdsf_paare WHERE herr_min LIKE 'NT%'")
+        Sql("DELETE FROM wdsf_weltrangliste WHERE min_herr LIKE 'NT%'")
         Sql("DELETE FROM import_teilnehmer")
         Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, nenngeld) VALUES (?, 'Nennungen-Test', 0)", TNr)
         Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang, flaeche, zusammen_mit) VALUES (?, 1, 'Nt Klasse 1', 1, 0)", TNr)
@@ -24,9 +26,9 @@ Public Class NennungenTests
     End Sub
 
     ''' <summary>Runs a handler the form keeps private, as the control's event would.</summary>
-    Private Shared Sub Ausloesen(ByVal f As Object, ByVal handler As String)
-        Meldungen.Beantworten(Sub() f.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty}))
-    End Sub
+    Private Shared Function Ausloesen(ByVal f As Object, ByVal handler As String, Optional ByVal antwort As DialogResult = DialogResult.Yes) As List(Of String)
+        Return Meldungen.Beantworten(Sub() f.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(f, {Nothing, EventArgs.Empty}), antwort)
+    End Function
 
     ''' <summary>Runs the action; the first open form of type T that it shows modally gets pruefen and is closed.</summary>
     Private Shared Function MitDialog(Of T As Form)(ByVal aktion As Action, ByVal pruefen As Action(Of T)) As Boolean
@@ -57,12 +59,34 @@ Public Class NennungenTests
         Return gesehen IsNot Nothing
     End Function
 
+    ''' <summary>A couple with start number paar (below 40) in class 1; the man is person 31300 + 2 * paar, the lady the next.</summary>
     Private Shared Sub PaarAnlegen(ByVal paar As Integer, ByVal herr As String, ByVal dame As String)
-        Sql("INSERT INTO einzelperson (zuname, vorname, geschlecht) VALUES (?, 'Hans', 'M')", herr)
-        Dim h = Sql("SELECT MAX(nr) FROM einzelperson WHERE zuname = ?", herr)
-        Sql("INSERT INTO einzelperson (zuname, vorname, geschlecht) VALUES (?, 'Eva', 'W')", dame)
-        Dim d = Sql("SELECT MAX(nr) FROM einzelperson WHERE zuname = ?", dame)
-        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, checkedin, entschuldigt) VALUES (?, 1, ?, ?, ?, 0, 0)", TNr, paar, h, d)
+        Dim h = 31300 + 2 * paar
+        Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht) VALUES (?, ?, 'Hans', 'M'), (?, ?, 'Eva', 'W')", h, herr, h + 1, dame)
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, checkedin, entschuldigt, runde) VALUES (?, 1, ?, ?, ?, 0, 0, 1)", TNr, paar, h, h + 1)
+    End Sub
+
+    ''' <summary>Selects the combo entry whose ItemData is nr.</summary>
+    Private Shared Sub Waehlen(ByVal c As ComboBox, ByVal nr As Integer)
+        For i = 0 To c.Items.Count - 1
+            If Microsoft.VisualBasic.Compatibility.VB6.GetItemData(c, i) = nr Then c.SelectedIndex = i : Return
+        Next
+        Throw New Xunit.Sdk.XunitException("nicht in der Liste: " & nr)
+    End Sub
+
+    ''' <summary>Opens the entries of class 1 as the tournament tree does (without ShowDialog).</summary>
+    Private Shared Function NennungenOeffnen() As frmNennungen
+        glbNennungenNr = TNr
+        glbNennungenZeile = 1
+        Dim f As New frmNennungen
+        Meldungen.Beantworten(Sub() f.Show())
+        Return f
+    End Function
+
+    Private Shared Sub Schliessen(ByVal f As Form)
+        Meldungen.Beantworten(Sub() f.Close())
+        glbNennungenNr = 0
+        glbNennungenZeile = 0
     End Sub
 
     Private Shared Sub NennungsDb(ByVal text As String, ByVal ParamArray werte() As Object)
@@ -84,12 +108,12 @@ Public Class NennungenTests
         NennungsDb("DELETE FROM T_Paar WHERE Paar_ID LIKE 'Nt-%'")
         NennungsDb("DELETE FROM klubs WHERE name LIKE 'Nt%'")
         NennungsDb("INSERT INTO T_Turniere (Turnier, TurnierNr, DRANOVANNr) VALUES ('Nt-Standard', 1, ?)", TNr)
-        NennungsDb("INSERT INTO klubs (name, fremdkey01) VALUES ('Nt TSC', '940077')")
+        NennungsDb("INSERT INTO klubs (name, fremdkey01) VALUES ('Nt TSC', '31377')")
         NennungsDb("INSERT INTO T_Paar (Paar_ID, HNachname, HVorname, DNachname, DVorname, klub) VALUES ('Nt-1', 'Ntmaier', 'Karl', 'Ntmaier', 'Anna', 'Nt TSC')")
         NennungsDb("INSERT INTO T_Paar (Paar_ID, HNachname, HVorname, DNachname, DVorname, klub) VALUES ('Nt-2', 'Ntberg', 'Olaf', 'Ntberg', 'Ida', 'Nt Unbekannt')")
         NennungsDb("INSERT INTO T_Paar_Turnier (Turniername, Paar_ID, Startnummer, eingecheckt) VALUES ('Nt-Standard', 'Nt-1', 17, 1)")
         NennungsDb("INSERT INTO T_Paar_Turnier (Turniername, Paar_ID, Startnummer, eingecheckt) VALUES ('Nt-Standard', 'Nt-2', 1001, 0)")
-        Sql("INSERT INTO person (zuname, code_1, code_6) VALUES ('Nt TSC', 1, 940077)")
+        Sql("INSERT INTO person (nr, zuname, code_1, code_6) VALUES (31360, 'Nt TSC', 1, 31377)")
         Dim klub = Sql("SELECT nr FROM person WHERE zuname = 'Nt TSC'")
 
         Using f As New frmImport
@@ -105,7 +129,7 @@ Public Class NennungenTests
 
     <Fact>
     Public Sub ZuordnenStartnummernUndStartLegenPaareAn()
-        Sql("INSERT INTO person (zuname, code_1) VALUES ('Nt Klub', 1)")
+        Sql("INSERT INTO person (nr, zuname, code_1) VALUES (31361, 'Nt Klub', 1)")
         Dim klub = Sql("SELECT nr FROM person WHERE zuname = 'Nt Klub'")
         Sql("INSERT INTO import_teilnehmer (herr_zuname, herr_vorname, dame_zuname, dame_vorname, klub_name, klub_nr, startklasse, startklasse_nr, startnummer) VALUES ('NTHUBER', 'MAX', 'NTHUBER', 'LEA', 'Nt Klub', 0, 'Standard A', 0, 0)")
         Sql("INSERT INTO import_teilnehmer (herr_zuname, herr_vorname, klub_name, klub_nr, startklasse, startklasse_nr, startnummer) VALUES ('Ntohne', 'Tom', 'Nt Klub', 0, 'Latein', 0, 0)")
@@ -138,13 +162,13 @@ Public Class NennungenTests
 
     <Fact>
     Public Sub DateiImportNachFeldzuordnung()
-        Sql("DELETE FROM interface_feld WHERE nr = 940001")
-        Sql("DELETE FROM interface_stammdaten WHERE nr = 940001")
-        Sql("INSERT INTO interface_stammdaten (nr, name, type) VALUES (940001, 'ÖTSV-Nennungen', 2)")
-        Sql("INSERT INTO interface_feld (nr, zeile, ziel_tabelle, ziel_feld, quell_start, beginn_bedingung, ende_bedingung) VALUES (940001, 1, 'Import_Teilnehmer', 'Startnummer', 1, 'BEGINN', 'ENDE')")
-        Sql("INSERT INTO interface_feld (nr, zeile, ziel_tabelle, ziel_feld, quell_start) VALUES (940001, 2, 'Import_Teilnehmer', 'Herr_Zuname', 2)")
-        Sql("INSERT INTO interface_feld (nr, zeile, ziel_tabelle, ziel_feld, quell_start, normalisieren, norm_tabelle, norm_feld, norm_key) VALUES (940001, 3, 'Import_Teilnehmer', 'Klub_Nr', 3, 'J', 'Person', 'Zuname', 'Nr')")
-        Sql("INSERT INTO person (zuname, code_1) VALUES ('Nt Datei-Klub', 1)")
+        Sql("DELETE FROM interface_feld WHERE nr = 31301")
+        Sql("DELETE FROM interface_stammdaten WHERE nr = 31301")
+        Sql("INSERT INTO interface_stammdaten (nr, name, type) VALUES (31301, 'ÖTSV-Nennungen', 2)")
+        Sql("INSERT INTO interface_feld (nr, zeile, ziel_tabelle, ziel_feld, quell_start, beginn_bedingung, ende_bedingung) VALUES (31301, 1, 'Import_Teilnehmer', 'Startnummer', 1, 'BEGINN', 'ENDE')")
+        Sql("INSERT INTO interface_feld (nr, zeile, ziel_tabelle, ziel_feld, quell_start) VALUES (31301, 2, 'Import_Teilnehmer', 'Herr_Zuname', 2)")
+        Sql("INSERT INTO interface_feld (nr, zeile, ziel_tabelle, ziel_feld, quell_start, normalisieren, norm_tabelle, norm_feld, norm_key) VALUES (31301, 3, 'Import_Teilnehmer', 'Klub_Nr', 3, 'J', 'Person', 'Zuname', 'Nr')")
+        Sql("INSERT INTO person (nr, zuname, code_1) VALUES (31362, 'Nt Datei-Klub', 1)")
         Dim klub = Sql("SELECT nr FROM person WHERE zuname = 'Nt Datei-Klub'")
         Dim datei = IO.Path.Combine(DatenOrdner, "nt-nennungen.csv")
         IO.File.WriteAllLines(datei, {"Kopf;Zeile", "BEGINN", "31;Ntdatei;Nt Datei-Klub", "32;Ntzwei;", "ENDE", "33;Ntnachende;"})

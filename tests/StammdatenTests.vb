@@ -8,11 +8,11 @@ Public Class StammdatenTests
     ''' <summary>Opens a modal form through its caller, runs the work on it once it shows, then closes it.</summary>
     Private Shared Sub ImDialog(Of T As Form)(ByVal oeffnen As Action, ByVal arbeit As Action(Of T))
         Dim fehler As Exception = Nothing
+        Dim f As T = Nothing
         Dim uhr As New Timer With {.Interval = 150}
         AddHandler uhr.Tick, Sub()
-                                 Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                 Console.WriteLine("tick " & If(f Is Nothing, "-", f.Visible & " " & f.Enabled))
-                                 If f Is Nothing OrElse Not f.Visible Then Return
+                                 f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                 If f Is Nothing OrElse Not f.Visible OrElse Not f.Enabled Then Return
                                  uhr.Stop()
                                  Try
                                      arbeit(f)
@@ -32,6 +32,8 @@ Public Class StammdatenTests
         Finally
             uhr.Stop()
             uhr.Dispose()
+            ' a form shown with ShowDialog stays undisposed after Close
+            If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
         End Try
         If fehler IsNot Nothing Then Throw New Exception("im Dialog: " & fehler.Message, fehler)
     End Sub
@@ -270,7 +272,7 @@ Public Class StammdatenTests
                         Waehlen(f.cboTurnierort, "T15 Halle")
                         f.cmdSpeichern.PerformClick()
                     End Sub))
-            Assert.Empty(texte)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Finally
             Global_Renamed.Aktuell.Nr = alt
         End Try
@@ -296,5 +298,39 @@ Public Class StammdatenTests
                 End Sub))
         Assert.Empty(texte)
         Assert.Equal("T15 Pokal und Urkunde", CStr(Sql("SELECT text FROM turnier_preisebasis WHERE nr = 920000 AND platz = 1 AND type = 2")))
+    End Sub
+    ' ---- helper dialogs ----
+
+    ''' <summary>Raises a control's own Click or DoubleClick, as a mouse click on it does.</summary>
+    Private Shared Sub Klicken(ByVal c As Control, Optional ByVal doppelt As Boolean = False)
+        GetType(Control).GetMethod(If(doppelt, "OnDoubleClick", "OnClick"), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub DatumWaehlenUeberTageslabel()
+        Programm.Starten()
+        ' the program's own locale: day.month.year
+        Dim kultur = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Dim d As Object = "12.03.2025"
+        Dim ergebnis As Object = Nothing
+        Dim texte As List(Of String)
+        Try
+            texte = Meldungen.Beantworten(
+            Sub() ImDialog(Of frmDate)(Sub() ergebnis = Calendar.GetDate(d),
+                Sub(f)
+                    Dim tag20 = Enumerable.Range(0, 37).Select(Function(i) f.lblDay(CShort(i))).First(Function(l) l.Text = "20")
+                    Dim tag12 = Enumerable.Range(0, 37).Select(Function(i) f.lblDay(CShort(i))).First(Function(l) l.Text = "12")
+                    Assert.Equal(BorderStyle.Fixed3D, tag12.BorderStyle)
+                    Klicken(tag20)
+                    Assert.Equal(BorderStyle.Fixed3D, tag20.BorderStyle)
+                    Assert.Equal(BorderStyle.None, tag12.BorderStyle)
+                    Klicken(tag20, True)
+                End Sub))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = kultur
+        End Try
+        Assert.Empty(texte)
+        Assert.Equal(New Date(2025, 3, 20), CDate(ergebnis))
     End Sub
 End Class

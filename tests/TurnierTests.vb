@@ -188,4 +188,416 @@ Public Class TurnierTests
             Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM " & t & " WHERE nr = ?", Nr)))
         Next
     End Sub
+    ' ---- tournament setup jobs 20-32; test data: tournaments, persons and codes 31200-31299 ----
+
+    Private Shared ReadOnly Privat As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+
+    ''' <summary>Calls a handler of a form by name (most handlers are Private).</summary>
+    Private Shared Sub Klick(ByVal f As Object, ByVal handler As String)
+        f.GetType().GetMethod(handler, Privat).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub Person(ByVal nr As Integer, ByVal zuname As String, Optional ByVal status As String = "W")
+        Sql("DELETE FROM einzelperson WHERE nr = ?", nr)
+        Sql("INSERT INTO einzelperson (nr, zuname, vorname, status) VALUES (?, ?, 'T16', ?)", nr, zuname, status)
+    End Sub
+
+    Private Shared Sub Paar(ByVal nr As Integer, ByVal zeile As Integer, ByVal paar As Integer, ByVal herr As Integer, ByVal dame As Integer)
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, runde) VALUES (?, ?, ?, ?, ?, 1)", nr, zeile, paar, herr, dame)
+    End Sub
+
+    <Fact>
+    Public Sub WertungsrichterAusDemBaumErfassen()
+        Programm.Starten()
+        Const Nr As Integer = 31200
+        TurnierMitKlasse(Nr)
+        Person(31200, "T16 Richterin")
+        Dim baum As New frmTreeTurniere
+        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierWertungsrichter)(
+            Sub() Klick(baum, "mnuWertungsrichter_Click"),
+            Sub(f)
+                ' no judge yet: the form opens on a new record of this tournament
+                Assert.Equal(CStr(Nr), f.txtNr.Text)
+                f.txtWRNr.Text = "2"
+                f.cboName.SelectedIndex = f.cboName.FindString("T16 Richterin")
+                f.cmdSpeichern.PerformClick()
+            End Sub), DialogResult.No)
+        baum.Dispose()
+        Assert.True(CStr(Sql("SELECT name FROM turnier_wertungsrichter WHERE nr = ? AND flaeche = 1 AND buchstabe = 2", Nr)) = "31200", String.Join("|", texte))
+    End Sub
+
+    <Fact>
+    Public Sub TurnierdatenKopieren()
+        Dim haupt = Programm.Starten()
+        TurnierMitKlasse(31201)
+        Aufraeumen(31202)
+        Meldungen.Beantworten(Sub() ImDialog(Of frmToolDatenKopieren)(
+            Sub() haupt.mnuToolDatenKopieren_Click(Nothing, Nothing),
+            Sub(f)
+                f.txtNrAlt.Text = "31201"
+                f.txtNrNeu.Text = "31202"
+                f.chkTurnierStammdaten.Checked = True
+                f.chkKlassenStammdaten.Checked = True
+                f.chkRundenStammdaten.Checked = True
+                Klick(f, "cmdKopieren_Click")
+                Assert.Equal("1", f.lblAnzKlassenSD.Text)
+            End Sub))
+        Assert.Equal("T16 Ort", CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = 31202")))
+        Assert.Equal("T16 Klasse", CStr(Sql("SELECT bezeichnung_lang FROM turnier_klassen WHERE nr = 31202 AND zeile = 1")))
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM turnier_runden WHERE nr = 31202")))
+    End Sub
+
+    <Fact>
+    Public Sub WertungsrichterNachNamenSortieren()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31203
+        TurnierMitKlasse(Nr)
+        Person(31203, "T16 Cäsar") : Person(31204, "T16 Anton") : Person(31205, "T16 Berta")
+        For Each wr In {31203, 31204, 31205}
+            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name) VALUES (?, 0, 1, ?, ?)", Nr, wr - 31202, CStr(wr))
+        Next
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        Meldungen.Beantworten(Sub() ImDialog(Of frmWRSortieren)(
+            Sub() haupt.mnuWRSortieren_Click(Nothing, Nothing),
+            Sub(f) f.cmdSortieren.PerformClick()))
+        Assert.Equal(1, CInt(Sql("SELECT buchstabe FROM turnier_wertungsrichter WHERE nr = ? AND name = '31204'", Nr)))
+        Assert.Equal(2, CInt(Sql("SELECT buchstabe FROM turnier_wertungsrichter WHERE nr = ? AND name = '31205'", Nr)))
+        Assert.Equal(3, CInt(Sql("SELECT buchstabe FROM turnier_wertungsrichter WHERE nr = ? AND name = '31203'", Nr)))
+    End Sub
+
+    <Fact>
+    Public Sub ChairmanPinSpeichern()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31204
+        TurnierMitKlasse(Nr)
+        Person(31206, "T16 Vorsitz")
+        Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name, art) VALUES (?, 0, 1, 1, '31206', 'CM')", Nr)
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmChairman)(
+            Sub() haupt.mnuStartnummerAendern_Click(Nothing, Nothing),
+            Sub(f)
+                f.cboChairman.SelectedIndex = 0
+                ' differing entries store nothing
+                f.txtChairmanPIN1.Text = "1234" : f.txtChairmanPIN2.Text = "1243"
+                f.cmdSpeichernPIN.PerformClick()
+                Assert.True(IsDBNull(Sql("SELECT pin FROM turnier_wertungsrichter WHERE nr = ?", Nr)))
+                f.txtChairmanPIN2.Text = "1234"
+                f.cmdSpeichernPIN.PerformClick()
+            End Sub))
+        Assert.Contains("PIN unterschiedlich / PIN differs", texte)
+        Assert.Equal(449, CInt(Sql("SELECT pin FROM turnier_wertungsrichter WHERE nr = ?", Nr)))
+    End Sub
+
+    <Fact>
+    Public Sub DefaultRundeSetzen()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31205
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang, stream) VALUES (?, 2, 'T16 zweite', 1)", Nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream) VALUES (?, 2, 1, 3)", Nr)
+        PrivIniSchreiben("Nr", CStr(Nr), "") : PrivIniSchreiben("Zeile", "2", "") : PrivIniSchreiben("Runde", "1", "")
+        Meldungen.Beantworten(Sub() ImDialog(Of frmDefault)(
+            Sub() haupt.mnuDefault_Click(Nothing, Nothing),
+            Sub(f)
+                Assert.Equal(2, f.cboZeile.Items.Count)
+                Assert.Equal(2, CInt(Microsoft.VisualBasic.Compatibility.VB6.GetItemData(f.cboZeile, f.cboZeile.SelectedIndex)))
+                Klick(f, "cmdSpeichern_Click")
+            End Sub))
+        ' the stream comes from the round's running order
+        Assert.Equal(Nr, CInt(Aktuell.Nr))
+        Assert.Equal(2, CInt(Aktuell.Zeile))
+        Assert.Equal(3, CInt(Aktuell.Stream))
+    End Sub
+
+    <Fact>
+    Public Sub StartgeldErrechnen()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31206
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 zweite')", Nr)
+        Sql("UPDATE turnier_klassen SET nenngeldbetrag = 20, nenngeld2betrag = 12 WHERE nr = ?", Nr)
+        Person(31210, "T16 Herr", "M") : Person(31211, "T16 Dame")
+        Paar(Nr, 1, 5, 31210, 31211) : Paar(Nr, 2, 6, 31210, 31211)
+        PrivIniSchreiben("CheckInMehrtaegig", "", "")
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        Dim texte = Meldungen.Beantworten(Sub() Klick(haupt, "mnuStartgeldErrechnen_Click"))
+        Assert.Contains("Nenngeld wurde für Turnier " & Nr & " ermittelt!", texte)
+        ' a couple pays the full fee once and the second fee for every further class
+        Assert.Equal(20.0, CDbl(Sql("SELECT nenngeld_betrag FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", Nr)))
+        Assert.Equal(12.0, CDbl(Sql("SELECT nenngeld_betrag FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2", Nr)))
+    End Sub
+
+    <Fact>
+    Public Sub StartnummernlisteBefuellen()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31207
+        TurnierMitKlasse(Nr)
+        Sql("UPDATE turnier_stammdaten SET max_startnummer_turnier = 31250 WHERE nr = ?", Nr)
+        Paar(Nr, 1, 31250, 0, 0)
+        Sql("DELETE FROM startnummernbasis WHERE startnummer BETWEEN 31250 AND 31254")
+        Sql("INSERT INTO startnummernbasis (startnummer) VALUES (31250), (31251), (31252), (31253)")
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        Try
+            Meldungen.Beantworten(Sub() ImDialog(Of frmStartnummernlisteBefuellen)(
+                Sub() Klick(haupt, "mnuStartnummernlisteBefuellen_Click"),
+                Sub(f)
+                    f.txtAnzReserve.Text = "1"
+                    f.txtLeereNummern.Text = "1"
+                    Klick(f, "cmdStarten_Click")
+                End Sub))
+            Dim bewerb = Function(s As Integer) CStr(Sql("SELECT CONCAT(IFNULL(bewerb, '-'), '|', IFNULL(bewerb_kurz, '-')) FROM startnummernbasis WHERE startnummer = ?", s))
+            Assert.StartsWith("T16 Klasse|", bewerb(31250))
+            ' one reserve number keeps the class, then one blank line, then nothing
+            Assert.StartsWith("T16 Klasse|", bewerb(31251))
+            Assert.Equal("|Bewerb: __________", bewerb(31252))
+            Assert.Equal("|", bewerb(31253))
+        Finally
+            Sql("DELETE FROM startnummernbasis WHERE startnummer BETWEEN 31250 AND 31254")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ZeitplanErrechnen()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31208
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, uhrzeit, uhrzeit_art, dauer) VALUES (?, 1, 1, 1, 1, '2030-05-01 14:00:00', 'FIX', ?)", Nr, 30.0 / 1440)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 1, 2, 1, 2, ?)", Nr, 45.0 / 1440)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 1, 3, 1, 3, ?)", Nr, 10.0 / 1440)
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        Dim texte = Meldungen.Beantworten(Sub() haupt.mnuToolZeitplanErrechnen_Click(Nothing, Nothing))
+        Assert.True("14:30:00" = CDate(Sql("SELECT uhrzeit FROM turnier_abfolge WHERE nr = ? AND runde = 2", Nr)).ToString("HH:mm:ss"), String.Join("|", texte))
+        Assert.Equal("15:15:00", CDate(Sql("SELECT uhrzeit FROM turnier_abfolge WHERE nr = ? AND runde = 3", Nr)).ToString("HH:mm:ss"))
+    End Sub
+
+    <Fact>
+    Public Sub TurnierabfolgeZeigtDenStream()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31209
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, status) VALUES (?, 1, 1, 1, 1, 'L')", Nr)
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        PrivIniSchreiben("Stream", "1", "") : PrivIniSchreiben("AutoAblauf", "0", "")
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierabfolge)(
+            Sub() haupt.mnuAblauf_Click(Nothing, Nothing),
+            Sub(f)
+                Assert.Equal(2, f.grdAbfolge.Rows)
+                f.grdAbfolge.Row = 1 : f.grdAbfolge.Col = 0
+                Assert.Equal(CStr(Nr), f.grdAbfolge.Text)
+                Assert.Equal("Start", f.cmdStopSofort.Text)
+            End Sub))
+        Assert.Empty(texte)
+    End Sub
+
+    <Fact>
+    Public Sub AblaufautomatisationSchaltetDieRundeWeiter()
+        Programm.Starten()
+        Const Nr As Integer = 31210
+        TurnierMitKlasse(Nr)
+        Dim disziplin = Code("D", "T16", 31250)
+        Dim vorrunde = Code("RA", "V16", 31251)
+        Sql("UPDATE turnier_klassen SET disziplin = ? WHERE nr = ?", disziplin, Nr)
+        Sql("UPDATE turnier_runden SET art_runde = ? WHERE nr = ?", vorrunde, Nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, status) VALUES (?, 1, 1, 'W'), (?, 1, 2, NULL)", Nr, Nr)
+        Sql("DELETE FROM autoablauf WHERE lfdnr = 31250")
+        Sql("INSERT INTO autoablauf (lfdnr, art, param1, anmerkung, disziplin, rundenart, event) VALUES (31250, 'X', '0', 'T16 Schritt', ?, ?, 'W')", disziplin, CStr(vorrunde))
+        PrivIniSchreiben("AutoAblaufNonStop", "0", "")
+        Aktuell.StopNach = ""
+        Try
+            Global.DRANOVAN.My.MyProject.Forms.frmTurnierabfolge.txtParam.Text = Nr & ";1;1;W"
+            Dim f As New frmAblaufautomatisation
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  f.cmdStart.PerformClick()
+                                              End Sub)
+            Assert.True(f.IsDisposed, String.Join("|", texte))
+            ' a rated round that is no final is done and opens the next round
+            Assert.Equal("F", CStr(Sql("SELECT status FROM turnier_abfolge WHERE nr = ? AND runde = 1", Nr)))
+            Assert.Equal("B", CStr(Sql("SELECT status FROM turnier_abfolge WHERE nr = ? AND runde = 2", Nr)))
+        Finally
+            Sql("DELETE FROM autoablauf WHERE lfdnr = 31250")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AblaufautomatisationOhneSchritteAendertNichts()
+        Programm.Starten()
+        Const Nr As Integer = 31219
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, status) VALUES (?, 1, 1, 'W')", Nr)
+        PrivIniSchreiben("AutoAblaufNonStop", "0", "")
+        Global.DRANOVAN.My.MyProject.Forms.frmTurnierabfolge.txtParam.Text = Nr & ";1;1;W"
+        Dim f As New frmAblaufautomatisation
+        Dim texte = Meldungen.Beantworten(Sub()
+                                              f.Show()
+                                              f.cmdStart.PerformClick()
+                                          End Sub)
+        Assert.True(f.IsDisposed)
+        Assert.Contains(texte, Function(t) t.StartsWith("Q31072") OrElse t.Contains("31072"))
+        Assert.Equal("W", CStr(Sql("SELECT status FROM turnier_abfolge WHERE nr = ? AND runde = 1", Nr)))
+    End Sub
+
+    <Fact>
+    Public Sub PaareInDieWartendeKlasseKopieren()
+        Programm.Starten()
+        Const Nr As Integer = 31211
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 Ziel')", Nr)
+        Paar(Nr, 1, 7, 0, 0)
+        Paar(Nr, 1, 8, 0, 0)
+        Sql("UPDATE turnier_teilnehmer SET punkte = 5, punktevor = 12, anz_starts_vor = 3, platz = 1 WHERE nr = ? AND paar = 7", Nr)
+        PrivIniSchreiben("Nr", CStr(Nr), "")
+        glbAutoPaareKopierenZeile = "1"
+        Global.DRANOVAN.My.MyProject.Forms.frmTurnierabfolge.txtParam.Text = Nr & ";2;1;T"
+        Dim f As New frmAutoPaareKopieren
+        Dim texte = Meldungen.Beantworten(Sub()
+                                              f.Show()
+                                              Assert.Equal(3, f.grdPaare.Rows)
+                                              f.grdPaare.Row = 1 : f.grdPaare.Col = 1
+                                              Assert.Equal("7", f.grdPaare.Text)
+                                              f.grdPaare.Col = 4 : f.grdPaare.Text = "x"
+                                              Klick(f, "cmdKopieren_Click")
+                                              f.Close()
+                                          End Sub, DialogResult.No)
+        Assert.Single(texte)
+        ' the couple stays in its old class: its points and starts are carried on
+        Assert.Equal(17.0, CDbl(Sql("SELECT punktevor FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2 AND paar = 7", Nr)))
+        Assert.Equal(4, CInt(Sql("SELECT anz_starts_vor FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2 AND paar = 7", Nr)))
+        Assert.Equal(0.0, CDbl(Sql("SELECT punkte FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2 AND paar = 7", Nr)))
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2 AND paar = 8", Nr)))
+    End Sub
+
+    <Fact>
+    Public Sub AblaufErstellenListetDieKlassen()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31212
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 zweite')", Nr)
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        Dim erwartet = TurnierklasseBezeichnung(Nr, 2, "B")
+        Meldungen.Beantworten(Sub() ImDialog(Of frmAblaufErstellen)(
+            Sub() haupt.mnuAblaufErstellen_Click(Nothing, Nothing),
+            Sub(f)
+                f.grdKlassen.Row = 2 : f.grdKlassen.Col = 0
+                Assert.Equal(erwartet, f.grdKlassen.CtlText)
+                Assert.Equal(3, f.grdKlassen.Rows)
+            End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub DoppelstartsErmitteln()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31213
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 zweite')", Nr)
+        Person(31212, "T16 Doppel", "M") : Person(31213, "T16 Partnerin") : Person(31214, "T16 Einzel", "M")
+        Paar(Nr, 1, 11, 31212, 31213) : Paar(Nr, 2, 12, 31212, 31213) : Paar(Nr, 2, 13, 31214, 31213)
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        Meldungen.Beantworten(Sub() ImDialog(Of frmDoppelstartsErmitteln)(
+            Sub() haupt.mnuDoppelstartsErmitteln_Click(Nothing, Nothing),
+            Sub(f)
+                Assert.Equal(3, f.Grid1.Rows)
+                f.Grid1.Row = 1 : f.Grid1.Col = 0
+                Assert.Equal("11", f.Grid1.CtlText)
+                f.Grid1.Row = 2
+                Assert.Equal("12", f.Grid1.CtlText)
+                f.Grid1.Col = 2
+                Assert.Equal(TurnierklasseBezeichnung(Nr, 2, "B"), f.Grid1.CtlText)
+            End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub FreieStartnummernSuchen()
+        Dim haupt = Programm.Starten()
+        TurnierMitKlasse(31214)
+        TurnierMitKlasse(31215)
+        Paar(31214, 1, 1, 0, 0) : Paar(31215, 1, 4, 0, 0)
+        Sql("DELETE FROM turnier_teilnehmer WHERE nr = 17457")
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmFreieStartnummern)(
+            Sub() haupt.mnuFreieStartnummern_Click(Nothing, Nothing),
+            Sub(f)
+                f.txtNr.Text = "31214;31215"
+                f.cmdStarten_Click(Nothing, Nothing)
+            End Sub))
+        Assert.Empty(texte)
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = 17457")))
+        Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr IN (31214, 31215)")))
+    End Sub
+
+    <Fact>
+    Public Sub PaareProKlasseZaehlen()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31216
+        TurnierMitKlasse(Nr)
+        Paar(Nr, 1, 1, 0, 0) : Paar(Nr, 1, 2, 0, 0) : Paar(Nr, 1, 3, 0, 0)
+        Sql("UPDATE turnier_teilnehmer SET runde = 2 WHERE nr = ? AND paar = 3", Nr)
+        Meldungen.Beantworten(Sub() ImDialog(Of frmPaareProKlasse)(
+            Sub() haupt.mnuPaareProKlasse_Click(Nothing, Nothing),
+            Sub(f)
+                f.txtNr.Text = CStr(Nr) : f.txtZeile.Text = "1" : f.txtRunde.Text = "1"
+                Klick(f, "cmdErmitteln_Click")
+                Assert.Equal("2", f.txtAnzahlPaare.Text)
+                ' no couple in the round: the count stays as it was
+                f.txtRunde.Text = "5"
+                Klick(f, "cmdErmitteln_Click")
+                Assert.Equal("2", f.txtAnzahlPaare.Text)
+            End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub StartnummernTauschen()
+        Programm.Starten()
+        Const Nr As Integer = 31217
+        TurnierMitKlasse(Nr)
+        Paar(Nr, 1, 5, 0, 0) : Paar(Nr, 1, 7, 0, 0)
+        Sql("DELETE FROM turnier_teilnehmer_einzelperson WHERE nr = ?", Nr)
+        Sql("INSERT INTO turnier_teilnehmer_einzelperson (nr, zeile, startnummer) VALUES (?, 1, 5)", Nr)
+        Using f As New frmToolStartnummerAendern
+            Meldungen.Beantworten(Sub()
+                                      f.Show()
+                                      f.txtNr.Text = CStr(Nr)
+                                      Klick(f, "txtNr_Leave")
+                                      f.cboZeile.SelectedIndex = 0
+                                      f.txtStartnummerAlt(0).Text = "5" : f.txtStartnummerNeu(0).Text = "7"
+                                      f.txtStartnummerAlt(1).Text = "7" : f.txtStartnummerNeu(1).Text = "5"
+                                      Klick(f, "cmdDurchfuehren_Click")
+                                      Assert.Equal("2", f.lblAnzTreffer(0).Text)
+                                  End Sub)
+        End Using
+        Assert.Equal("5|7", CStr(Sql("SELECT GROUP_CONCAT(paar ORDER BY paar SEPARATOR '|') FROM turnier_teilnehmer WHERE nr = ?", Nr)))
+        Assert.Equal(7, CInt(Sql("SELECT startnummer FROM turnier_teilnehmer_einzelperson WHERE nr = ?", Nr)))
+    End Sub
+
+    <Fact>
+    Public Sub KlassenstartZeigtDieAktuelleKlasse()
+        Programm.Starten()
+        Const Nr As Integer = 31218
+        TurnierMitKlasse(Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 zweite')", Nr)
+        PrivIniSchreiben("Nr", CStr(Nr), "") : PrivIniSchreiben("Zeile", "2", "") : PrivIniSchreiben("Runde", "3", "")
+        Using f As New frmKlassenstart
+            Meldungen.Beantworten(Sub() f.Show())
+            Assert.Equal(2, f.cboZeile.Items.Count)
+            Assert.Equal(2, CInt(Microsoft.VisualBasic.Compatibility.VB6.GetItemData(f.cboZeile, f.cboZeile.SelectedIndex)))
+            Assert.Equal("3", f.txtRunde.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NeuesTurnierAnlegen()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31220
+        Aufraeumen(Nr)
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierstammdaten)(
+            Sub() haupt.mnuTurniere_Click(Nothing, Nothing),
+            Sub(f)
+                f.cmdNeu_Click(Nothing, Nothing)
+                f.txtNr.Text = CStr(Nr)
+                f.txtOrt.Text = "T16 Neuort"
+                f.txtDatum.Text = "01.06.2030"
+                f.cmdSpeichern.PerformClick()
+            End Sub))
+        Assert.True("T16 Neuort" = CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = ?", Nr)), String.Join("|", texte))
+    End Sub
 End Class
