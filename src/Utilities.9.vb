@@ -138,7 +138,7 @@ DbTableToMenu_Fehler:
             ElseIf TypeOf xCtl Is System.Windows.Forms.CheckBox Then
                 xCtl.Checked = False
             Else
-                ' For a plain value rather than a control, Int16 and Int32 are reset to 0 and
+                ' For a plain value rather than a control, whole numbers are reset to 0 and
                 ' everything else to "".
                 Select Case xCtl.GetType.Name
                     Case "Int16", "Int32", "Int64"
