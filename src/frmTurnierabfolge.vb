@@ -997,6 +997,7 @@ FehlerTimer:
         DbXCloseRecordset(Me.rsTurnierklassen)
         DbXCloseRecordset(Me.rsAbkuerzung)
         DbXCloseRecordset(Me.rsTurnierabfolge)
+        Timer1.Enabled = False
 
         FensterPosSchreiben(Me, Nothing)
     End Sub

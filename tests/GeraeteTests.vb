@@ -382,7 +382,7 @@ Public Class GeraeteTests
         Dim f = Application.OpenForms.OfType(Of frmHeatanzeige)().Single()
         Assert.Equal("11", f.lblText2.Text)
         Assert.Equal(80, f.imgLogos01(1).Image.Width)
-        Assert.True(f.imgLogos01(0).Top < f.lblText1.Top AndAlso f.imgLogos01(1).Top > f.lblText2.Top)
+        Assert.True(f.imgLogos01(0).Top < f.lblText1.Top AndAlso f.imgLogos01(1).Top > f.lblText2.Top, String.Join(",", f.imgLogos01(0).Top, f.imgLogos01(1).Top, f.lblText1.Top, f.lblText2.Top, f.Height, f.imgLogos01(1).Visible))
         f.Close()
     End Sub
 

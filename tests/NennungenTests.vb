@@ -269,4 +269,292 @@ Public Class NennungenTests
         Assert.Equal(1, CInt(Sql("SELECT reihenfolge FROM turnier_teilnehmer WHERE nr = ? AND paar = 4", TNr)))
         Assert.Equal(2, CInt(Sql("SELECT reihenfolge FROM turnier_teilnehmer WHERE nr = ? AND paar = 3", TNr)))
     End Sub
+
+    <Fact>
+    Public Sub NennungenBlaetternNeuUndSpeichern()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht) VALUES (31390, 'Ntneu', 'Paul', 'M'), (31391, 'Ntneu', 'Pia', 'W')")
+        Dim f = NennungenOeffnen()
+        Try
+            Assert.Equal("3", f.txtPaar.Text)
+            Ausloesen(f, "cmdNext_Click")
+            Assert.Equal("4", f.txtPaar.Text)
+            Ausloesen(f, "cmdNeu_Click")
+            Dim neu = f.txtPaar.Text
+            Waehlen(f.cboHerr, 31390)
+            Waehlen(f.cboDame, 31391)
+            Ausloesen(f, "cmdSpeichern_Click")
+            Assert.Equal(31390, CInt(Sql("SELECT herr FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar = ?", TNr, CInt(neu))))
+        Finally
+            Schliessen(f)
+        End Try
+        Assert.Equal(31391, CInt(Sql("SELECT tanzt_mit FROM einzelperson WHERE nr = 31390")))
+    End Sub
+
+    <Fact>
+    Public Sub NennungenUeberDasKlassenendeMeldetUndKehrtZumErstenZurueck()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        Dim f = NennungenOeffnen()
+        Try
+            Ausloesen(f, "cmdNext_Click")
+            Dim texte = Ausloesen(f, "cmdNext_Click")
+            Assert.Contains(texte, Function(t) t.Contains("31007"))
+            Assert.Equal("3", f.txtPaar.Text)
+        Finally
+            Schliessen(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NennungStreichenLegtSieUnterZeilePlus9000Ab()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        Dim f = NennungenOeffnen()
+        Try
+            Ausloesen(f, "cmdStreichen_Click")
+        Finally
+            Schliessen(f)
+        End Try
+        Assert.Equal(31306, CInt(Sql("SELECT herr FROM turnier_teilnehmer WHERE nr = ? AND zeile = 9001 AND paar = 3", TNr)))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar = 3", TNr)))
+        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar = 4", TNr)))
+    End Sub
+
+    <Fact>
+    Public Sub NennungenStreichenLautCheckInNimmtNurEntschuldigte()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        Sql("UPDATE turnier_teilnehmer SET entschuldigt = 1 WHERE nr = ? AND paar = 4", TNr)
+        Dim f = NennungenOeffnen()
+        Try
+            Ausloesen(f, "cmdStreichenCheckIn_Click")
+        Finally
+            Schliessen(f)
+        End Try
+        Assert.Equal("1:3,9001:4", Sql("SELECT GROUP_CONCAT(zeile, ':', paar ORDER BY zeile) FROM turnier_teilnehmer WHERE nr = ?", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub PaarInEineAndereKlasseKopieren()
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang, flaeche, zusammen_mit, min_startnummer) VALUES (?, 2, 'Nt Klasse 2', 1, 0, 1)", TNr)
+        PaarAnlegen(8, "Ntkopie", "Ntkopie")
+        Sql("UPDATE turnier_teilnehmer SET punktevor = 10, punkte = 4, anz_starts_vor = 3, punkte_notw = 0, platz = 2 WHERE nr = ? AND paar = 8", TNr)
+        PrivIniSchreiben("Zeile", "1", "")
+        Dim f As New frmTeilnehmerKopieren
+        Try
+            Meldungen.Beantworten(Sub() f.Show())
+            Waehlen(f.cboZeile, 1)
+            f.txtPaar.Text = "8"
+            f.txtNrNeu.Text = CStr(TNr)
+            Waehlen(f.cboZeileNeu, 2)
+            f.txtPaarNeu.Text = ""
+            Ausloesen(f, "cboKopieren_Click", DialogResult.No)
+        Finally
+            f.Close()
+        End Try
+        ' the couple keeps its class; its points and starts so far carry over, results do not
+        Assert.Equal("14/4/0/1", Sql("SELECT CONCAT(punktevor, '/', anz_starts_vor, '/', platz, '/', runde) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2 AND herr = 31316", TNr))
+        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar = 8", TNr)))
+    End Sub
+
+    <Fact>
+    Public Sub TurnierImportAusDerVerbandsdateiUeberFtp()
+        Const Nr2 As Integer = 31302
+        Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, nenngeld) VALUES (?, 'Nt Import', 0)", Nr2)
+        Sql("INSERT IGNORE INTO abkuerzung (nr, art, abk, text) VALUES (31300, 'AK', 'ALG', 'Nt Allgemein'), (31303, 'A', 'BW', 'Nt Bewerb')")
+        Sql("INSERT INTO abkuerzung (nr, art, abk, text) VALUES (31301, 'K', 'NTA', 'Nt A-Klasse'), (31302, 'D', 'NTS', 'Nt Standard')")
+        IO.File.WriteAllLines("/srv/dranovan-ftp/verband/gartafen_turniere_31302.csv",
+            {"SATZ;INHALT", "TSD;VERANSTALTER=Nt Verein", "TSD;ORT=Ntstadt", "TKL;1;x;ALG;;NTA;NTS", "TKL;2;x;ALG;;NTA;NTS", "FUNKT;TL=Nt Leiter", "FUNKT;BS=Nt Beisitz"})
+        PrivIniSchreiben("StammdatenFTPAdresse", "ftp://127.0.0.1:2021", "")
+        PrivIniSchreiben("StammdatenFTPUID", "nt", "")
+        Aktuell.Nr = Nr2
+        Try
+            Using f As New frmImport
+                Meldungen.Beantworten(Sub() f.Show())
+                f.txtTKNr.Text = CStr(Nr2)
+                Ausloesen(f, "cmdTurnierImportieren_Click")
+            End Using
+        Finally
+            Aktuell.Nr = TNr
+        End Try
+        Assert.Equal("Nt Verein/Ntstadt/31302/Nt Leiter/Nt Beisitz", Sql("SELECT CONCAT(veranstalter, '/', ort, '/', oetsvtkid, '/', turnierleiter, '/', beisitzer_1) FROM turnier_stammdaten WHERE nr = ?", Nr2))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM turnier_klassen WHERE nr = ? AND klasse = 31301 AND disziplin = 31302 AND `alter` = (SELECT nr FROM abkuerzung WHERE art = 'AK' AND abk = 'ALG')", Nr2)))
+    End Sub
+
+    <Fact>
+    Public Sub AblaufImportAusAocDatei()
+        Sql("UPDATE turnier_klassen SET fremdkey = 'NT7' WHERE nr = ? AND zeile = 1", TNr)
+        Dim datei = IO.Path.Combine(DatenOrdner, "nt-aoc.csv")
+        IO.File.WriteAllLines(datei, {"Beginn;Ende;;;Runde;Turnier", "14:30;14:45;;;2;NT7;;;;;;;;A;E"})
+        Using f As New frmImport
+            Meldungen.Beantworten(Sub() f.Show())
+            f.txtAblaufImportierenAOC.Text = datei
+            f.txtAblaufImportierenAOCFlaeche.Text = ""
+            ' without the floor the import refuses with its own message
+            Assert.Contains(Ausloesen(f, "cmdAblaufImportierenAOC_Click"), Function(t) t.StartsWith("Bitte Fläche"))
+            f.txtAblaufImportierenAOCFlaeche.Text = "E"
+            Ausloesen(f, "cmdAblaufImportierenAOC_Click")
+        End Using
+        Assert.Equal("NT7/2 1 14:30:00", Sql("SELECT CONCAT(fremdschluessel, ' ', stream, ' ', TIME(uhrzeit)) FROM turnier_abfolge WHERE nr = ? AND zeile = 1 AND runde = 2", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub AbgleichMitDenPaarenDesVerbands()
+        Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht, gartafennr) VALUES (31392, 'Ntgarta', 'Gerd', 'M', 0), (31393, 'Ntgarta', 'Gila', 'W', NULL)")
+        IO.File.WriteAllLines("/srv/dranovan-ftp/verband/gartafen_paare.csv",
+            {"Herr;Vorname;Dame;Vorname;Klub;BL;Art;Disz;AK;AG;Kl;TKIDHerr;TKIDDame", "Ntgarta;Gerd;Ntgarta;Gila;Nt Klub;W;;;;;;31355;31356"})
+        PrivIniSchreiben("GartaFenFTPAdresse", "ftp://127.0.0.1:2021", "")
+        PrivIniSchreiben("GartaFenFTPUID", "nt", "")
+        Using f As New frmImport
+            Meldungen.Beantworten(Sub() f.Show())
+            Ausloesen(f, "cmdGartaFenPaareAbgleichen_Click")
+        End Using
+        Assert.Equal("31355/31356", Sql("SELECT GROUP_CONCAT(gartafennr ORDER BY nr SEPARATOR '/') FROM einzelperson WHERE nr IN (31392, 31393)"))
+    End Sub
+
+    <Fact>
+    Public Sub PaarschluesselZeigtPaareOhneVerbandsnummer()
+        Sql("INSERT INTO abkuerzung (nr, art, abk, text) VALUES (31304, 'BL', 'NTW', 'Wien')")
+        PaarAnlegen(9, "Ntschluessel", "Ntschluessel")
+        Sql("UPDATE einzelperson SET gartafennr = 0 WHERE nr IN (31318, 31319)")
+        Sql("UPDATE turnier_teilnehmer SET bundesland = 31304 WHERE nr = ? AND paar = 9", TNr)
+        IO.File.WriteAllLines(IO.Path.Combine(DatenOrdner, "gartafen_paare.csv"), {"Ntschluessel;Hans;Ntschluessel;Eva;Nt Klub;W;;;;;;31357;31358"})
+        Using f As New frmImport
+            Meldungen.Beantworten(Sub() f.Show())
+            Ausloesen(f, "cmdPaarschluessel_Click")
+            f.grdQuelle.Row = 0 : f.grdQuelle.Col = 0
+            Assert.StartsWith("Ntschluessel, Eva", f.grdQuelle.Text)
+            f.grdZiel.Row = 1 : f.grdZiel.Col = 1
+            Assert.Equal("31357", f.grdZiel.Text)
+        End Using
+    End Sub
+
+    ''' <summary>Opens the check-in of class 1 as the hub does.</summary>
+    Private Shared Function CheckInOeffnen() As frmCheckIn
+        Aktuell.CheckInType = 1
+        glbCheckInZeile = 1
+        Dim f As New frmCheckIn
+        Meldungen.Beantworten(Sub() f.Show())
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CheckInAlleEincheckenLaesstEntschuldigte()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        Sql("UPDATE turnier_teilnehmer SET entschuldigt = 1 WHERE nr = ? AND paar = 4", TNr)
+        Dim f = CheckInOeffnen()
+        Try
+            Ausloesen(f, "cmdAlleEinchecken_Click")
+            Assert.StartsWith("1 + 0", f.lblEingecheckt.Text)
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("3:1,4:0", Sql("SELECT GROUP_CONCAT(paar, ':', checkedin ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInBezahltUeberDasGrid()
+        PaarAnlegen(5, "Ntzahl", "Ntzahl")
+        Dim f = CheckInOeffnen()
+        Try
+            f.grdPaare.Row = 1 : f.grdPaare.Col = 8
+            Ausloesen(f, "grdPaare_ClickEvent")
+        Finally
+            f.Close()
+        End Try
+        Assert.NotEqual(0, CInt(Sql("SELECT nenngeld_bezahlt FROM turnier_teilnehmer WHERE nr = ? AND paar = 5", TNr)))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInStreichtEntschuldigte()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        Sql("UPDATE turnier_teilnehmer SET entschuldigt = 1 WHERE nr = ? AND paar = 3", TNr)
+        Dim f = CheckInOeffnen()
+        Try
+            Ausloesen(f, "cmdTeilnehmerStreichen_Click")
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("1:4,9001:3", Sql("SELECT GROUP_CONCAT(zeile, ':', paar ORDER BY zeile) FROM turnier_teilnehmer WHERE nr = ?", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInNachnennungOeffnetDieNennungen()
+        Dim f = CheckInOeffnen()
+        Try
+            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "cmdNachnennung_Click"), Sub(n) Assert.Equal(CStr(TNr), n.txtNr.Text)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SternchenAusDerWeltrangliste()
+        Sql("INSERT INTO abkuerzung (nr, art, abk, text) VALUES (31305, 'AK', 'NTS2', 'Nt Senioren 2'), (31306, 'D', 'NTL', 'Nt Latein')")
+        Sql("UPDATE turnier_klassen SET `alter` = 31305, disziplin = 31306 WHERE nr = ? AND zeile = 1", TNr)
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        PaarAnlegen(5, "Ntccc", "Ntccc")
+        Sql("UPDATE einzelperson SET wdsf_min = CONCAT('NT', nr) WHERE nr BETWEEN 31306 AND 31311")
+        Sql("INSERT INTO wdsf_weltrangliste (rang, min_herr, min_dame, altersklasse, altersgruppe, disziplin) VALUES (7, 'NT31306', 'NT31307', 'NTS', '02', 'NTL'), (9, 'NT31308', 'NT31309', 'NTS', '02', 'NTL'), (1, 'NT31310', 'NT31311', 'NTS', '02', 'STD')")
+        Dim f = CheckInOeffnen()
+        Try
+            f.txtAnzPaareGesetzt.Text = "1"
+            f.txtPaareSetzenInRunde.Text = "2"
+            Ausloesen(f, "cmdSternchenSetzen_Click")
+        Finally
+            f.Close()
+        End Try
+        ' couple 5 is ranked in another discipline only
+        Assert.Equal("3:7:2:2,4:9:1:0,5:-:1:0", Sql("SELECT GROUP_CONCAT(paar, ':', IFNULL(wdsf_rls_rang, '-'), ':', runde, ':', IFNULL(gesetzt_fuer_runde, 0) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub WdsfCheckInNachMinSuchenUndBezahlen()
+        PaarAnlegen(6, "Ntwdsf", "Ntwdsf")
+        Sql("UPDATE einzelperson SET wdsf_min = CONCAT('NT', nr) WHERE nr IN (31312, 31313)")
+        Sql("INSERT INTO wdsf_paare (herr_min, dame_min) VALUES ('NT31312', 'NT31313')")
+        PrivIniSchreiben("CheckInMehrtaegig", "", "")
+        PrivIniSchreiben("CheckInAnwesend", "0", "")
+        PrivIniSchreiben("CheckInWDSFSelf", "0", "")
+        Dim f As New frmWDSFCheckInSuche
+        Try
+            Meldungen.Beantworten(Sub() f.Show())
+            f.txtMINherr.Text = "NT31312"
+            f.txtMINdame.Text = "NT31313"
+            Dim tag As String = Nothing
+            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "cmdSuchen_Click"), Sub(n) tag = CStr(n.Tag)))
+            Assert.Equal("Ntwdsf;Hans;Ntwdsf;Eva", tag)
+            Ausloesen(f, "cmdBezahlt_Click")
+            ' a couple the federation does not know is refused
+            f.txtMINdame.Text = "NT00000"
+            Assert.Contains(Ausloesen(f, "cmdSuchen_Click"), Function(t) t.StartsWith("Couple with these 2 MINs not found"))
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("1/1", Sql("SELECT CONCAT(nenngeld_bezahlt <> 0, '/', checkedin <> 0) FROM turnier_teilnehmer WHERE nr = ? AND paar = 6", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInAbschliessenEntschuldigtDieNichtEingechecktenUndSchliesstDieNennung()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        Sql("UPDATE turnier_teilnehmer SET checkedin = 1 WHERE nr = ? AND paar = 3", TNr)
+        PrivIniSchreiben("Zeile", "1", "")
+        PrivIniSchreiben("Runde", "1", "")
+        Dim f As New frmCheckInAbschliessen
+        Try
+            Meldungen.Beantworten(Sub() f.Show())
+            Ausloesen(f, "cmdStarten_Click")
+            Assert.Equal("Anz. entschuldigte Paare: 1", f.lblAnzSaetze.Text)
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("3:0,4:1", Sql("SELECT GROUP_CONCAT(paar, ':', entschuldigt ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", TNr))
+        Assert.Equal(1, CInt(Sql("SELECT nennungsschluss FROM turnier_klassen WHERE nr = ? AND zeile = 1", TNr)))
+    End Sub
 End Class

@@ -362,13 +362,13 @@ Public Class TurnierTests
         Dim haupt = Programm.Starten()
         Const Nr As Integer = 31208
         TurnierMitKlasse(Nr)
-        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, uhrzeit, uhrzeit_art, dauer) VALUES (?, 1, 1, 1, 1, '2030-05-01 14:00:00', 'FIX', ?)", Nr, 30.0 / 1440)
-        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 1, 2, 1, 2, ?)", Nr, 45.0 / 1440)
-        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 1, 3, 1, 3, ?)", Nr, 10.0 / 1440)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, uhrzeit, uhrzeit_art, dauer) VALUES (?, 1, 1, 1, 1, '14:00:00', 'FIX', '00:30:00')", Nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 1, 2, 1, 2, '00:45:00')", Nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 1, 3, 1, 3, '00:10:00')", Nr)
         Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
         Dim texte = Meldungen.Beantworten(Sub() haupt.mnuToolZeitplanErrechnen_Click(Nothing, Nothing))
-        Assert.True("14:30:00" = CDate(Sql("SELECT uhrzeit FROM turnier_abfolge WHERE nr = ? AND runde = 2", Nr)).ToString("HH:mm:ss"), String.Join("|", texte))
-        Assert.Equal("15:15:00", CDate(Sql("SELECT uhrzeit FROM turnier_abfolge WHERE nr = ? AND runde = 3", Nr)).ToString("HH:mm:ss"))
+        Assert.True("14:30:00" = CStr(Sql("SELECT CAST(uhrzeit AS CHAR) FROM turnier_abfolge WHERE nr = ? AND runde = 2", Nr)), String.Join("|", texte))
+        Assert.Equal("15:15:00", CStr(Sql("SELECT CAST(uhrzeit AS CHAR) FROM turnier_abfolge WHERE nr = ? AND runde = 3", Nr)))
     End Sub
 
     <Fact>
@@ -475,7 +475,8 @@ Public Class TurnierTests
         TurnierMitKlasse(Nr)
         Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 zweite')", Nr)
         Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
-        Dim erwartet = TurnierklasseBezeichnung(Nr, 2, "B")
+        Dim erwartet As String = ""
+        Meldungen.Beantworten(Sub() erwartet = TurnierklasseBezeichnung(Nr, 2, "B"))
         Meldungen.Beantworten(Sub() ImDialog(Of frmAblaufErstellen)(
             Sub() haupt.mnuAblaufErstellen_Click(Nothing, Nothing),
             Sub(f)
@@ -587,17 +588,20 @@ Public Class TurnierTests
     <Fact>
     Public Sub NeuesTurnierAnlegen()
         Dim haupt = Programm.Starten()
-        Const Nr As Integer = 31220
-        Aufraeumen(Nr)
+        ' a new tournament is numbered after the highest number inside the set range
+        TurnierMitKlasse(31220)
+        Aufraeumen(31221)
+        PrivIniSchreiben("NrNeuerSatzVon", "31220", "") : PrivIniSchreiben("NrNeuerSatzBis", "31229", "")
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierstammdaten)(
             Sub() haupt.mnuTurniere_Click(Nothing, Nothing),
             Sub(f)
                 f.cmdNeu_Click(Nothing, Nothing)
-                f.txtNr.Text = CStr(Nr)
                 f.txtOrt.Text = "T16 Neuort"
                 f.txtDatum.Text = "01.06.2030"
                 f.cmdSpeichern.PerformClick()
             End Sub))
-        Assert.True("T16 Neuort" = CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = ?", Nr)), String.Join("|", texte))
+        PrivIniSchreiben("NrNeuerSatzVon", "1", "") : PrivIniSchreiben("NrNeuerSatzBis", "999", "")
+        Assert.True("T16 Neuort" = CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = 31221")), String.Join("|", texte))
+        Assert.Equal("2030-06-01", CDate(Sql("SELECT datum FROM turnier_stammdaten WHERE nr = 31221")).ToString("yyyy-MM-dd"))
     End Sub
 End Class

@@ -9,7 +9,7 @@ Namespace DAO
     Friend Module JetSql
 
         ' Jet SQL -> MySQL: SELECT TOP n -> LIMIT n, DISTINCTROW dropped, [name] -> `name`, #m/d/yyyy# -> 'yyyy-mm-dd',
-        ' LIKE '*x?' -> LIKE '%x_', DELETE * FROM / DELETE t.* FROM -> DELETE FROM.
+        ' LIKE '*x?' -> LIKE '%x_', DELETE * FROM / DELETE t.* FROM -> DELETE FROM, IIf( -> IF(.
         Friend Function Translate(ByVal sql As String) As String
             Dim sb As New StringBuilder()
             Dim i As Integer = 0
@@ -93,6 +93,8 @@ Namespace DAO
                             Continue While
                         End If
                     End If
+                    ' Jet's IIf(cond, a, b) is MySQL's IF(cond, a, b)
+                    If up = "IIF" AndAlso SkipSpaces(sql, j) < n AndAlso sql(SkipSpaces(sql, j)) = "("c Then word = "IF"
                     sb.Append(word)
                     lastWord = up
                     i = j
