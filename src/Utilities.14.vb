@@ -153,8 +153,8 @@ Partial Module Utilities
 						If xGrid.columns(xCol).Name = "" Then
 							xGrid.columns(xCol).Name = xHeader
 						End If
-						' A width of 0 hides the column; a DataGridView column cannot be narrower than its MinimumWidth.
-						If xWidth <> 0 Then xGrid.Columns(xCol).Width = xWidth
+						' A DataGridView column is never narrower than its MinimumWidth; a width of 0 hides the column.
+						xGrid.Columns(xCol).Width = Math.Max(xWidth, xGrid.Columns(xCol).MinimumWidth)
 						If xWidth = 0 Then
 							xGrid.Columns(xCol).Visible = False
 						End If

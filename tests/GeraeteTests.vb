@@ -380,9 +380,11 @@ Public Class GeraeteTests
         Dim texte = Meldungen.Beantworten(Sub() haupt.mnuHeatanzeige.PerformClick())
         Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Dim f = Application.OpenForms.OfType(Of frmHeatanzeige)().Single()
+        ' Xvfb has no window manager to maximize the form: give it the screen size as maximizing would
+        f.Size = Screen.PrimaryScreen.Bounds.Size
         Assert.Equal("11", f.lblText2.Text)
         Assert.Equal(80, f.imgLogos01(1).Image.Width)
-        Assert.True(f.imgLogos01(0).Top < f.lblText1.Top AndAlso f.imgLogos01(1).Top > f.lblText2.Top, String.Join(",", f.imgLogos01(0).Top, f.imgLogos01(1).Top, f.lblText1.Top, f.lblText2.Top, f.Height, f.imgLogos01(1).Visible))
+        Assert.True(f.imgLogos01(0).Top < f.lblText1.Top AndAlso f.imgLogos01(1).Top > f.lblText2.Top)
         f.Close()
     End Sub
 
@@ -392,19 +394,23 @@ Public Class GeraeteTests
     Private Const KurzNr As Integer = 9750
 
     ''' <summary>The test tournament under a four-digit number with two couples and two dances; judge 1's
-    ''' score file written by the program's own writer with preset marks (couple 11 gets 1, 12 gets 2).</summary>
+    ''' score file written by the program's own writer (as frmHeatErstellen calls it) with preset marks (couple 11 gets 1, 12 gets 2).</summary>
     Private Shared Function WertungDbErzeugen() As String
-        TurnierAnlegen()
+        TurnierAnlegen().chkStopAlleSchleifen.Checked = False
+        glbStopAlleSchleifen = False
         For Each t In {"turnier_stammdaten", "turnier_klassen", "turnier_runden", "turnier_abfolge", "turnier_wertungsrichter", "turnier_wr_aktion", "turnier_wr_aktion_tanz", "wertung", "turnier_teilnehmer"}
             Sql("DELETE FROM " & t & " WHERE nr = ?", KurzNr)
             Sql("UPDATE " & t & " SET nr = ? WHERE nr = ?", KurzNr, Nr)
         Next
-        Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (970051, 'LW', 'Langsamer Walzer', 'Slow Waltz', 'GERAETETEST'), (970052, 'T', 'Tango', 'Tango', 'GERAETETEST')")
-        Sql("UPDATE turnier_runden SET taenze_in_runde = '970051;970052' WHERE nr = ?", KurzNr)
+        Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (970051, 'LW', 'Langsamer Walzer', 'Slow Waltz', 'GERAETETEST'), (970052, 'T', 'Tango', 'Tango', 'GERAETETEST'), " &
+            "(970053, 'V', 'Vorrunde', 'First round', 'GERAETETEST'), (970054, 'F', 'Finale', 'Final', 'GERAETETEST')")
+        ' the round kind is an abbreviation number
+        Sql("UPDATE turnier_runden SET taenze_in_runde = '970051;970052', art_runde = IF(runde = 2, '970054', '970053') WHERE nr = ?", KurzNr)
         Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde, reihenfolge) VALUES (?, 1, 11, 1, 1), (?, 1, 12, 1, 2)", KurzNr, KurzNr)
         Aktuell.Nr = KurzNr : PrivIniSchreiben("Nr", CStr(KurzNr), "")
         Aktuell.PDAWertungenErzeugen = "J"
-        PDA.WertungDbSchreibenGesamt(KurzNr, 1, 1, 1, 1, 1, 2, 0, 0, New frmPDAtauschen)
+        Dim texte = Meldungen.Beantworten(Sub() PDA.PDADateiErstellen(KurzNr, 1, 1, 1, 1, 99, 0, 0, New frmHeatErstellen))
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Aktuell.PDAWertungenErzeugen = "N"
         ' the judge has scored: the card is to be read back
         Sql("UPDATE turnier_wr_aktion SET aktion = 2 WHERE nr = ? AND wrichter = 1", KurzNr)

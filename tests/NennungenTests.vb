@@ -486,7 +486,9 @@ Public Class NennungenTests
     Public Sub CheckInNachnennungOeffnetDieNennungen()
         Dim f = CheckInOeffnen()
         Try
-            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "cmdNachnennung_Click"), Sub(n) Assert.Equal(CStr(TNr), n.txtNr.Text)))
+            Dim nr As String = Nothing
+            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "cmdNachnennung_Click"), Sub(n) nr = n.txtNr.Text))
+            Assert.Equal(CStr(TNr), nr)
         Finally
             f.Close()
         End Try

@@ -387,7 +387,7 @@ Public Class TurnierTests
                 Assert.Equal(CStr(Nr), f.grdAbfolge.Text)
                 Assert.Equal("Start", f.cmdStopSofort.Text)
             End Sub))
-        Assert.Empty(texte)
+        Assert.True(texte.Count = 0, String.Join(" || ", texte))
     End Sub
 
     <Fact>
@@ -521,7 +521,7 @@ Public Class TurnierTests
                 f.txtNr.Text = "31214;31215"
                 f.cmdStarten_Click(Nothing, Nothing)
             End Sub))
-        Assert.Empty(texte)
+        Assert.True(texte.Count = 0, String.Join(" || ", texte))
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = 17457")))
         Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr IN (31214, 31215)")))
     End Sub
@@ -592,10 +592,13 @@ Public Class TurnierTests
         TurnierMitKlasse(31220)
         Aufraeumen(31221)
         PrivIniSchreiben("NrNeuerSatzVon", "31220", "") : PrivIniSchreiben("NrNeuerSatzBis", "31229", "")
+        Code("SP", "T16", 31613)
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierstammdaten)(
             Sub() haupt.mnuTurniere_Click(Nothing, Nothing),
             Sub(f)
                 f.cmdNeu_Click(Nothing, Nothing)
+                ' codes are kept in Short: a language with a small number
+                f.cboSprache.SelectedIndex = f.cboSprache.FindStringExact("SP T16")
                 f.txtOrt.Text = "T16 Neuort"
                 f.txtDatum.Text = "01.06.2030"
                 f.cmdSpeichern.PerformClick()
@@ -603,5 +606,6 @@ Public Class TurnierTests
         PrivIniSchreiben("NrNeuerSatzVon", "1", "") : PrivIniSchreiben("NrNeuerSatzBis", "999", "")
         Assert.True("T16 Neuort" = CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = 31221")), String.Join("|", texte))
         Assert.Equal("2030-06-01", CDate(Sql("SELECT datum FROM turnier_stammdaten WHERE nr = 31221")).ToString("yyyy-MM-dd"))
+        Assert.Equal(31613, CInt(Sql("SELECT sprache FROM turnier_stammdaten WHERE nr = 31221")))
     End Sub
 End Class
