@@ -348,9 +348,9 @@ Err_TeilnehmerStreichen:
         xFelderQuellnr = ""
         For Each dbObject In dbRecord.Fields
             xFelder = xFelder & "[" & dbObject.Name & "], "
-            If dbObject.Name <> "Nr" Then
+            If LCase(dbObject.Name) <> "nr" Then
                 ' Bug DRANOVAN526 + Bug DRANOVAN527: Fall 1 muss für Nr_orig die Quell-Zeile einfügen, Fall 2 auch den lfd. Zeilenwert „Zeile“
-                If (dbObject.Name <> "Zeile") Or (xZeileAlt = 99999 And dbObject.Name = "Zeile") Then
+                If (LCase(dbObject.Name) <> "zeile") Or (xZeileAlt = 99999 And LCase(dbObject.Name) = "zeile") Then
                     xFelderQuellnr = xFelderQuellnr & "[" & dbObject.Name & "], "
                 End If
             End If

@@ -132,26 +132,26 @@ Friend Class frmAutoPaareKopieren
 					For Each fld In rsTmp.Fields
 						vRueck = System.DBNull.Value
 						Call DbTblToKon(rsTmp, vRueck, (fld.Name))
-						Select Case fld.Name
-							Case "Nr"
+						Select Case LCase(fld.Name)
+							Case "nr"
 								vRueck = hNr
-							Case "Zeile"
+							Case "zeile"
 								vRueck = hZeileKopierenAuf
-							Case "Paar"
+							Case "paar"
 								vRueck = iPaar
-							Case "Platz", "PlatzBis", "Punkte", "punkte_la"
+							Case "platz", "platzbis", "punkte", "punkte_la"
 								vRueck = 0
-							Case "Runde"
+							Case "runde"
 								vRueck = 1
-							Case "Aufstieg"
+							Case "aufstieg"
 								vRueck = "N"
 							Case "aufstieg_la"
 								vRueck = "N"
-							Case "Sonderzustand"
+							Case "sonderzustand"
 								vRueck = ""
 							Case "klasse_vor"
 								vRueck = sKlasse_vor
-							Case "PunkteVor"
+							Case "punktevor"
 								' A "Yes" answer together with a positive punkte_notw means the
 								' couple has moved up. In that case prior points and starts
 								' restart at 0 and klasse_neu becomes "X". Otherwise this

@@ -484,6 +484,7 @@ Public Class NennungenTests
 
     <Fact>
     Public Sub CheckInNachnennungOeffnetDieNennungen()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
         Dim f = CheckInOeffnen()
         Try
             Dim nr As String = Nothing

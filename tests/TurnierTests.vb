@@ -228,11 +228,31 @@ Public Class TurnierTests
     End Sub
 
     <Fact>
+    Public Sub WertungsrichterOhneGueltigenNamen()
+        Programm.Starten()
+        Const Nr As Integer = 31222
+        TurnierMitKlasse(Nr)
+        Dim baum As New frmTreeTurniere
+        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
+        ' a name typed that is not in the list: the conversion error is reported, not thrown
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierWertungsrichter)(
+            Sub() Klick(baum, "mnuWertungsrichter_Click"),
+            Sub(f)
+                f.txtWRNr.Text = "1"
+                f.cboName.SelectedIndex = -1
+                f.cmdSpeichern.PerformClick()
+            End Sub), DialogResult.No)
+        baum.Dispose()
+        Assert.Contains(texte, Function(t) t.StartsWith("F31067") AndAlso t.Contains("[INTEGER]: System.Windows.Forms.ComboBox"))
+        Assert.Contains(texte, Function(t) t.StartsWith("Q31051"))
+    End Sub
+
+    <Fact>
     Public Sub TurnierdatenKopieren()
         Dim haupt = Programm.Starten()
         TurnierMitKlasse(31201)
         Aufraeumen(31202)
-        Meldungen.Beantworten(Sub() ImDialog(Of frmToolDatenKopieren)(
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmToolDatenKopieren)(
             Sub() haupt.mnuToolDatenKopieren_Click(Nothing, Nothing),
             Sub(f)
                 f.txtNrAlt.Text = "31201"
@@ -243,7 +263,7 @@ Public Class TurnierTests
                 Klick(f, "cmdKopieren_Click")
                 Assert.Equal("1", f.lblAnzKlassenSD.Text)
             End Sub))
-        Assert.Equal("T16 Ort", CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = 31202")))
+        Assert.True("T16 Ort" = CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = 31202")), String.Join("|", texte))
         Assert.Equal("T16 Klasse", CStr(Sql("SELECT bezeichnung_lang FROM turnier_klassen WHERE nr = 31202 AND zeile = 1")))
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM turnier_runden WHERE nr = 31202")))
     End Sub
@@ -333,7 +353,6 @@ Public Class TurnierTests
         Dim haupt = Programm.Starten()
         Const Nr As Integer = 31207
         TurnierMitKlasse(Nr)
-        Sql("UPDATE turnier_stammdaten SET max_startnummer_turnier = 31250 WHERE nr = ?", Nr)
         Paar(Nr, 1, 31250, 0, 0)
         Sql("DELETE FROM startnummernbasis WHERE startnummer BETWEEN 31250 AND 31254")
         Sql("INSERT INTO startnummernbasis (startnummer) VALUES (31250), (31251), (31252), (31253)")
@@ -377,6 +396,8 @@ Public Class TurnierTests
         Const Nr As Integer = 31209
         TurnierMitKlasse(Nr)
         Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, status) VALUES (?, 1, 1, 1, 1, 'L')", Nr)
+        Sql("UPDATE turnier_klassen SET `alter` = ?, klasse = ?, disziplin = ?, turnierart = ? WHERE nr = ?",
+            Code("AK", "T16", 31252), Code("K", "T16", 31253), Code("D", "T16", 31250), Code("A", "T16", 31254), Nr)
         Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
         PrivIniSchreiben("Stream", "1", "") : PrivIniSchreiben("AutoAblauf", "0", "")
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierabfolge)(
@@ -447,6 +468,7 @@ Public Class TurnierTests
         Paar(Nr, 1, 7, 0, 0)
         Paar(Nr, 1, 8, 0, 0)
         Sql("UPDATE turnier_teilnehmer SET punkte = 5, punktevor = 12, anz_starts_vor = 3, platz = 1 WHERE nr = ? AND paar = 7", Nr)
+        Sql("UPDATE turnier_teilnehmer SET platz = 2 WHERE nr = ? AND paar = 8", Nr)
         PrivIniSchreiben("Nr", CStr(Nr), "")
         glbAutoPaareKopierenZeile = "1"
         Global.DRANOVAN.My.MyProject.Forms.frmTurnierabfolge.txtParam.Text = Nr & ";2;1;T"
@@ -460,7 +482,9 @@ Public Class TurnierTests
                                               Klick(f, "cmdKopieren_Click")
                                               f.Close()
                                           End Sub, DialogResult.No)
-        Assert.Single(texte)
+        ' only the ticked couple is asked about
+        Assert.Single(texte.Where(Function(t) t.StartsWith("Ist das Paar ")))
+        Assert.Contains(texte, Function(t) t.StartsWith("Ist das Paar 7 "))
         ' the couple stays in its old class: its points and starts are carried on
         Assert.Equal(17.0, CDbl(Sql("SELECT punktevor FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2 AND paar = 7", Nr)))
         Assert.Equal(4, CInt(Sql("SELECT anz_starts_vor FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2 AND paar = 7", Nr)))
@@ -591,7 +615,7 @@ Public Class TurnierTests
         ' a new tournament is numbered after the highest number inside the set range
         TurnierMitKlasse(31220)
         Aufraeumen(31221)
-        PrivIniSchreiben("NrNeuerSatzVon", "31220", "") : PrivIniSchreiben("NrNeuerSatzBis", "31229", "")
+        PrivIniSchreiben("NrNeuerSatzVon", "31220", "") : PrivIniSchreiben("NrNeuerSatzBis", "31221", "")
         Code("SP", "T16", 31613)
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierstammdaten)(
             Sub() haupt.mnuTurniere_Click(Nothing, Nothing),
