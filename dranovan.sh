@@ -90,13 +90,13 @@ case "${1:-}" in
     setup
     dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
     runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-    set +e
-    MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -parallel none | tee /tmp/dranovan-tests.log
-    rc=${PIPESTATUS[0]}
-    set -e
-    awk '/Total:/ { gsub(",", ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t = $(i+1); if ($i == "Failed:") f = $(i+1); if ($i == "Errors:") e = $(i+1) } }
-         END { printf "%d passed, %d failed\n", t - f, f + e }' /tmp/dranovan-tests.log
-    exit $rc ;;
+    # one process, no test app domain: Mono's WinForms can hang unloading a domain after the run
+    MONO_IOMAP=all timeout 2700 xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -appdomains denied -parallel none \
+      > /tmp/dranovan-tests.log 2>&1 || true
+    grep -vE '^\s+at ' /tmp/dranovan-tests.log | grep -v '^\s*$' || true
+    # the summary decides: the runner's exit code can also carry a fault of Mono's shutdown after it
+    awk '/Total:/ { gsub(",", ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t = $(i+1); if ($i == "Failed:") f = $(i+1); if ($i == "Errors:") e = $(i+1) }; seen = 1 }
+         END { if (!seen) { print "0 passed, 1 failed (no summary)"; exit 1 }; printf "%d passed, %d failed\n", t - f, f + e; exit (f + e > 0) }' /tmp/dranovan-tests.log ;;
   start)
     setup
     build

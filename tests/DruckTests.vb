@@ -1,8 +1,8 @@
 Imports System.Reflection
 
-''' <summary>Issues 19, 6, 11 and 10: lists, result prints and exports (jobs 55-60).</summary>
+''' <summary>Issues 19, 6, 11 and 10: lists, result prints and exports (jobs 55-60). Test data: 31500-31599, codes 9601-9614.</summary>
 Public Class DruckTests
-    Private Const Nr As Integer = 960001
+    Private Const Nr As Integer = 31501
 
     ''' <summary>A tournament of one class with a final of three couples, three judges and their marks.</summary>
     Private Shared Sub TurnierAnlegen()
@@ -10,13 +10,13 @@ Public Class DruckTests
         ' messages of the start-up (other tests' data) are not this test's
         Meldungen.Texte.Clear()
         For Each t In {"turnier_stammdaten", "turnier_klassen", "turnier_teilnehmer", "turnier_runden", "turnier_abfolge", "turnier_wertungsrichter", "wertung", "turnier_ergebnisdruck", "turnier_rundeneinteilung"}
-            Sql("DELETE FROM " & t & " WHERE nr BETWEEN 960000 AND 960099")
+            Sql("DELETE FROM " & t & " WHERE nr BETWEEN 31500 AND 31599")
         Next
-        Sql("DELETE FROM einzelperson WHERE nr BETWEEN 960000 AND 960099")
-        Sql("DELETE FROM person WHERE nr BETWEEN 960000 AND 960099")
+        Sql("DELETE FROM einzelperson WHERE nr BETWEEN 31500 AND 31599")
+        Sql("DELETE FROM person WHERE nr BETWEEN 31500 AND 31599")
         Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 9600 AND 9699")
         Sql("DELETE FROM taenze WHERE nr BETWEEN 9600 AND 9699")
-        Sql("DELETE FROM turnier_wr_klasse WHERE nr BETWEEN 960000 AND 960099")
+        Sql("DELETE FROM turnier_wr_klasse WHERE nr BETWEEN 31500 AND 31599")
         ' age, class, discipline, kind, language, state
         Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (9601, 'ALLG', 'Allgemein', 'Adult', 'DRUCKTEST'), (9602, 'A', 'A-Klasse', 'A class', 'DRUCKTEST'), " &
             "(9603, 'STD', 'Standard', 'Standard', 'DRUCKTEST'), (9604, 'OP', 'Open', 'Open', 'DRUCKTEST'), (9605, 'DE', 'Deutsch', 'German', 'DRUCKTEST'), (9606, 'STMK', 'Steiermark', 'Styria', 'DRUCKTEST')")
@@ -25,19 +25,19 @@ Public Class DruckTests
         Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_runde, art_wtg, art_auswtg, bez_runde, taenze_in_runde, paare_weiter, anz_paare_gestartet, anz_paare_im_finale) VALUES (?, 1, 1, ?, ?, ?, 'Finale', ?, 0, 3, 3)",
             Nr, Abk("RA", "F", "Finale", 9610), Abk("WA", "A", "Platzierung", 9611), Abk("AA", "S", "Skating", 9612), Abk("TA", "LW", "Langsamer Walzer", 9613) & ";" & Abk("TA", "TG", "Tango", 9614))
         Sql("INSERT INTO taenze (nr, zeile, tanz, alternr, klasse, disziplin, turnierart) VALUES (9601, 1, ?, 9601, 9602, 9603, 9604), (9602, 2, ?, 9601, 9602, 9603, 9604)", Abk("TA", "LW", "", 9613), Abk("TA", "TG", "", 9614))
-        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, uhrzeit, dauer, stream, reihenfolge, anz_paare_runde) VALUES (?, 1, 1, '2024-05-04 14:00', 10, 1, 1, 3)", Nr)
-        Sql("INSERT INTO person (nr, zuname, vorname) VALUES (960001, 'TSC Graz', ''), (960002, 'TC Linz', '')")
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, uhrzeit, dauer, stream, reihenfolge, anz_paare_runde) VALUES (?, 1, 1, '14:00:00', '00:10:00', 1, 1, 3)", Nr)
+        Sql("INSERT INTO person (nr, zuname, vorname) VALUES (31501, 'TSC Graz', ''), (31502, 'TC Linz', '')")
         For i = 1 To 3
-            Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht, nation) VALUES (?, ?, 'Hans', 'M', 'AUT')", 960000 + i, "Herr" & i)
-            Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht, nation) VALUES (?, ?, 'Eva', 'W', 'AUT')", 960010 + i, "Dame" & i)
+            Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht, nation) VALUES (?, ?, 'Hans', 'M', 'AUT')", 31500 + i, "Herr" & i)
+            Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht, nation) VALUES (?, ?, 'Eva', 'W', 'AUT')", 31510 + i, "Dame" & i)
             Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, club, bundesland, platz, platzbis, runde, aufstieg, reihenfolge, anwesend, checkedin) VALUES (?, 1, ?, ?, ?, ?, 9606, ?, ?, 1, ?, ?, 1, 1)",
-                Nr, 100 + i, 960000 + i, 960010 + i, If(i = 2, 960002, 960001), i, i, If(i = 1, "J", "N"), i)
+                Nr, 100 + i, 31500 + i, 31510 + i, If(i = 2, 31502, 31501), i, i, If(i = 1, "J", "N"), i)
             Sql("INSERT INTO turnier_rundeneinteilung (nr, zeile, runde, tanz, heat, startnummer, reihenfolge) VALUES (?, 1, 1, 1, 1, ?, ?), (?, 1, 1, 2, 1, ?, ?)", Nr, 100 + i, i, Nr, 100 + i, i)
         Next
         ' judges are kept per tournament and area (Zeile 0), as frmTurnierWertungsrichter stores them
         For w = 1 To 3
-            Sql("INSERT INTO einzelperson (nr, zuname, vorname, nation, klub, bundesland) VALUES (?, ?, 'Richter', 'AUT', 960001, 9606)", 960020 + w, "Richter" & Chr(64 + w))
-            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name, sprache_nr) VALUES (?, 0, 1, ?, ?, 9605)", Nr, w, 960020 + w)
+            Sql("INSERT INTO einzelperson (nr, zuname, vorname, nation, klub, bundesland) VALUES (?, ?, 'Richter', 'AUT', 31501, 9606)", 31520 + w, "Richter" & Chr(64 + w))
+            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name, sprache_nr) VALUES (?, 0, 1, ?, ?, 9605)", Nr, w, 31520 + w)
             Sql("INSERT INTO turnier_wr_klasse (nr, zeile, wrichter) VALUES (?, 1, ?)", Nr, w)
             For i = 1 To 3
                 Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, mark, platz_01, platz_02) VALUES (?, 1, 1, ?, ?, 0, ?, ?)", Nr, w, 100 + i, i, i)
@@ -131,12 +131,12 @@ Public Class DruckTests
     Public Sub DatenexportSchreibtDateienUndUebertraegtSie()
         TurnierAnlegen()
         Aktuell.Nr = Nr
-        Dim ftpOrdner = "/srv/dranovan-ftp/verband/960001"
-        Dim archiv = Programm.DatenOrdner & "HTMLArchiv/960001"
+        Dim ftpOrdner = "/srv/dranovan-ftp/verband/31501"
+        Dim archiv = Programm.DatenOrdner & "HTMLArchiv/31501"
         For Each d In {ftpOrdner, archiv}
             If IO.Directory.Exists(d) Then IO.Directory.Delete(d, True)
         Next
-        For Each d In IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_960001_*")
+        For Each d In IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_31501_*")
             IO.File.Delete(d)
         Next
         PrivIniSchreiben("ExportFTPAdresse", "ftp://127.0.0.1:2021/", "")
@@ -154,13 +154,13 @@ Public Class DruckTests
                               End Sub)
         ' the tournament card number is kept with the tournament
         Assert.Equal("4711", CStr(Sql("SELECT oetsvtkid FROM turnier_stammdaten WHERE nr = ?", Nr)))
-        Assert.Empty(IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_960001_*"))
+        Assert.Empty(IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_31501_*"))
         Dim hochgeladen = IO.Directory.GetFiles(ftpOrdner).Select(Function(d) IO.Path.GetFileName(d)).ToList()
-        Assert.Contains("DRANOVAN_960001_Nennungsmodul.csv", hochgeladen)
-        Assert.Contains("DRANOVAN_960001_ProDance_Teilnehmer.csv", hochgeladen)
-        Assert.Contains("DRANOVAN_960001_gartafen_ergebnis_4711.csv", hochgeladen)
-        Assert.Contains("ALLG A STD;", IO.File.ReadAllText(ftpOrdner & "/DRANOVAN_960001_Nennungsmodul.csv"))
-        Dim news = IO.File.ReadAllText(ftpOrdner & "/DRANOVAN_960001_News.HTM")
+        Assert.Contains("DRANOVAN_31501_Nennungsmodul.csv", hochgeladen)
+        Assert.Contains("DRANOVAN_31501_ProDance_Teilnehmer.csv", hochgeladen)
+        Assert.Contains("DRANOVAN_31501_gartafen_ergebnis_4711.csv", hochgeladen)
+        Assert.Contains("ALLG A STD;", IO.File.ReadAllText(ftpOrdner & "/DRANOVAN_31501_Nennungsmodul.csv"))
+        Dim news = IO.File.ReadAllText(ftpOrdner & "/DRANOVAN_31501_News.HTM")
         Assert.Contains("Herr1", news)
         Assert.Equal(hochgeladen.Count, IO.Directory.GetFiles(archiv).Length)
         Assert.Empty(texte)
@@ -223,8 +223,8 @@ Public Class DruckTests
         ' the HTML lists: judges' marks and skating of the final (13), overall result of all couples (32)
         ListeDrucken(13, "1", 0, 0)
         ListeDrucken(32, "1", 0, 0)
-        Assert.Contains("Richter RichterB", IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_960001_WE_01_01.HTM"))
-        Assert.Contains("Herr3", IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_960001_WG_01.HTM"))
+        Assert.Contains("Richter RichterB", IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_31501_WE_01_01.HTM"))
+        Assert.Contains("Herr3", IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_31501_WG_01.HTM"))
         PrivIniSchreiben("VeranstaltungMehrtaegig", Nr & "T0T0", "")
         Dim f As New frmErgebnisEinzelpaarAusdrucken
         Dim texte = Meldungen.Beantworten(Sub()
@@ -235,7 +235,7 @@ Public Class DruckTests
                                               f.cmdDrucken1.PerformClick()
                                           End Sub)
         Assert.Empty(texte)
-        Dim gesamt = IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_960001_01_GESAMTERGEBNIS.HTM")
+        Dim gesamt = IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_31501_01_GESAMTERGEBNIS.HTM")
         Assert.Contains("<h1 style=""text-align:center; margin-top:30%"">Adult A Standard</h1>", gesamt)
         Assert.Contains("Herr3", gesamt)
         Assert.True(gesamt.IndexOf("Adult A Standard") < gesamt.IndexOf("page-break-before"))
@@ -295,7 +295,7 @@ Public Class DruckTests
     <Fact>
     Public Sub ProDanceExportSchreibtDieRundeNachTaenzen()
         TurnierAnlegen()
-        Dim datei = Programm.DatenOrdner & "DRANOVAN_960001_ProDance_Ergebnis_01_01.csv"
+        Dim datei = Programm.DatenOrdner & "DRANOVAN_31501_ProDance_Ergebnis_01_01.csv"
         If IO.File.Exists(datei) Then IO.File.Delete(datei)
         Sql("DELETE FROM turnier_ergebnisprotanz WHERE nr = ?", Nr)
         ' the places per dance as the skating evaluation keeps them
@@ -311,7 +311,7 @@ Public Class DruckTests
         ListeDrucken(46, "1", 0, 0)
         Dim zeilen = IO.File.ReadAllLines(datei)
         Assert.Equal(7, zeilen.Length)
-        Assert.Contains("960001;1;1;102;2;TG;2", zeilen)
+        Assert.Contains("31501;1;1;102;2;TG;2", zeilen)
         Assert.Empty(Meldungen.Texte)
         Sql("DELETE FROM turnier_ergebnisprotanz WHERE nr = ?", Nr)
     End Sub

@@ -3,9 +3,9 @@ Imports System.Linq
 Imports System.Reflection
 
 ''' <summary>Issues 20, 21, 11 (PDA commands) and 10 (remote display control): judges' devices, SD card,
-''' net share, display boards and shows (jobs 61-75). Test data: tournaments 970000-970099.</summary>
+''' net share, display boards and shows (jobs 61-75). Test data: tournaments 31700-31799.</summary>
 Public Class GeraeteTests
-    Private Const Nr As Integer = 970001
+    Private Const Nr As Integer = 31701
     Private Shared ReadOnly Karte As String = Programm.DatenOrdner & "sdkarte/"
     Private Shared ReadOnly NetShare As String = Programm.DatenOrdner & "netshare/"
 
@@ -13,19 +13,19 @@ Public Class GeraeteTests
     Private Shared Function TurnierAnlegen() As frmDRANOVAN
         Dim haupt = Programm.Starten()
         For Each t In {"turnier_stammdaten", "turnier_klassen", "turnier_runden", "turnier_abfolge", "turnier_wertungsrichter", "turnier_wr_aktion", "turnier_wr_aktion_tanz", "wertung", "turnier_teilnehmer"}
-            Sql("DELETE FROM " & t & " WHERE nr BETWEEN 970000 AND 970099")
+            Sql("DELETE FROM " & t & " WHERE nr BETWEEN 31700 AND 31799")
         Next
-        Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 970000 AND 970099")
-        Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (970001, 'ALLG', 'Allgemein', 'Adult', 'GERAETETEST'), (970002, 'A', 'A-Klasse', 'A class', 'GERAETETEST'), " &
-            "(970003, 'STD', 'Standard', 'Standard', 'GERAETETEST'), (970004, 'OP', 'Open', 'Open', 'GERAETETEST'), (970005, 'DE', 'Deutsch', 'German', 'GERAETETEST'), (970006, 'X', 'Kreuze', 'Marks', 'GERAETETEST')")
+        Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 31700 AND 31799")
+        Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (31701, 'ALLG', 'Allgemein', 'Adult', 'GERAETETEST'), (31702, 'A', 'A-Klasse', 'A class', 'GERAETETEST'), " &
+            "(31703, 'STD', 'Standard', 'Standard', 'GERAETETEST'), (31704, 'OP', 'Open', 'Open', 'GERAETETEST'), (31705, 'DE', 'Deutsch', 'German', 'GERAETETEST'), (31706, 'X', 'Kreuze', 'Marks', 'GERAETETEST')")
         Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, anz_wrichter, anzflaechen) VALUES (?, 'Gerätetest', 2, 1)", Nr)
-        Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, flaeche, stream, anz_wrichter, anz_runden, anz_taenze, bezeichnung_lang) VALUES (?, 1, 970001, 970002, 970003, 970004, 1, 1, 2, 2, 2, 'Gerätetest-Klasse')", Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, flaeche, stream, anz_wrichter, anz_runden, anz_taenze, bezeichnung_lang) VALUES (?, 1, 31701, 31702, 31703, 31704, 1, 1, 2, 2, 2, 'Gerätetest-Klasse')", Nr)
         For r = 1 To 2
-            Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_runde, bez_runde, anz_vergebene_marks, art_wtg, art_auswtg) VALUES (?, 1, ?, ?, ?, 1, '970006', '970006')", Nr, r, If(r = 2, "F", "V"), "Runde " & r)
+            Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_runde, bez_runde, anz_vergebene_marks, art_wtg, art_auswtg) VALUES (?, 1, ?, ?, ?, 1, '31706', '31706')", Nr, r, If(r = 2, "F", "V"), "Runde " & r)
             Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, status) VALUES (?, 1, ?, 1, ?, 'W')", Nr, r, r)
         Next
         For w = 1 To 2
-            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, pda_hw_spezifisch, sprache_nr) VALUES (?, 0, 1, ?, ?, 970005)", Nr, w, "PDA-00" & w)
+            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, pda_hw_spezifisch, sprache_nr) VALUES (?, 0, 1, ?, ?, 31705)", Nr, w, "PDA-00" & w)
         Next
         Aktuell.Nr = Nr : Aktuell.Zeile = 1 : Aktuell.Runde = 1 : Aktuell.Stream = 1
         PrivIniSchreiben("Nr", CStr(Nr), "") : PrivIniSchreiben("Zeile", "1", "") : PrivIniSchreiben("Runde", "1", "") : PrivIniSchreiben("Stream", "1", "")
@@ -214,14 +214,14 @@ Public Class GeraeteTests
         TurnierAnlegen()
         Sql("INSERT INTO turnier_wr_aktion (nr, zeile, runde, wrichter, aktion) VALUES (?, 1, 1, 2, 2)", Nr)
         Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, platz_01) VALUES (?, 1, 1, 2, 11, 0)", Nr)
-        Dim datei = Karte & "_970001_001_001_02-w-klartext.txt"
-        File.WriteAllLines(datei, {"970001-1-1-2-1:11:1", "970001-1-1-2-2:12:1", "exbackup:970001-001-001-002-001:0011:1"})
+        Dim datei = Karte & "_31701_001_001_02-w-klartext.txt"
+        File.WriteAllLines(datei, {"31701-1-1-2-1:11:1", "31701-1-1-2-2:12:1", "exbackup:31701-001-001-002-001:0011:1"})
         Dim f As New frmSDKarteTools
         f.Show()
         Dim texte = Meldungen.Beantworten(Sub()
                                               f.cmdWertungImportieren.PerformClick()
                                               Dim imp = Application.OpenForms.OfType(Of frmWertungImportieren)().Single()
-                                              Assert.Equal(Karte & "_970001_001_001_*-w-klartext.txt", imp.txtDateiname.Text)
+                                              Assert.Equal(Karte & "_31701_001_001_*-w-klartext.txt", imp.txtDateiname.Text)
                                               imp.txtDateiname.Text = datei
                                               imp.cmdStart.PerformClick()
                                               imp.Close()
@@ -293,7 +293,7 @@ Public Class GeraeteTests
 
     ''' <summary>Blank placeholder images listed in table Grafik for the tournament's class.</summary>
     Private Shared Function BilderAnlegen(ByVal spalte As String) As String()
-        Sql("DELETE FROM grafik WHERE turnier BETWEEN 970000 AND 970099")
+        Sql("DELETE FROM grafik WHERE turnier BETWEEN 31700 AND 31799")
         Dim namen As New List(Of String)
         For i = 1 To 2
             Dim n = Programm.DatenOrdner & "logo" & i & ".png"
@@ -402,10 +402,10 @@ Public Class GeraeteTests
             Sql("DELETE FROM " & t & " WHERE nr = ?", KurzNr)
             Sql("UPDATE " & t & " SET nr = ? WHERE nr = ?", KurzNr, Nr)
         Next
-        Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (970051, 'LW', 'Langsamer Walzer', 'Slow Waltz', 'GERAETETEST'), (970052, 'T', 'Tango', 'Tango', 'GERAETETEST'), " &
-            "(970053, 'V', 'Vorrunde', 'First round', 'GERAETETEST'), (970054, 'F', 'Finale', 'Final', 'GERAETETEST')")
+        Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (31751, 'LW', 'Langsamer Walzer', 'Slow Waltz', 'GERAETETEST'), (31752, 'T', 'Tango', 'Tango', 'GERAETETEST'), " &
+            "(31753, 'V', 'Vorrunde', 'First round', 'GERAETETEST'), (31754, 'F', 'Finale', 'Final', 'GERAETETEST')")
         ' the round kind is an abbreviation number
-        Sql("UPDATE turnier_runden SET taenze_in_runde = '970051;970052', art_runde = IF(runde = 2, '970054', '970053') WHERE nr = ?", KurzNr)
+        Sql("UPDATE turnier_runden SET taenze_in_runde = '31751;31752', art_runde = IF(runde = 2, '31754', '31753') WHERE nr = ?", KurzNr)
         Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde, reihenfolge) VALUES (?, 1, 11, 1, 1), (?, 1, 12, 1, 2)", KurzNr, KurzNr)
         Aktuell.Nr = KurzNr : PrivIniSchreiben("Nr", CStr(KurzNr), "")
         Aktuell.PDAWertungenErzeugen = "J"

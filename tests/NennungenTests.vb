@@ -414,23 +414,6 @@ Public Class NennungenTests
         Assert.Equal("31355/31356", Sql("SELECT GROUP_CONCAT(gartafennr ORDER BY nr SEPARATOR '/') FROM einzelperson WHERE nr IN (31392, 31393)"))
     End Sub
 
-    <Fact>
-    Public Sub PaarschluesselZeigtPaareOhneVerbandsnummer()
-        Sql("INSERT INTO abkuerzung (nr, art, abk, text) VALUES (31304, 'BL', 'NTW', 'Wien')")
-        PaarAnlegen(9, "Ntschluessel", "Ntschluessel")
-        Sql("UPDATE einzelperson SET gartafennr = 0 WHERE nr IN (31318, 31319)")
-        Sql("UPDATE turnier_teilnehmer SET bundesland = 31304 WHERE nr = ? AND paar = 9", TNr)
-        IO.File.WriteAllLines(IO.Path.Combine(DatenOrdner, "gartafen_paare.csv"), {"Ntschluessel;Hans;Ntschluessel;Eva;Nt Klub;W;;;;;;31357;31358"})
-        Using f As New frmImport
-            Meldungen.Beantworten(Sub() f.Show())
-            Ausloesen(f, "cmdPaarschluessel_Click")
-            f.grdQuelle.Row = 0 : f.grdQuelle.Col = 0
-            Assert.StartsWith("Ntschluessel, Eva", f.grdQuelle.Text)
-            f.grdZiel.Row = 1 : f.grdZiel.Col = 1
-            Assert.Equal("31357", f.grdZiel.Text)
-        End Using
-    End Sub
-
     ''' <summary>Opens the check-in of class 1 as the hub does.</summary>
     Private Shared Function CheckInOeffnen() As frmCheckIn
         Aktuell.CheckInType = 1

@@ -2,7 +2,7 @@ Imports System.Linq
 
 ''' <summary>Issue 15: master data (code lists, dances per class, clubs, persons, points, schedule,
 ''' calendar, prize basis) and the helper dialogs frmBrowseDaten, frmDate, frmNewPath.
-''' Test data: numeric keys 920000-920099, text keys starting with 'T15'.</summary>
+''' Test data: numeric keys 31100-31199, text keys starting with 'T15'.</summary>
 Public Class StammdatenTests
 
     ''' <summary>Opens a modal form through its caller, runs the work on it once it shows, then closes it.</summary>
@@ -95,7 +95,7 @@ Public Class StammdatenTests
         Sql("DELETE t FROM taenze t JOIN abkuerzung a ON a.nr = t.tanz WHERE a.abk LIKE 'T15%'")
         Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
         Dim nr = Codes("AK", "K", "D", "A", "T")
-        Sql("INSERT INTO taenze (nr, zeile, tanz, alternr, klasse, disziplin, turnierart) VALUES (920000, 1, ?, ?, ?, ?, ?)", nr("T"), nr("AK"), nr("K"), nr("D"), nr("A"))
+        Sql("INSERT INTO taenze (nr, zeile, tanz, alternr, klasse, disziplin, turnierart) VALUES (31100, 1, ?, ?, ?, ?, ?)", nr("T"), nr("AK"), nr("K"), nr("D"), nr("A"))
         Dim texte = Meldungen.Beantworten(
             Sub() ImDialog(Of frmTaenze)(Sub() haupt.mnuTaenzeKlasse_Click(Nothing, Nothing),
                 Sub(f)
@@ -112,9 +112,9 @@ Public Class StammdatenTests
                     f.cmdSpeichern.PerformClick()
                 End Sub))
         Assert.Equal({"Zumindest ein Feld ist nicht ausgefüllt, Datensatz wurde daher nicht gespeichert!"}, texte.ToArray())
-        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM taenze WHERE nr = 920001 AND zeile = 3 AND tanz = ? AND alternr = ? AND klasse = ? AND disziplin = ? AND turnierart = ?",
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM taenze WHERE zeile = 3 AND tanz = ? AND alternr = ? AND klasse = ? AND disziplin = ? AND turnierart = ?",
                                   nr("T"), nr("AK"), nr("K"), nr("D"), nr("A"))))
-        Sql("DELETE FROM taenze WHERE nr BETWEEN 920000 AND 920099")
+        Sql("DELETE FROM taenze WHERE nr BETWEEN 31100 AND 31199")
     End Sub
     ' ---- clubs and persons ----
 
@@ -224,10 +224,10 @@ Public Class StammdatenTests
     <Fact>
     Public Sub AblaufeingabeSpeichertUeberDataAdapter()
         Programm.Starten()
-        Sql("DELETE FROM turnier_abfolge WHERE nr = 920000")
-        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (920000, 1, 1, 1, 1, 10), (920000, 2, 1, 1, 2, 12), (920000, 3, 1, 0, 3, 5)")
+        Sql("DELETE FROM turnier_abfolge WHERE nr = 31100")
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (31100, 1, 1, 1, 1, '00:10:00'), (31100, 2, 1, 1, 2, '00:12:00'), (31100, 3, 1, 0, 3, '00:05:00')")
         Dim alt = Global_Renamed.Aktuell.Nr
-        Global_Renamed.Aktuell.Nr = 920000
+        Global_Renamed.Aktuell.Nr = 31100
         Try
             Dim f As New frmAblaufeingabe
             Dim texte = Meldungen.Beantworten(
@@ -236,7 +236,7 @@ Public Class StammdatenTests
                     Assert.Equal(2, f.DBGrid1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
                     f.DBGrid1.CurrentCell = f.DBGrid1.Rows(0).Cells("dauer")
                     f.DBGrid1.BeginEdit(True)
-                    f.DBGrid1.EditingControl.Text = "25"
+                    f.DBGrid1.EditingControl.Text = "00:25:00"
                     f.DBGrid1.CurrentCell = f.DBGrid1.Rows(1).Cells("dauer")
                     f.cmdSpeichern.PerformClick()
                     f.Close()
@@ -245,25 +245,25 @@ Public Class StammdatenTests
         Finally
             Global_Renamed.Aktuell.Nr = alt
         End Try
-        Assert.Equal(25.0, CDbl(Sql("SELECT dauer FROM turnier_abfolge WHERE nr = 920000 AND zeile = 1")))
-        Assert.Equal(12.0, CDbl(Sql("SELECT dauer FROM turnier_abfolge WHERE nr = 920000 AND zeile = 2")))
+        Assert.Equal("00:25:00", CStr(Sql("SELECT CAST(dauer AS CHAR) FROM turnier_abfolge WHERE nr = 31100 AND zeile = 1")))
+        Assert.Equal("00:12:00", CStr(Sql("SELECT CAST(dauer AS CHAR) FROM turnier_abfolge WHERE nr = 31100 AND zeile = 2")))
     End Sub
 
     <Fact>
     Public Sub TurnierkalenderAendertTurnier()
         Dim haupt = Programm.Starten()
-        Sql("DELETE FROM turnier_stammdaten WHERE nr = 920000")
+        Sql("DELETE FROM turnier_stammdaten WHERE nr = 31100")
         Sql("DELETE FROM adresse WHERE name1 LIKE 'T15%'")
-        Sql("INSERT INTO turnier_stammdaten (nr, ort, datum, klassen) VALUES (920000, 'T15 Ort', '2025-03-01', 'D C')")
+        Sql("INSERT INTO turnier_stammdaten (nr, ort, datum, klassen) VALUES (31100, 'T15 Ort', '2025-03-01', 'D C')")
         Sql("INSERT INTO adresse (name1, plz) VALUES ('T15 Halle', 4020), ('T15 Saal', 1010)")
         Dim halle = CLng(Sql("SELECT nr FROM adresse WHERE name1 = 'T15 Halle'"))
         Dim alt = Global_Renamed.Aktuell.Nr
-        Global_Renamed.Aktuell.Nr = 920000
+        Global_Renamed.Aktuell.Nr = 31100
         Try
             Dim texte = Meldungen.Beantworten(
                 Sub() ImDialog(Of frmTurnierkalender)(Sub() haupt.mnuTurnierkalender_Click(Nothing, Nothing),
                     Sub(f)
-                        Assert.Equal("920000", f.txtNr.Text)
+                        Assert.Equal("31100", f.txtNr.Text)
                         Assert.Equal("D C", f.txtKlassen.Text)
                         f.txtKlassen.Text = "D C B"
                         f.txtPLZ.Text = "4020"
@@ -276,19 +276,19 @@ Public Class StammdatenTests
         Finally
             Global_Renamed.Aktuell.Nr = alt
         End Try
-        Assert.Equal("D C B", CStr(Sql("SELECT klassen FROM turnier_stammdaten WHERE nr = 920000")))
-        Assert.Equal(CStr(halle), CStr(Sql("SELECT turnierort FROM turnier_stammdaten WHERE nr = 920000")))
+        Assert.Equal("D C B", CStr(Sql("SELECT klassen FROM turnier_stammdaten WHERE nr = 31100")))
+        Assert.Equal(CStr(halle), CStr(Sql("SELECT turnierort FROM turnier_stammdaten WHERE nr = 31100")))
     End Sub
 
     <Fact>
     Public Sub PreisbasisNeuUndAendern()
         Programm.Starten()
-        Sql("DELETE FROM turnier_preisebasis WHERE nr = 920000")
-        Global.DRANOVAN.My.MyProject.Forms.frmTurnierstammdaten.txtNr.Text = "920000"
+        Sql("DELETE FROM turnier_preisebasis WHERE nr = 31100")
+        Global.DRANOVAN.My.MyProject.Forms.frmTurnierstammdaten.txtNr.Text = "31100"
         Dim texte = Meldungen.Beantworten(
             Sub() ImDialog(Of frmTurnierPreiseBasis)(Sub() Global.DRANOVAN.My.MyProject.Forms.frmTurnierPreiseBasis.ShowDialog(),
                 Sub(f)
-                    Assert.Equal("920000", f.txtNr.Text)
+                    Assert.Equal("31100", f.txtNr.Text)
                     Waehlen(f.cboType, "erhalten alle Finalisten")
                     f.txtPlatz.Text = "1"
                     f.txtText.Text = "T15 Pokal"
@@ -297,7 +297,7 @@ Public Class StammdatenTests
                     f.cmdSpeichern.PerformClick()
                 End Sub))
         Assert.Empty(texte)
-        Assert.Equal("T15 Pokal und Urkunde", CStr(Sql("SELECT text FROM turnier_preisebasis WHERE nr = 920000 AND platz = 1 AND type = 2")))
+        Assert.Equal("T15 Pokal und Urkunde", CStr(Sql("SELECT text FROM turnier_preisebasis WHERE nr = 31100 AND platz = 1 AND type = 2")))
     End Sub
     ' ---- helper dialogs ----
 

@@ -1,7 +1,7 @@
 Imports System.Linq
 
 ''' <summary>Issues 14, 4, 13 and 12 (main window): start-up (frmDRANOVAN_Load), VersionCheck, settings,
-''' heartbeat, Timer1, main-menu items. Test data: tournaments 910000-910099.</summary>
+''' heartbeat, Timer1, main-menu items. Test data: tournaments 31000-31099.</summary>
 Public Class StartTests
 
     ' lets the form's events (sockets, timers) run until the condition holds
@@ -46,15 +46,15 @@ Public Class StartTests
                 f.Show()
                 Assert.Equal("DIREKT", f.txtDbAnbindungArt.Text)
                 f.txtDbAnbindungArt.Text = "ODBC"
-                f.txtTreeNrVon.Text = "910000"
-                f.txtTreeNrBis.Text = "910099"
+                f.txtTreeNrVon.Text = "31000"
+                f.txtTreeNrBis.Text = "31099"
                 f.txtDbODBCServer.Text = "127.0.0.1" : f.txtDbODBCDatabase.Text = "dranovan"
                 f.txtDbODBCUID.Text = "root" : f.txtDbODBCPassword.Text = "root"
                 Assert.Empty(Meldungen.Beantworten(Sub() f.cmdSpeichern.PerformClick()))
             End Using
             Assert.Equal("ODBC", PrivIniLesen("DbAnbindungArt", "***", ""))
-            Assert.Equal("910000", PrivIniLesen("TreeNrVon", "***", ""))
-            Assert.Equal("910099", PrivIniLesen("TreeNrBis", "***", ""))
+            Assert.Equal("31000", PrivIniLesen("TreeNrVon", "***", ""))
+            Assert.Equal("31099", PrivIniLesen("TreeNrBis", "***", ""))
             Assert.Equal(CStr(Aktuell.Stream), PrivIniLesen("Stream", "***", ""))
         Finally
             PrivIniSchreiben("DbAnbindungArt", "ODBC", "")
@@ -74,9 +74,9 @@ Public Class StartTests
         frei.Stop()
         Dim portAlt = PrivIniLesen("PortMain", "17900", "")
         Dim rundeAlt = {Aktuell.Nr, Aktuell.Zeile, Aktuell.Runde}
-        Sql("DELETE FROM turnier_stammdaten WHERE nr BETWEEN 910000 AND 910099")
-        Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, anz_wrichter) VALUES (910001, 'Starttest', 2)")
-        PrivIniSchreiben("Nr", "910001", "") : PrivIniSchreiben("Zeile", "1", "") : PrivIniSchreiben("Runde", "1", "")
+        Sql("DELETE FROM turnier_stammdaten WHERE nr BETWEEN 31000 AND 31099")
+        Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, anz_wrichter) VALUES (31001, 'Starttest', 2)")
+        PrivIniSchreiben("Nr", "31001", "") : PrivIniSchreiben("Zeile", "1", "") : PrivIniSchreiben("Runde", "1", "")
         PrivIniSchreiben("PortMain", CStr(port), "")
         PrivIniSchreiben("StartInterprogrammkommunikation", "J", "")
         PrivIniSchreiben("Entwicklung", "2", "")
@@ -128,10 +128,12 @@ Public Class StartTests
     Public Sub MenuepunkteOeffnenIhreFormulare()
         Dim haupt = Programm.Starten()
         Dim gesehen As New List(Of String)
+        ' forms other tests left open are not the menu's
+        Dim vorher = Application.OpenForms.Cast(Of Form)().ToList()
         Dim uhr As New Timer With {.Interval = 150}
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In New ArrayList(Application.OpenForms)
-                                     If f Is haupt OrElse Not f.Visible OrElse Not f.Name.StartsWith("frm") Then Continue For
+                                     If vorher.Contains(f) OrElse Not f.Visible OrElse Not f.Name.StartsWith("frm") Then Continue For
                                      gesehen.Add(If(TypeOf f Is frmAbkuerzung, f.Text, f.Name))
                                      f.Close()
                                  Next

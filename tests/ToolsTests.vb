@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports DRANOVAN
 
-''' <summary>Issue 22: tools and administration (jobs 76-85), tournaments 980000-980099.</summary>
+''' <summary>Issue 22: tools and administration (jobs 76-85), test data 31800-31899.</summary>
 Public Class ToolsTests
 
     ' a handler of the form, as its control raises it
@@ -27,17 +27,17 @@ Public Class ToolsTests
     <Fact>
     Public Sub TestpaareErzeugenUndRuecksetzen()
         Programm.Starten()
-        Const Nr As Integer = 980001
+        Const Nr As Integer = 31801
         Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", Nr)
         Sql("DELETE FROM turnier_klassen WHERE nr = ?", Nr)
-        Sql("DELETE FROM einzelperson WHERE nr BETWEEN 980000 AND 989999")
+        Sql("DELETE FROM einzelperson WHERE nr BETWEEN 31800 AND 31899")
         Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, min_startnummer, anz_paare) VALUES (?, 1, -1, -1, -1, -1, 100, 0)", Nr)
-        ' each couple takes at least one person: with more of ours than couples, the last couples are ours
-        Dim andere As Integer = CInt(Sql("SELECT COUNT(*) FROM einzelperson"))
+        ' each couple takes at least one man: with more of ours than couples, the last couples are ours
+        Dim andere As Integer = CInt(Sql("SELECT COUNT(*) FROM einzelperson WHERE geschlecht = 'M'"))
         Dim anzahl As Integer = andere + 3
         For i As Integer = 0 To anzahl
-            Sql("INSERT INTO einzelperson (nr, zuname, geschlecht, klub, bundesland, tanzt_mit) VALUES (?, 'Herr', 'M', ?, 7, ?)", 980000 + 2 * i + 1, CStr(40 + i), 980000 + 2 * i + 2)
-            Sql("INSERT INTO einzelperson (nr, zuname, geschlecht) VALUES (?, 'Dame', 'W')", 980000 + 2 * i + 2)
+            Sql("INSERT INTO einzelperson (nr, zuname, geschlecht, klub, bundesland, tanzt_mit) VALUES (?, 'Herr', 'M', ?, 7, ?)", 31800 + 2 * i + 1, CStr(40 + i), 31800 + 2 * i + 2)
+            Sql("INSERT INTO einzelperson (nr, zuname, geschlecht) VALUES (?, 'Dame', 'W')", 31800 + 2 * i + 2)
         Next
         Dim f As New frmTestPaareErzeugen
         Try
@@ -53,8 +53,8 @@ Public Class ToolsTests
             Assert.Equal(CLng(anzahl + 1), CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar BETWEEN 100 AND ? AND platz = 0 AND runde = 1", Nr, 100 + anzahl)))
             Assert.Equal(CLng(anzahl), CLng(Sql("SELECT anz_paare FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
             ' our men bring their partner, club and state
-            Assert.True(CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr >= 980000 AND t.dame = h.tanzt_mit AND t.club = h.klub AND t.bundesland = h.bundesland", Nr)) >= 2)
-            Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr >= 980000 AND NOT (t.dame = h.tanzt_mit AND t.club = h.klub)", Nr)))
+            Assert.True(CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr BETWEEN 31800 AND 31899 AND t.dame = h.tanzt_mit AND t.club = h.klub AND t.bundesland = h.bundesland", Nr)) >= 2)
+            Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr BETWEEN 31800 AND 31899 AND NOT (t.dame = h.tanzt_mit AND t.club = h.klub)", Nr)))
 
             Sql("UPDATE turnier_teilnehmer SET platz = 5, runde = 3 WHERE nr = ?", Nr)
             Meldungen.Beantworten(Sub() f.cmdRuecksetzen.PerformClick())
@@ -63,7 +63,7 @@ Public Class ToolsTests
             f.Close()
             Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", Nr)
             Sql("DELETE FROM turnier_klassen WHERE nr = ?", Nr)
-            Sql("DELETE FROM einzelperson WHERE nr BETWEEN 980000 AND 989999")
+            Sql("DELETE FROM einzelperson WHERE nr BETWEEN 31800 AND 31899")
         End Try
     End Sub
 
@@ -71,14 +71,14 @@ Public Class ToolsTests
     <Fact>
     Public Sub TestwertungErzeugen()
         Programm.Starten()
-        Const Nr As Integer = 980003
+        Const Nr As Integer = 31803
         For Each t In {"turnier_teilnehmer", "turnier_klassen", "turnier_runden", "wertung"}
             Sql("DELETE FROM " & t & " WHERE nr = ?", Nr)
         Next
-        Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 980000 AND 980099")
-        Sql("INSERT INTO abkuerzung (nr, text, abk, art) VALUES (980031, 'Langsamer Walzer', 'LW', 'T'), (980032, 'Tango', 'TG', 'T')")
+        Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 31800 AND 31899")
+        Sql("INSERT INTO abkuerzung (nr, text, abk, art) VALUES (31831, 'Langsamer Walzer', 'LW', 'T'), (31832, 'Tango', 'TG', 'T')")
         Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, anz_wrichter) VALUES (?, 1, -1, -1, -1, -1, 3)", Nr)
-        Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_runde, art_wtg, art_auswtg, anz_vergebene_marks, taenze_in_runde) VALUES (?, 1, 1, -1, -1, -1, 3, '980031;980032')", Nr)
+        Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_runde, art_wtg, art_auswtg, anz_vergebene_marks, taenze_in_runde) VALUES (?, 1, 1, -1, -1, -1, 3, '31831;31832')", Nr)
         For paar = 101 To 104
             Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde) VALUES (?, 1, ?, 1)", Nr, paar)
         Next
@@ -99,7 +99,7 @@ Public Class ToolsTests
             For Each t In {"turnier_teilnehmer", "turnier_klassen", "turnier_runden", "wertung"}
                 Sql("DELETE FROM " & t & " WHERE nr = ?", Nr)
             Next
-            Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 980000 AND 980099")
+            Sql("DELETE FROM abkuerzung WHERE nr BETWEEN 31800 AND 31899")
         End Try
     End Sub
 
@@ -107,7 +107,7 @@ Public Class ToolsTests
     <Fact>
     Public Sub TestdatenLoeschenUeberDasMenue()
         Dim haupt = Programm.Starten()
-        Const Nr As Integer = 980002
+        Const Nr As Integer = 31802
         For Each t In {"wertung", "turnier_ergebnisprotanz", "turnier_ergebnisr10r11", "stichrunde_teilnehmer"}
             Sql("DELETE FROM " & t & " WHERE nr = ?", Nr)
         Next
@@ -135,7 +135,7 @@ Public Class ToolsTests
         Try
             uhr.Start()
             haupt.mnuTestdatenLoeschen_Click(Nothing, Nothing)
-            Assert.Contains("980002", meldung)
+            Assert.Contains("31802", meldung)
             For Each t In {"wertung", "turnier_ergebnisprotanz", "turnier_ergebnisr10r11"}
                 Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM " & t & " WHERE nr = ? AND runde = 2", Nr)))
                 Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM " & t & " WHERE nr = ? AND runde = 1", Nr)))

@@ -1,7 +1,7 @@
 Imports System.Linq
 
 ''' <summary>Issue 16 (tournament setup, jobs 17-32), issue 9 (saving a class) and the
-''' frmTurnierklassen handlers of issue 12. Test data: tournament numbers 930000-930099.</summary>
+''' frmTurnierklassen handlers of issue 12. Test data: tournament numbers 31200-31299.</summary>
 Public Class TurnierTests
 
     ''' <summary>Opens a modal form through its caller, runs the work on it once it shows and no
@@ -63,7 +63,7 @@ Public Class TurnierTests
     <Fact>
     Public Sub KlasseSpeichernSchreibtZeileUndRunden()
         Programm.Starten()
-        Const Nr As Integer = 930001
+        Const Nr As Integer = 31223
         TurnierMitKlasse(Nr)
         ' the tree's "Aktuelles Turnier (= Default)": a new class goes to the current tournament
         Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
@@ -95,7 +95,7 @@ Public Class TurnierTests
     <Fact>
     Public Sub KlasseLoeschenAusDemBaum()
         Programm.Starten()
-        Const Nr As Integer = 930002
+        Const Nr As Integer = 31224
         TurnierMitKlasse(Nr)
         Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 zweite')", Nr)
         Dim baum As New frmTreeTurniere
@@ -114,7 +114,7 @@ Public Class TurnierTests
     <Fact>
     Public Sub RundendatenAusPaarzahl()
         Programm.Starten()
-        Const Nr As Integer = 930003
+        Const Nr As Integer = 31225
         TurnierMitKlasse(Nr)
         Sql("DELETE FROM turnier_runden WHERE nr = ?", Nr)
         Dim fragen = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
@@ -140,7 +140,7 @@ Public Class TurnierTests
     <Fact>
     Public Sub KlassenfelderFolgenDerEingabe()
         Programm.Starten()
-        Const Nr As Integer = 930004
+        Const Nr As Integer = 31226
         TurnierMitKlasse(Nr)
         Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
             Sub()
@@ -166,7 +166,7 @@ Public Class TurnierTests
     <Fact>
     Public Sub TurnierSpeichernUndLoeschenMitAllenTeilen()
         Dim haupt = Programm.Starten()
-        Const Nr As Integer = 930010
+        Const Nr As Integer = 31227
         TurnierMitKlasse(Nr)
         Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar) VALUES (?, 1, 1)", Nr)
         Sql("INSERT INTO turnier_abfolge (nr, zeile, runde) VALUES (?, 1, 1)", Nr)

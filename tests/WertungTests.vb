@@ -3,7 +3,7 @@ Imports DRANOVAN
 ''' <summary>
 ''' Issue 18: running a tournament and scoring (frmWertung and the Wertung module). The rounds
 ''' are small and made up; the right result of each is worked out by hand in its comment.
-''' Tournament numbers 950000-950099.
+''' Tournament numbers, persons and codes 31400-31499.
 ''' </summary>
 Public Class WertungTests
 
@@ -22,12 +22,12 @@ Public Class WertungTests
         Next
         Sql("INSERT INTO turnier_stammdaten (nr, ort, sprache) VALUES (?, 'Testort', ?)", nr, Abk("SP", "DE"))
         Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, anz_wrichter, flaeche, punktemethode, stream, anz_runden) VALUES (?, 1, ?, ?, ?, ?, ?, 1, -1, 1, 1)",
-            nr, Abk("AL", "JUN"), Abk("KL", "D"), Abk("DI", "TEST"), Abk("TU", "OFFEN", 9501), anzWR)
+            nr, Abk("AL", "JUN"), Abk("KL", "D"), Abk("DI", "TEST"), Abk("TU", "OFFEN", 31490), anzWR)
         For b = 1 To anzWR
             Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name) VALUES (?, 0, 1, ?, ?)", nr, b, "WR " & Chr(64 + b))
         Next
         For i = 0 To paare.Length - 1
-            Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde, herr, dame, reihenfolge) VALUES (?, 1, ?, 1, ?, ?, ?)", nr, paare(i), 950500 + i, 950600 + i, i + 1)
+            Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde, herr, dame, reihenfolge) VALUES (?, 1, ?, 1, ?, ?, ?)", nr, paare(i), 31450 + i, 31470 + i, i + 1)
         Next
     End Sub
 
@@ -99,7 +99,7 @@ Public Class WertungTests
     ''' </summary>
     <Fact>
     Public Sub SkatingKlareMehrheit()
-        Const nr As Integer = 950001
+        Const nr As Integer = 31401
         Turnier(nr, 3, {101, 102, 103})
         Runde(nr, 1, "F", "P", "S", 0, 0, {"LW"})
         Plaetze(nr, 1, 1, 101, 1) : Plaetze(nr, 1, 2, 101, 1) : Plaetze(nr, 1, 3, 101, 2)
@@ -119,7 +119,7 @@ Public Class WertungTests
     ''' </summary>
     <Fact>
     Public Sub SkatingRegel10()
-        Const nr As Integer = 950002
+        Const nr As Integer = 31402
         Turnier(nr, 3, {201, 202, 203, 204})
         Runde(nr, 1, "F", "P", "S", 0, 0, {"LW", "T", "WW"})
         For wr = 1 To 3
@@ -144,7 +144,7 @@ Public Class WertungTests
     ''' </summary>
     <Fact>
     Public Sub SkatingRegel11()
-        Const nr As Integer = 950003
+        Const nr As Integer = 31403
         Turnier(nr, 3, {301, 302, 303})
         Runde(nr, 1, "F", "P", "S", 0, 0, {"LW", "T"})
         Plaetze(nr, 1, 1, 301, 1, 2) : Plaetze(nr, 1, 2, 301, 1, 2) : Plaetze(nr, 1, 3, 301, 1, 1)
@@ -215,7 +215,7 @@ Public Class WertungTests
     ''' </summary>
     <Fact>
     Public Sub MarkwertungKreuzeUndWeitergekommene()
-        Const nr As Integer = 950010
+        Const nr As Integer = 31410
         Vorrunde(nr)
         Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
         Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
@@ -240,7 +240,7 @@ Public Class WertungTests
     ''' </summary>
     <Fact>
     Public Sub MarkwertungGleichstandAmSchnittAlleWeiter()
-        Const nr As Integer = 950011
+        Const nr As Integer = 31411
         Vorrunde(nr)
         Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
         Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
@@ -262,7 +262,7 @@ Public Class WertungTests
     ''' </summary>
     <Fact>
     Public Sub MarkwertungStichrunde()
-        Const nr As Integer = 950012
+        Const nr As Integer = 31412
         Vorrunde(nr)
         Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
         Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
@@ -302,7 +302,7 @@ Public Class WertungTests
     ''' </summary>
     <Fact>
     Public Sub FrmWertungKreuzeSpeichernUndWerten()
-        Const nr As Integer = 950020
+        Const nr As Integer = 31420
         Vorrunde(nr)
         Dim f = WertungOeffnen(nr, 1)
         Try
@@ -334,7 +334,7 @@ Public Class WertungTests
     ''' </summary>
     <Fact>
     Public Sub FrmWertungDoppelteWertungZeigtFrmMeldung()
-        Const nr As Integer = 950021
+        Const nr As Integer = 31421
         Turnier(nr, 3, {101, 102, 103})
         Runde(nr, 1, "F", "PO", "S", 0, 0, {"LW"})
         Dim f = WertungOeffnen(nr, 1)
@@ -367,12 +367,12 @@ Public Class WertungTests
     ''' <summary>Tools > Ergebnis festschreiben copies the tournament's couples with their names and places into Ergebnisse.</summary>
     <Fact>
     Public Sub ErgebnisFestschreibenSchreibtErgebnisse()
-        Const nr As Integer = 950030
+        Const nr As Integer = 31430
         Turnier(nr, 3, {101, 102})
         Runde(nr, 1, "F", "PO", "S", 0, 0, {"LW"})
         Sql("DELETE FROM ergebnisse WHERE turnier = ?", nr)
-        Sql("DELETE FROM einzelperson WHERE nr BETWEEN 950500 AND 950699")
-        For Each p In {950500, 950501, 950600, 950601}
+        Sql("DELETE FROM einzelperson WHERE nr BETWEEN 31450 AND 31499")
+        For Each p In {31450, 31451, 31470, 31471}
             Sql("INSERT INTO einzelperson (nr, vorname, zuname) VALUES (?, ?, ?)", p, "V" & p, "Z" & p)
         Next
         Sql("UPDATE turnier_teilnehmer SET platz = 1 WHERE nr = ? AND paar = 101", nr)
@@ -390,7 +390,7 @@ Public Class WertungTests
         Finally
             f.Close()
         End Try
-        Assert.Equal("V950500 Z950500 / V950600 Z950600 / 1", CStr(Sql("SELECT CONCAT(strherrvorname, ' ', strherrzuname, ' / ', strdamevorname, ' ', strdamezuname, ' / ', platz) FROM ergebnisse WHERE turnier = ? ORDER BY platz LIMIT 1", nr)))
+        Assert.Equal("V31450 Z31450 / V31470 Z31470 / 1", CStr(Sql("SELECT CONCAT(strherrvorname, ' ', strherrzuname, ' / ', strdamevorname, ' ', strdamezuname, ' / ', platz) FROM ergebnisse WHERE turnier = ? ORDER BY platz LIMIT 1", nr)))
         Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM ergebnisse WHERE turnier = ?", nr)))
     End Sub
 
