@@ -236,9 +236,10 @@ Public Class GeraeteTests
     ''' <summary>Opens a modal form through its caller, runs the work on it once it shows, then closes it.</summary>
     Private Shared Sub ImDialog(Of T As Form)(ByVal oeffnen As Action, ByVal arbeit As Action(Of T))
         Dim fehler As Exception = Nothing
+        Dim f As T = Nothing
         Dim uhr As New Timer With {.Interval = 150}
         AddHandler uhr.Tick, Sub()
-                                 Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                 f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
                                  If f Is Nothing OrElse Not f.Visible Then Return
                                  uhr.Stop()
                                  Try
@@ -254,6 +255,8 @@ Public Class GeraeteTests
         Finally
             uhr.Stop()
             uhr.Dispose()
+            ' a form shown with ShowDialog stays undisposed after Close
+            If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
         End Try
         If fehler IsNot Nothing Then Throw New Exception("im Dialog: " & fehler.Message, fehler)
     End Sub

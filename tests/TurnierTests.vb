@@ -9,9 +9,10 @@ Public Class TurnierTests
     Private Shared Sub ImDialog(Of T As Form)(ByVal oeffnen As Action, ByVal arbeit As Action(Of T))
         Dim fehler As Exception = Nothing
         Dim ruhig As Integer = 0
+        Dim f As T = Nothing
         Dim uhr As New Timer With {.Interval = 150}
         AddHandler uhr.Tick, Sub()
-                                 Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                 f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
                                  Dim meldung = Application.OpenForms.Cast(Of Form)().Any(Function(m) m.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) IsNot Nothing)
                                  If f Is Nothing OrElse Not f.Visible OrElse meldung Then ruhig = 0 : Return
                                  ruhig += 1
@@ -30,6 +31,8 @@ Public Class TurnierTests
         Finally
             uhr.Stop()
             uhr.Dispose()
+            ' a form shown with ShowDialog stays undisposed after Close
+            If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
         End Try
         If fehler IsNot Nothing Then Throw New Exception("im Dialog: " & fehler.Message, fehler)
     End Sub
