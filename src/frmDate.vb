@@ -339,11 +339,11 @@ Friend Class frmDate
         End Select
 
 
-        tmpFirstWkDay = tmpFirstDay
-
-        If tmpFirstWkDay < 0 Then
-            tmpFirstWkDay = tmpFirstWkDay + 7
+        If tmpFirstDay < 0 Then
+            tmpFirstDay = tmpFirstDay + 7
         End If
+
+        tmpFirstWkDay = tmpFirstDay
 
         Select Case tmpMonth
             Case 1, 3, 5, 7, 8, 10, 12

@@ -179,6 +179,12 @@ Friend Class frmTurnierkalender
 	
 	Private Sub VarToTblTurnierstammdaten()
 		If NeuerSatz = 0 Then tblTurnierstammdaten.Edit()
+		' A new tournament takes the next free number, as cTurnierstammdaten numbers them.
+		If NeuerSatz = True Then
+			Dim TSD As New cTurnierstammdaten
+			TSD.GetNaechsteTSDNr()
+			DbKonToTbl(tblTurnierstammdaten, TSD.Nr, "Nr")
+		End If
 		DbCtlToTbl(tblTurnierstammdaten, txtDatum, "Datum")
 		DbCtlToTbl(tblTurnierstammdaten, txtKlassen, "Klassen")
 		DbCtlToTbl(tblTurnierstammdaten, cboTurnierort, "Turnierort")

@@ -267,4 +267,113 @@ Public Class ToolsTests
         f.OK.PerformClick()
         Assert.False(f.Visible)
     End Sub
+
+    ''' <summary>Testhilfen > Datenbank zurücksetzen (Verteilung): tournament data and persons go, abbreviations and version stay.</summary>
+    <Fact>
+    Public Sub DatenbankZuruecksetzenUeberDasMenue()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31851
+        Sql("DELETE FROM abkuerzung WHERE nr = ?", Nr)
+        Sql("INSERT INTO abkuerzung (nr, text, abk, art) VALUES (?, 'Bleibt', 'B31851', 'T')", Nr)
+        Sql("INSERT INTO einzelperson (nr, zuname, geschlecht) VALUES (?, 'Weg', 'M')", Nr)
+        Sql("INSERT INTO person (zuname) VALUES ('Klub 31851')")
+        Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung) VALUES (?, 'Weg')", Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile) VALUES (?, 1)", Nr)
+        Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, mark) VALUES (?, 1, 1, 1, 101, 1)", Nr)
+        Try
+            Assert.Empty(Meldungen.Beantworten(Sub() haupt.mnuDatenbankZuruecksetzen_Click(Nothing, Nothing)))
+            For Each t In {"einzelperson", "person", "turnier_stammdaten", "turnier_klassen", "wertung"}
+                Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM " & t)))
+            Next
+            Assert.Equal("Bleibt", CStr(Sql("SELECT text FROM abkuerzung WHERE nr = ?", Nr)))
+            Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM version WHERE nr = 1")))
+        Finally
+            Sql("DELETE FROM abkuerzung WHERE nr = ?", Nr)
+        End Try
+    End Sub
+
+    ''' <summary>Tools > Systemdatenbank prüfen: the error log table gets its primary key on Nr back.</summary>
+    <Fact>
+    Public Sub SystemdatenbankPruefenSetztPrimaerschluessel()
+        Dim haupt = Programm.Starten()
+        Dim schluessel = Function() Sql("SELECT GROUP_CONCAT(column_name) FROM information_schema.statistics WHERE table_schema = DATABASE() AND table_name = 'fehler' AND index_name = 'PRIMARY'")
+        ' Nr stays a key through a unique index while the primary key is gone
+        Sql("ALTER TABLE fehler ADD UNIQUE KEY t31850 (nr), DROP PRIMARY KEY")
+        Try
+            Assert.IsType(Of DBNull)(schluessel())
+            ' no key to drop: the program reports the first statement and adds the key without dropping
+            Dim texte = Meldungen.Beantworten(Sub() haupt.mnuSysDbPruefen_Click(Nothing, Nothing), DialogResult.OK)
+            Assert.Equal("nr", CStr(schluessel()))
+            Assert.True(texte.Count = 1 AndAlso texte(0).Contains("DROP PRIMARY KEY"), String.Join(" | ", texte))
+            ' with the key there the check runs silently
+            Assert.Empty(Meldungen.Beantworten(Sub() haupt.mnuSysDbPruefen_Click(Nothing, Nothing), DialogResult.OK))
+            Assert.Equal("nr", CStr(schluessel()))
+        Finally
+            If TypeOf schluessel() Is DBNull Then Sql("ALTER TABLE fehler ADD PRIMARY KEY (nr)")
+            Sql("ALTER TABLE fehler DROP INDEX IF EXISTS t31850")
+        End Try
+    End Sub
+
+    ''' <summary>Tools > Datenbank prüfen: a missing table is made again from DRANOVAN-init.sql.</summary>
+    <Fact>
+    Public Sub DatenbankPruefenLegtFehlendeTabelleAn()
+        Dim haupt = Programm.Starten()
+        Sql("DROP TABLE IF EXISTS interface_stammdaten")
+        Try
+            Assert.Empty(Meldungen.Beantworten(Sub() haupt.mnuDbPruefen_Click(Nothing, Nothing), DialogResult.OK))
+            Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = DATABASE() AND table_name = 'interface_stammdaten'")))
+        Finally
+            Sql("CREATE TABLE IF NOT EXISTS `interface_stammdaten` (`nr` INT NOT NULL, `name` VARCHAR(30), `type` INT, PRIMARY KEY (`nr`))")
+        End Try
+    End Sub
+
+    ''' <summary>Tools > Datenbank bereinigen: repairing a Jet file fails on MariaDB; the program reports it and goes on.</summary>
+    <Fact>
+    Public Sub DatenbankBereinigenMeldetUndLaeuftWeiter()
+        Dim haupt = Programm.Starten()
+        Dim neu = Global_Renamed.DRANOVANDbName & "DRANOVAN.NEW"
+        IO.File.Delete(neu)
+        Dim texte = Meldungen.Beantworten(Sub() haupt.mnuDBRepair_Click(Nothing, Nothing), DialogResult.OK)
+        Assert.True(texte.Count = 1 AndAlso texte(0).Contains("DRANOVAN.MDB"), String.Join(" | ", texte))
+        ' a leftover .NEW file stops it before the database is touched
+        IO.File.WriteAllText(neu, "")
+        Try
+            texte = Meldungen.Beantworten(Sub() haupt.mnuDBRepair_Click(Nothing, Nothing), DialogResult.OK)
+            Assert.Equal({"Neue Datei hat bereits existiert (" & neu & ")"}, texte.ToArray())
+        Finally
+            IO.File.Delete(neu)
+        End Try
+        ' the job goes on: the open database still reads
+        Assert.Equal(1L, CLng(Global_Renamed.dbDRANOVAN.OpenRecordset("SELECT COUNT(*) FROM version WHERE nr = 1").Fields(0).Value))
+        Assert.True(haupt.Visible)
+    End Sub
+
+    ''' <summary>Datei > Datenbank öffnen: the program's database is opened anew and reads.</summary>
+    <Fact>
+    Public Sub DatenbankOeffnen()
+        Dim haupt = Programm.Starten()
+        Dim alt = Global_Renamed.dbDRANOVAN
+        Assert.Empty(Meldungen.Beantworten(Sub() haupt.mnuDbOeffnen_Click(Nothing, Nothing)))
+        Assert.NotSame(alt, Global_Renamed.dbDRANOVAN)
+        Assert.Equal(1L, CLng(Global_Renamed.dbDRANOVAN.OpenRecordset("SELECT COUNT(*) FROM version WHERE nr = 1").Fields(0).Value))
+    End Sub
+
+    ''' <summary>Datei > Programm beenden closes the main window (the test cancels the close so the run goes on).</summary>
+    <Fact>
+    Public Sub ProgrammBeendenSchliesstHauptfenster()
+        Dim haupt = Programm.Starten()
+        Dim gefragt As Boolean = False
+        Dim halt As FormClosingEventHandler = Sub(s, e)
+                                                  gefragt = True
+                                                  e.Cancel = True
+                                              End Sub
+        AddHandler haupt.FormClosing, halt
+        Try
+            haupt.mnuBeenden.PerformClick()
+        Finally
+            RemoveHandler haupt.FormClosing, halt
+        End Try
+        Assert.True(gefragt)
+        Assert.True(haupt.Visible AndAlso Not haupt.IsDisposed)
+    End Sub
 End Class

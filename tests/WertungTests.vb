@@ -24,7 +24,7 @@ Public Class WertungTests
         Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, anz_wrichter, flaeche, punktemethode, stream, anz_runden) VALUES (?, 1, ?, ?, ?, ?, ?, 1, -1, 1, 1)",
             nr, Abk("AL", "JUN"), Abk("KL", "D"), Abk("DI", "TEST"), Abk("TU", "OFFEN", 31490), anzWR)
         For b = 1 To anzWR
-            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, name) VALUES (?, 0, 1, ?, ?)", nr, b, "WR " & Chr(64 + b))
+            Sql("INSERT INTO turnier_wertungsrichter (nr, zeile, flaeche, buchstabe, sprache_nr) VALUES (?, 0, 1, ?, ?)", nr, b, Abk("SP", "DE"))
         Next
         For i = 0 To paare.Length - 1
             Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde, herr, dame, reihenfolge) VALUES (?, 1, ?, 1, ?, ?, ?)", nr, paare(i), 31450 + i, 31470 + i, i + 1)
@@ -392,6 +392,79 @@ Public Class WertungTests
         End Try
         Assert.Equal("V31450 Z31450 / V31470 Z31470 / 1", CStr(Sql("SELECT CONCAT(strherrvorname, ' ', strherrzuname, ' / ', strdamevorname, ' ', strdamezuname, ' / ', platz) FROM ergebnisse WHERE turnier = ? ORDER BY platz LIMIT 1", nr)))
         Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM ergebnisse WHERE turnier = ?", nr)))
+    End Sub
+
+    ' ---------------------------------------------------------------------------------------------
+    ' Heats and round allocation (frmHeatErstellen), tournaments 31431-31449
+    ' ---------------------------------------------------------------------------------------------
+
+    ''' <summary>The rows of the report viewers the action opens (window title: rows), the viewers closed.</summary>
+    Private Shared Function Berichte(ByVal anzahl As Integer, ByVal aktion As Action) As Dictionary(Of String, DataTable)
+        Dim gefunden As New Dictionary(Of String, DataTable)
+        Meldungen.Beantworten(aktion)
+        Dim bis = Now.AddSeconds(20)
+        Do While gefunden.Count < anzahl AndAlso Now < bis
+            Application.DoEvents()
+            For Each v In New ArrayList(Application.OpenForms).OfType(Of frmCRViewer)()
+                v.Invoke(Sub()
+                             Dim t = TryCast(v.crvReport.Controls.OfType(Of DataGridView)().FirstOrDefault()?.DataSource, DataTable)
+                             If t Is Nothing Then Return
+                             gefunden(v.Text) = t.Copy()
+                             v.Close()
+                         End Sub)
+            Next
+            Threading.Thread.Sleep(100)
+        Loop
+        Return gefunden
+    End Function
+
+    ''' <summary>
+    ''' Six couples, at most three a heat, two dances, judges' device files asked for. Pattern 31440
+    ''' takes every couple in dance 1 ("1") and every other one in dance 2 ("10"): dance 1 heat 1 is
+    ''' 401-403, heat 2 404-406; dance 2 heat 1 401, 403, 405, heat 2 the rest. Printing shows the
+    ''' allocation and the heats per couple; "RF -> Heateint." copies a couple's running order.
+    ''' </summary>
+    <Fact>
+    Public Sub HeatsEinteilenDruckenUndReihenfolge()
+        Const nr As Integer = 31431
+        Turnier(nr, 2, Sechs)
+        Runde(nr, 1, "V", "M", "M", 3, 3, {"LW", "T"})
+        Sql("UPDATE turnier_klassen SET anz_max_heat = 3 WHERE nr = ?", nr)
+        Sql("DELETE FROM heat_logik WHERE muster_nr = 31440")
+        Sql("INSERT INTO heat_logik (muster_nr, zeile, muster) VALUES (31440, 1, '1'), (31440, 2, '10')")
+        Aktuell(nr, 1, 6, 3)
+        PrivIniSchreiben("PDADatenSchreiben", "J", "")
+        PrivIniSchreiben("PalmDatenSchreiben", "J", "")
+        For Each d In IO.Directory.GetFiles(DatenOrdner, nr & "*")
+            IO.File.Delete(d)
+        Next
+        Dim f As New frmHeatErstellen
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  f.txtMuster.Text = "31440"
+                                                  f.cmdEinteilen_Click(Nothing, Nothing)
+                                              End Sub)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+            Assert.Equal("Heat 1: 401 402 403 |Heat 2: 404 405 406 |Heat 1: 401 403 405 |Heat 2: 402 404 406 ",
+                         CStr(Sql("SELECT GROUP_CONCAT(paare ORDER BY tanz, heat SEPARATOR '|') FROM turnier_heats WHERE nr = ? AND zeile = 1 AND runde = 1", nr)))
+            Assert.Equal(2, CInt(Sql("SELECT heat FROM turnier_rundeneinteilung WHERE nr = ? AND tanz = 2 AND startnummer = 402", nr)))
+            For wr = 1 To 2
+                Assert.Contains("#nr=31431#z=1#r=1#wr=" & wr, IO.File.ReadAllText(DatenOrdner & nr & "0101" & wr.ToString("00") & "DRANOVAN_WertungDB.txt"))
+                Assert.True(IO.File.Exists(DatenOrdner & nr & "0101" & wr.ToString("00") & "WertungDB.pdb"))
+            Next
+
+            f.chkHeatsProPaarDrucken.Checked = True
+            Dim b = Berichte(2, Sub() f.cmdDrucken_Click(Nothing, Nothing))
+            Assert.Equal(12, b("Rundeneinteilung").Rows.Count)
+            Assert.Equal(6, b("Rundeneinteilung (Heats pro Paar)").Rows.Count)
+
+            Sql("UPDATE turnier_teilnehmer SET reihenfolge = 9 WHERE nr = ? AND paar = 405", nr)
+            Meldungen.Beantworten(Sub() f.cmdReihenfolgeHeateinteilung.PerformClick())
+            Assert.Equal("9,9", CStr(Sql("SELECT GROUP_CONCAT(reihenfolge) FROM turnier_rundeneinteilung WHERE nr = ? AND startnummer = 405", nr)))
+        Finally
+            f.Close()
+        End Try
     End Sub
 
 End Class
