@@ -333,4 +333,183 @@ Public Class StammdatenTests
         Assert.Empty(texte)
         Assert.Equal(New Date(2025, 3, 20), CDate(ergebnis))
     End Sub
+
+    ''' <summary>Runs a form's own event handler, as the event it handles does.</summary>
+    Private Shared Sub Ereignis(ByVal f As Form, ByVal handler As String)
+        f.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Searches in the open frmBrowseDaten, clicks the row whose first column is nr, closes it and returns the numbers found.</summary>
+    Private Shared Function SuchenUndWaehlen(ByVal suche As String, ByVal nr As Long) As String()
+        Dim b = Application.OpenForms.OfType(Of frmBrowseDaten)().Single()
+        Try
+            b.txtSuchbegriff.Text = suche
+            b.cmdStart.PerformClick()
+            Dim zeilen As New List(Of String)
+            For i = 1 To b.grdAuswahl.Rows - 1
+                b.grdAuswahl.Row = i
+                b.grdAuswahl.Col = 0
+                If b.grdAuswahl.CtlText <> "" Then zeilen.Add(b.grdAuswahl.CtlText)
+            Next
+            b.grdAuswahl.Row = zeilen.IndexOf(CStr(nr)) + 1
+            b.grdAuswahl.Col = 2
+            Ereignis(b, "grdAuswahl_ClickEvent")
+            Return zeilen.ToArray()
+        Finally
+            b.Close()
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub KlubSuchenUndWaehlen()
+        Programm.Starten()
+        Sql("DELETE FROM person WHERE vorname LIKE 'T15%'")
+        Sql("INSERT INTO person (zuname, vorname) VALUES ('T15 Such Eins', 'T15 TSC'), ('T15 Such Zwei', 'T15 TSC'), ('T15 Anders', 'T15 TSC')")
+        Dim zwei = CLng(Sql("SELECT nr FROM person WHERE zuname = 'T15 Such Zwei'"))
+        Dim f As New frmKlubs
+        Dim zeilen As String() = Nothing
+        Dim texte = Meldungen.Beantworten(
+            Sub()
+                f.Show()
+                f.cmdBrowse.PerformClick()
+                zeilen = SuchenUndWaehlen("T15 Such*", zwei)
+                Assert.Equal(CStr(zwei), f.txtNr.Text)
+                Assert.Equal("T15 Such Zwei", f.txtName.Text)
+                f.Close()
+            End Sub)
+        Assert.Empty(texte)
+        Assert.Equal(2, zeilen.Length)
+    End Sub
+
+    <Fact>
+    Public Sub CodeSuchenGibtNummerZurueck()
+        Dim haupt = Programm.Starten()
+        Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
+        Dim nr = Codes("T", "SZ")
+        Dim zeilen As String() = Nothing
+        Dim texte = Meldungen.Beantworten(
+            Sub() ImDialog(Of frmAbkuerzung)(Sub() haupt.mnuTaenze_Click(Nothing, Nothing),
+                Sub(f)
+                    f.cmdSuchen.PerformClick()
+                    zeilen = SuchenUndWaehlen("T15 Code*", nr("T"))
+                    Assert.Equal(CStr(nr("T")), f.txtNr.Text)
+                End Sub))
+        Assert.Empty(texte)
+        ' the search runs over the whole table, not only the form's own Art
+        Assert.Equal({CStr(nr("T")), CStr(nr("SZ"))}, zeilen.OrderBy(Function(z) CLng(z)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub TanzlisteKlickZeigtEintrag()
+        Dim haupt = Programm.Starten()
+        Sql("DELETE t FROM taenze t JOIN abkuerzung a ON a.nr = t.tanz WHERE a.abk LIKE 'T15%'")
+        Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
+        Dim nr = Codes("AK", "K", "D", "A", "T")
+        For zeile = 1 To 2
+            Sql("INSERT INTO taenze (zeile, tanz, alternr, klasse, disziplin, turnierart) VALUES (?, ?, ?, ?, ?, ?)", zeile, nr("T"), nr("AK"), nr("K"), nr("D"), nr("A"))
+        Next
+        Dim ersterUndZweiter = {1, 2}.Select(Function(z) CStr(Sql("SELECT nr FROM taenze WHERE zeile = ? AND tanz = ?", z, nr("T")))).ToArray()
+        Meldungen.Beantworten(
+            Sub() ImDialog(Of frmTaenze)(Sub() haupt.mnuTaenzeKlasse_Click(Nothing, Nothing),
+                Sub(f)
+                    Dim klick = Function(satz As String) As List(Of String)
+                                    f.grdTaenze.Col = 0
+                                    f.grdTaenze.Row = Enumerable.Range(1, f.grdTaenze.Rows - 1).First(
+                                        Function(i)
+                                            f.grdTaenze.Row = i
+                                            Return f.grdTaenze._Text = satz
+                                        End Function)
+                                    Return Meldungen.Beantworten(Sub() Ereignis(f, "grdTaenze_ClickEvent"))
+                                End Function
+                    ' the click saves the shown entry first: whatever the table starts with, then our first row
+                    klick(ersterUndZweiter(0))
+                    Assert.Empty(klick(ersterUndZweiter(1)))
+                    Assert.Equal(ersterUndZweiter(1), f.txtNr.Text)
+                    Assert.Equal("2", f.txtZeile.Text)
+                    Assert.Equal("T15 Code K", f.cboKlasse.Text)
+                    Assert.Equal("T15 Code T", f.cboTanz.Text)
+                End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub TanzBrowseGitterWaechstMitFenster()
+        Dim haupt = Programm.Starten()
+        Meldungen.Beantworten(
+            Sub() ImDialog(Of frmTaenze)(Sub() haupt.mnuTaenzeKlasse_Click(Nothing, Nothing),
+                Sub(f) ImDialog(Of frmTaenzeBrowse)(Sub() f.cmdBrowse.PerformClick(),
+                    Sub(b)
+                        Dim breite = b.DBGrid1.Width, hoehe = b.DBGrid1.Height
+                        b.Size = New Drawing.Size(b.Width + 100, b.Height + 40)
+                        Assert.Equal(breite + 100, b.DBGrid1.Width)
+                        Assert.Equal(hoehe + 40, b.DBGrid1.Height)
+                        Assert.Equal(b.Width - b.cmdAbbrechen.Width - 50, b.cmdAbbrechen.Left)
+                    End Sub)))
+    End Sub
+
+    <Fact>
+    Public Sub UngueltigerPfadWirdAngelegt()
+        Programm.Starten()
+        Dim ordner = IO.Path.Combine(IO.Path.GetTempPath(), "t15-neuer-pfad")
+        If IO.Directory.Exists(ordner) Then IO.Directory.Delete(ordner)
+        Dim datei = ordner & "\liste.txt"
+        Dim ergebnis As Short = -1
+        Dim texte = Meldungen.Beantworten(
+            Sub() ImDialog(Of frmNewPath)(Sub() ergebnis = Utilities.DateiFehler(76, datei),
+                Sub(f)
+                    Assert.Equal(ordner & "\", f.txtPfad.Text)
+                    Assert.Contains(datei, f.lblMeldung.Text)
+                    f.cmdAnlegen.PerformClick()
+                End Sub))
+        Assert.Empty(texte)
+        Assert.Equal(0S, ergebnis)
+        Assert.True(IO.Directory.Exists(ordner))
+        IO.Directory.Delete(ordner)
+    End Sub
+
+    <Fact>
+    Public Sub DatumMonatBeginntSonntag()
+        Programm.Starten()
+        Dim kultur = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Dim d As Object = "15.06.2025"
+        Try
+            Meldungen.Beantworten(
+                Sub() ImDialog(Of frmDate)(Sub() Calendar.GetDate(d),
+                    Sub(f)
+                        ' 1 June 2025 is a Sunday: last column of the first row
+                        Assert.Equal("1", f.lblDay(6).Text)
+                        Assert.Equal("15", f.lblDay(20).Text)
+                        Assert.Equal(BorderStyle.Fixed3D, f.lblDay(20).BorderStyle)
+                        Assert.Equal(1, Enumerable.Range(0, 37).Count(Function(i) f.lblDay(CShort(i)).BorderStyle <> BorderStyle.None))
+                    End Sub))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = kultur
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TurnierkalenderNeuesTurnier()
+        Dim haupt = Programm.Starten()
+        Sql("DELETE FROM turnier_stammdaten WHERE nr BETWEEN 31150 AND 31199")
+        Sql("INSERT INTO turnier_stammdaten (nr, ort, datum, klassen) VALUES (31150, 'T15 Ort', '2025-03-01', 'D')")
+        Dim von = PrivIniLesen("NrNeuerSatzVon", "1", ""), bis = PrivIniLesen("NrNeuerSatzBis", "999", "")
+        PrivIniSchreiben("NrNeuerSatzVon", "31150", "")
+        PrivIniSchreiben("NrNeuerSatzBis", "31199", "")
+        Try
+            Dim texte = Meldungen.Beantworten(
+                Sub() ImDialog(Of frmTurnierkalender)(Sub() haupt.mnuTurnierkalender_Click(Nothing, Nothing),
+                    Sub(f)
+                        f.cmdNeu.PerformClick()
+                        f.txtDatum.Text = "01.05.2025"
+                        f.txtKlassen.Text = "T15 neu"
+                        f.cmdSpeichern.PerformClick()
+                    End Sub))
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Finally
+            PrivIniSchreiben("NrNeuerSatzVon", von, "")
+            PrivIniSchreiben("NrNeuerSatzBis", bis, "")
+        End Try
+        Assert.Equal("T15 neu", CStr(Sql("SELECT klassen FROM turnier_stammdaten WHERE nr = 31151")))
+        Sql("DELETE FROM turnier_stammdaten WHERE nr BETWEEN 31150 AND 31199")
+    End Sub
 End Class

@@ -446,7 +446,7 @@ Public Class WertungTests
                                                   f.cmdEinteilen_Click(Nothing, Nothing)
                                               End Sub)
             Assert.True(texte.Count = 0, String.Join(" | ", texte))
-            Assert.Equal("Heat 1: 401 402 403 |Heat 2: 404 405 406 |Heat 1: 401 403 405 |Heat 2: 402 404 406 ",
+            Assert.Equal("Heat 1: 401 402 403|Heat 2: 404 405 406|Heat 1: 401 403 405|Heat 2: 402 404 406",
                          CStr(Sql("SELECT GROUP_CONCAT(paare ORDER BY tanz, heat SEPARATOR '|') FROM turnier_heats WHERE nr = ? AND zeile = 1 AND runde = 1", nr)))
             Assert.Equal(2, CInt(Sql("SELECT heat FROM turnier_rundeneinteilung WHERE nr = ? AND tanz = 2 AND startnummer = 402", nr)))
             For wr = 1 To 2
@@ -456,8 +456,7 @@ Public Class WertungTests
 
             f.chkHeatsProPaarDrucken.Checked = True
             Dim b = Berichte(2, Sub() f.cmdDrucken_Click(Nothing, Nothing))
-            Assert.Equal(12, b("Rundeneinteilung").Rows.Count)
-            Assert.Equal(6, b("Rundeneinteilung (Heats pro Paar)").Rows.Count)
+            Assert.Equal({"Rundeneinteilung (Heats pro Paar)/6", "Rundeneinteilung/12"}, b.Select(Function(x) x.Key.Split("/"c)(0) & "/" & x.Value.Rows.Count).OrderBy(Function(x) x).ToArray())
 
             Sql("UPDATE turnier_teilnehmer SET reihenfolge = 9 WHERE nr = ? AND paar = 405", nr)
             Meldungen.Beantworten(Sub() f.cmdReihenfolgeHeateinteilung.PerformClick())
