@@ -471,4 +471,80 @@ Public Class NennungenTests
         Assert.Equal("3:0,4:1", Sql("SELECT GROUP_CONCAT(paar, ':', entschuldigt ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", TNr))
         Assert.Equal(1, CInt(Sql("SELECT nennungsschluss FROM turnier_klassen WHERE nr = ? AND zeile = 1", TNr)))
     End Sub
+
+    <Fact>
+    Public Sub PaarInEineAndereKlasseKopieren()
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang, flaeche, zusammen_mit, min_startnummer) VALUES (?, 2, 'Nt Klasse 2', 1, 0, 1)", TNr)
+        PaarAnlegen(8, "Ntkopie", "Ntkopie")
+        Sql("UPDATE turnier_teilnehmer SET punktevor = 10, punkte = 4, anz_starts_vor = 3, punkte_notw = 0, platz = 2 WHERE nr = ? AND paar = 8", TNr)
+        PrivIniSchreiben("Zeile", "1", "")
+        Dim f As New frmTeilnehmerKopieren
+        Try
+            Meldungen.Beantworten(Sub() f.Show())
+            Waehlen(f.cboZeile, 1)
+            f.txtPaar.Text = "8"
+            f.txtNrNeu.Text = CStr(TNr)
+            Waehlen(f.cboZeileNeu, 2)
+            f.txtPaarNeu.Text = ""
+            Ausloesen(f, "cboKopieren_Click", DialogResult.No)
+        Finally
+            f.Close()
+        End Try
+        ' the couple keeps its class; its points and starts so far carry over, results do not
+        Assert.Equal("14/4/0/1", Sql("SELECT CONCAT(punktevor, '/', anz_starts_vor, '/', platz, '/', runde) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2 AND herr = 31316", TNr))
+        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar = 8", TNr)))
+    End Sub
+
+    <Fact>
+    Public Sub TurnierImportAusDerVerbandsdateiUeberFtp()
+        Const Nr2 As Integer = 31302
+        Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, nenngeld) VALUES (?, 'Nt Import', 0)", Nr2)
+        Sql("INSERT IGNORE INTO abkuerzung (nr, art, abk, text) VALUES (31300, 'AK', 'ALG', 'Nt Allgemein'), (31303, 'A', 'BW', 'Nt Bewerb')")
+        Sql("INSERT INTO abkuerzung (nr, art, abk, text) VALUES (31301, 'K', 'NTA', 'Nt A-Klasse'), (31302, 'D', 'NTS', 'Nt Standard')")
+        IO.File.WriteAllLines("/srv/dranovan-ftp/verband/gartafen_turniere_31302.csv",
+            {"SATZ;INHALT", "TSD;VERANSTALTER=Nt Verein", "TSD;ORT=Ntstadt", "TKL;1;x;ALG;;NTA;NTS", "TKL;2;x;ALG;;NTA;NTS", "FUNKT;TL=Nt Leiter", "FUNKT;BS=Nt Beisitz"})
+        PrivIniSchreiben("StammdatenFTPAdresse", "ftp://127.0.0.1:2021", "")
+        PrivIniSchreiben("StammdatenFTPUID", "nt", "")
+        Aktuell.Nr = Nr2
+        Try
+            Using f As New frmImport
+                Meldungen.Beantworten(Sub() f.Show())
+                f.txtTKNr.Text = CStr(Nr2)
+                Ausloesen(f, "cmdTurnierImportieren_Click")
+            End Using
+        Finally
+            Aktuell.Nr = TNr
+        End Try
+        Assert.Equal("Nt Verein/Ntstadt/31302/Nt Leiter/Nt Beisitz", Sql("SELECT CONCAT(veranstalter, '/', ort, '/', oetsvtkid, '/', turnierleiter, '/', beisitzer_1) FROM turnier_stammdaten WHERE nr = ?", Nr2))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM turnier_klassen WHERE nr = ? AND klasse = 31301 AND disziplin = 31302 AND `alter` = (SELECT nr FROM abkuerzung WHERE art = 'AK' AND abk = 'ALG')", Nr2)))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInStreichtEntschuldigte()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        Sql("UPDATE turnier_teilnehmer SET entschuldigt = 1 WHERE nr = ? AND paar = 3", TNr)
+        Dim f = CheckInOeffnen()
+        Try
+            Ausloesen(f, "cmdTeilnehmerStreichen_Click")
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("1:4,9001:3", Sql("SELECT GROUP_CONCAT(zeile, ':', paar ORDER BY zeile) FROM turnier_teilnehmer WHERE nr = ?", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub CheckInAlleEincheckenLaesstEntschuldigte()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PaarAnlegen(4, "Ntbbb", "Ntbbb")
+        Sql("UPDATE turnier_teilnehmer SET entschuldigt = 1 WHERE nr = ? AND paar = 4", TNr)
+        Dim f = CheckInOeffnen()
+        Try
+            Ausloesen(f, "cmdAlleEinchecken_Click")
+            Assert.StartsWith("1 + 0", f.lblEingecheckt.Text)
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("3:1,4:0", Sql("SELECT GROUP_CONCAT(paar, ':', checkedin ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", TNr))
+    End Sub
 End Class

@@ -19,6 +19,9 @@ Friend Module Programm
         PrivIniSchreiben("ReportDir", ReportOrdner, "")
         PrivIniSchreiben("DbAnbindungArt", "ODBC", "")
         PrivIniSchreiben("DbODBCDriver", "{MySQL ODBC 5.1 Driver}", "")
+        PrivIniSchreiben("DbODBCDatabase", "dranovan", "")
+        PrivIniSchreiben("DbODBCUID", "root", "")
+        PrivIniSchreiben("DbODBCPassword", "root", "")
         ' a server named by address: start-up then skips its Windows service check, as with MYSQLOK
         PrivIniSchreiben("DbODBCServer", "127.0.0.1", "")
         PrivIniSchreiben("DebugLevel", "0", "")
