@@ -113,7 +113,7 @@ Friend Class frmTeilnehmerKopieren
 						' Reset for each field so that no value from the previous field is
 						' written.
 						Anrede = System.DBNull.Value
-						DbTblToKon(dsTurnierteilnehmer_alt, Anrede, feld.Name)
+						DbTblToKon(dsTurnierteilnehmer_alt, Anrede, (feld.Name))
 						Select Case feld.Name
 							Case "Nr"
 								Anrede = txtNrNeu.Text
@@ -188,7 +188,7 @@ Friend Class frmTeilnehmerKopieren
 							' All other fields are copied unchanged from the source record.
 							Case Else
 						End Select
-						DbKonToTbl(dsTurnierteilnehmer_neu, Anrede, feld.Name)
+						DbKonToTbl(dsTurnierteilnehmer_neu, Anrede, (feld.Name))
 						Debug.Print("    " & feld.Name)
 					Next feld
 					DbXUpdate(dsTurnierteilnehmer_neu)

@@ -486,7 +486,7 @@ Public Class NennungenTests
             f.txtNrNeu.Text = CStr(TNr)
             Waehlen(f.cboZeileNeu, 2)
             f.txtPaarNeu.Text = ""
-            Ausloesen(f, "cboKopieren_Click", DialogResult.No)
+            Assert.Equal("DBG", String.Join("|", Ausloesen(f, "cboKopieren_Click", DialogResult.No)) & "#" & f.txtPaarNeu.Text)
         Finally
             f.Close()
         End Try

@@ -457,7 +457,8 @@ Public Class WertungTests
             ' the heats per couple come as a second report on a second thread; Mono's font lookup is not safe for two at once
             f.chkHeatsProPaarDrucken.Checked = False
             Dim b = Berichte(1, Sub() f.cmdDrucken_Click(Nothing, Nothing))
-            Assert.Equal({"Rundeneinteilung/12"}, b.Select(Function(x) x.Key.Split("/"c)(0) & "/" & x.Value.Rows.Count).ToArray())
+            Assert.Equal(12, b.Single().Value.Rows.Count)
+            Assert.Equal(3L, b.Single().Value.Select("tanz = 2 AND heat = 1 AND startnummer IN (401, 403, 405)").LongLength)
 
             Sql("UPDATE turnier_teilnehmer SET reihenfolge = 9 WHERE nr = ? AND paar = 405", nr)
             Meldungen.Beantworten(Sub() f.cmdReihenfolgeHeateinteilung.PerformClick())
@@ -465,6 +466,73 @@ Public Class WertungTests
         Finally
             f.Close()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tools > Runde setzen back to round 1 after a mark round: every couple is in round 1 again
+    ''' without place, the tie-break entries and (confirmed) the marks of round 1 on are gone, and
+    ''' round 1 is the current round.
+    ''' </summary>
+    <Fact>
+    Public Sub RundeSetzenNimmtWertungZurueck()
+        Const nr As Integer = 31432
+        Vorrunde(nr)
+        Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
+        Sql("UPDATE turnier_teilnehmer SET runde = 2 WHERE nr = ? AND paar IN (401, 402, 403)", nr)
+        Sql("UPDATE turnier_teilnehmer SET platz = 4, platzbis = 6 WHERE nr = ? AND runde = 1", nr)
+        Sql("INSERT INTO stichrunde_teilnehmer (nr, zeile, stichrunde, startnummer) VALUES (?, 1, 2, 404)", nr)
+        Aktuell(nr, 2, 3)
+        PrivIniSchreiben("Nr", CStr(nr), "")
+        PrivIniSchreiben("Zeile", "1", "")
+        PrivIniSchreiben("Runde", "2", "")
+        Dim f As New frmRundeSetzen
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  f.txtRunde.Text = "1"
+                                                  f.chkWertungenLoeschen.Checked = True
+                                                  f.cmdStarten_Click(Nothing, Nothing)
+                                              End Sub)
+            Assert.Equal(1, texte.Count)
+            Assert.Equal("6", f.lblAnzWertungenGeloescht.Text)
+        Finally
+            f.Close()
+        End Try
+        For Each p In Sechs
+            Assert.Equal("1/0-0", Teilnehmer(nr, p))
+        Next
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM wertung WHERE nr = ?", nr)))
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM stichrunde_teilnehmer WHERE nr = ?", nr)))
+        Assert.Equal(1S, Global_Renamed.Aktuell.Runde)
+    End Sub
+
+    ''' <summary>
+    ''' "Defaultdaten lesen" takes the current round from the remote file (round 2, the final),
+    ''' writes it as the current round (and to the remote file) and starts Timer3; while the final has
+    ''' no places, a tick prints nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub DefaultdatenLesenStartetFinaldruck()
+        Const nr As Integer = 31433
+        Vorrunde(nr)
+        Sql("UPDATE turnier_teilnehmer SET runde = 2 WHERE nr = ? AND paar IN (401, 402, 403)", nr)
+        Aktuell(nr, 1, 6)
+        Dim haupt = Programm.Starten()
+        Dim lokal = DatenOrdner & "RemoteAktuellLokal.ini"
+        IO.File.WriteAllLines(lokal, {"Nr=" & nr, "Zeile=1", "Runde=2"})
+        PrivIniSchreiben("RemoteAktuellDateinameLokal", lokal, "")
+        Dim texte = Meldungen.Beantworten(Sub() haupt.cmdDefaultdatenLesen.PerformClick())
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Assert.Equal(nr, Global_Renamed.Aktuell.Nr)
+        Assert.Equal(2S, Global_Renamed.Aktuell.Runde)
+        Assert.Contains("Runde=2", IO.File.ReadAllText(DatenOrdner & "RemoteAktuell.ini"))
+        Assert.True(haupt.Timer3.Enabled)
+        Dim tick = GetType(frmDRANOVAN).GetMethod("Timer3_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        haupt.Timer3.Enabled = False
+        tick.Invoke(haupt, {Nothing, EventArgs.Empty})
+        Assert.Empty(New ArrayList(Application.OpenForms).OfType(Of frmWertungDrucken)())
+        ' The print itself (places set, list 17) is not run here: frmWertungDrucken fills its class list
+        ' when activated, and Xvfb without a window manager activates no window during Show.
     End Sub
 
 End Class
