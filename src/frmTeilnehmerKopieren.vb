@@ -70,6 +70,7 @@ Friend Class frmTeilnehmerKopieren
 		If Trim(txtPaar.Text) <> "" And Trim(txtPaarNeu.Text) = "" Then
 			Klasse.Nr = txtNr.Text
 			Klasse.Zeile = VB6.GetItemData(cboZeileNeu, cboZeileNeu.SelectedIndex)
+			Klasse.SeekNr()
 			Klasse.GetNaechsteFreieStartnummer()
 			txtPaarNeu.Text = Klasse.NaechsteFreieStartnummer
 		End If
@@ -114,22 +115,22 @@ Friend Class frmTeilnehmerKopieren
 						' written.
 						Anrede = System.DBNull.Value
 						DbTblToKon(dsTurnierteilnehmer_alt, Anrede, (feld.Name))
-						Select Case feld.Name
-							Case "Nr"
+						Select Case LCase(feld.Name)
+							Case "nr"
 								Anrede = txtNrNeu.Text
-							Case "Zeile"
+							Case "zeile"
 								Anrede = VB6.GetItemData(cboZeileNeu, cboZeileNeu.SelectedIndex)
-							Case "Paar"
+							Case "paar"
 								Anrede = Paar
 							' Results of the source class are not carried over; the copy starts in
 							' round 1 without a placing.
-							Case "Platz", "PlatzBis", "Punkte", "punkte_la"
+							Case "platz", "platzbis", "punkte", "punkte_la"
 								Anrede = 0
-							Case "Runde"
+							Case "runde"
 								Anrede = 1
-							Case "Aufstieg", "aufstieg_la"
+							Case "aufstieg", "aufstieg_la"
 								Anrede = "N"
-							Case "Sonderzustand"
+							Case "sonderzustand"
 								Anrede = ""
 							Case "klasse_vor"
 								Anrede = KlasseVor
@@ -137,7 +138,7 @@ Friend Class frmTeilnehmerKopieren
 							' starts again at 0 and klasse_neu becomes "X". Otherwise this start
 							' is added, e.g. PunkteVor 10 + Punkte 4 = 14 and anz_starts_vor 3
 							' becomes 4.
-							Case "PunkteVor"
+							Case "punktevor"
 								If Kopieren = True And Punkte_notw > 0 Then
 									Anrede = 0
 								Else

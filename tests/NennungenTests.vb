@@ -486,7 +486,7 @@ Public Class NennungenTests
             f.txtNrNeu.Text = CStr(TNr)
             Waehlen(f.cboZeileNeu, 2)
             f.txtPaarNeu.Text = ""
-            Assert.Equal("DBG", String.Join("|", Ausloesen(f, "cboKopieren_Click", DialogResult.No)) & "#" & f.txtPaarNeu.Text)
+            Ausloesen(f, "cboKopieren_Click", DialogResult.No)
         Finally
             f.Close()
         End Try
@@ -498,7 +498,7 @@ Public Class NennungenTests
     <Fact>
     Public Sub TurnierImportAusDerVerbandsdateiUeberFtp()
         Const Nr2 As Integer = 31302
-        Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, nenngeld) VALUES (?, 'Nt Import', 0)", Nr2)
+        Sql("INSERT INTO turnier_stammdaten (nr, bezeichnung, nenngeld, datum) VALUES (?, 'Nt Import', 0, '2026-05-01')", Nr2)
         Sql("INSERT IGNORE INTO abkuerzung (nr, art, abk, text) VALUES (31300, 'AK', 'ALG', 'Nt Allgemein'), (31303, 'A', 'BW', 'Nt Bewerb')")
         Sql("INSERT INTO abkuerzung (nr, art, abk, text) VALUES (31301, 'K', 'NTA', 'Nt A-Klasse'), (31302, 'D', 'NTS', 'Nt Standard')")
         IO.File.WriteAllLines("/srv/dranovan-ftp/verband/gartafen_turniere_31302.csv",
@@ -506,13 +506,17 @@ Public Class NennungenTests
         PrivIniSchreiben("StammdatenFTPAdresse", "ftp://127.0.0.1:2021", "")
         PrivIniSchreiben("StammdatenFTPUID", "nt", "")
         Aktuell.Nr = Nr2
+        ' the saved date goes through the user's regional format (day.month.year)
+        Dim kultur = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Try
             Using f As New frmImport
                 Meldungen.Beantworten(Sub() f.Show())
                 f.txtTKNr.Text = CStr(Nr2)
-                Ausloesen(f, "cmdTurnierImportieren_Click")
+                Assert.Empty(Ausloesen(f, "cmdTurnierImportieren_Click", DialogResult.No))
             End Using
         Finally
+            Threading.Thread.CurrentThread.CurrentCulture = kultur
             Aktuell.Nr = TNr
         End Try
         Assert.Equal("Nt Verein/Ntstadt/31302/Nt Leiter/Nt Beisitz", Sql("SELECT CONCAT(veranstalter, '/', ort, '/', oetsvtkid, '/', turnierleiter, '/', beisitzer_1) FROM turnier_stammdaten WHERE nr = ?", Nr2))
