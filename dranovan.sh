@@ -90,8 +90,7 @@ case "${1:-}" in
     setup
     dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
     runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-    # one process, no test app domain: Mono's WinForms can hang unloading a domain after the run
-    MONO_IOMAP=all timeout 2700 xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -appdomains denied -parallel none \
+    MONO_IOMAP=all timeout 2700 xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -parallel none \
       > /tmp/dranovan-tests.log 2>&1 || true
     grep -vE '^\s+at ' /tmp/dranovan-tests.log | grep -v '^\s*$' || true
     # the summary decides: the runner's exit code can also carry a fault of Mono's shutdown after it

@@ -150,6 +150,8 @@ Friend Class frmTaenze
                 intNewId = DbXGetNextID("taenze", "nr")
                 txtNr.Text = intNewId
                 Call DbCtlToTbl(tblTaenze, txtNr, "nr")
+            Else
+                DbXEdit(tblTaenze)
             End If
             Call DbCtlToTbl(tblTaenze, txtZeile, "Zeile")
             Call DbCtlToTbl(tblTaenze, cboAlter, "AlterNr")
