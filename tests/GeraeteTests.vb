@@ -233,34 +233,6 @@ Public Class GeraeteTests
         Assert.Equal(99, CInt(Sql("SELECT aktion FROM turnier_wr_aktion WHERE nr = ? AND wrichter = 2", Nr)))
     End Sub
 
-    ''' <summary>Opens a modal form through its caller, runs the work on it once it shows, then closes it.</summary>
-    Private Shared Sub ImDialog(Of T As Form)(ByVal oeffnen As Action, ByVal arbeit As Action(Of T))
-        Dim fehler As Exception = Nothing
-        Dim f As T = Nothing
-        Dim uhr As New Timer With {.Interval = 150}
-        AddHandler uhr.Tick, Sub()
-                                 f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                 If f Is Nothing OrElse Not f.Visible Then Return
-                                 uhr.Stop()
-                                 Try
-                                     arbeit(f)
-                                 Catch ex As Exception
-                                     fehler = ex
-                                 End Try
-                                 f.Close()
-                             End Sub
-        uhr.Start()
-        Try
-            oeffnen()
-        Finally
-            uhr.Stop()
-            uhr.Dispose()
-            ' a form shown with ShowDialog stays undisposed after Close
-            If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
-        End Try
-        If fehler IsNot Nothing Then Throw New Exception("im Dialog: " & fehler.Message, fehler)
-    End Sub
-
     ' ---- jobs 70-75: display boards and shows ----
 
     <Fact>

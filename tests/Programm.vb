@@ -45,6 +45,43 @@ Friend Module Programm
             End Using
         End Using
     End Function
+    ''' <summary>Opens a form shown with ShowDialog, works on it once it is shown and quiet (no message box open),
+    ''' then closes and disposes it; a failure inside is thrown after the dialog has ended.</summary>
+    Public Sub ImDialog(Of T As Form)(ByVal oeffnen As Action, ByVal arbeit As Action(Of T))
+        Dim fehler As Exception = Nothing
+        Dim ruhig As Integer = 0
+        Dim f As T = Nothing
+        Dim uhr As New Timer With {.Interval = 150}
+        AddHandler uhr.Tick, Sub()
+                                 f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                 Dim meldung = Application.OpenForms.Cast(Of Form)().Any(Function(m) m.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic) IsNot Nothing)
+                                 If f Is Nothing OrElse Not f.Visible OrElse Not f.Enabled OrElse meldung Then ruhig = 0 : Return
+                                 ruhig += 1
+                                 If ruhig < 2 Then Return
+                                 uhr.Stop()
+                                 Try
+                                     arbeit(f)
+                                 Catch ex As Exception
+                                     fehler = ex
+                                 End Try
+                                 Try
+                                     f.Close()
+                                 Catch ex As Exception
+                                     If fehler Is Nothing Then fehler = ex
+                                     f.Dispose()
+                                 End Try
+                             End Sub
+        uhr.Start()
+        Try
+            oeffnen()
+        Finally
+            uhr.Stop()
+            uhr.Dispose()
+            ' a form shown with ShowDialog stays undisposed after Close
+            If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
+        End Try
+        If fehler IsNot Nothing Then Throw New Exception("im Dialog: " & fehler.Message, fehler)
+    End Sub
 End Module
 
 ''' <summary>Answers the message boxes that an action shows and keeps their texts.</summary>

@@ -5,39 +5,6 @@ Imports System.Linq
 ''' Test data: numeric keys 31100-31199, text keys starting with 'T15'.</summary>
 Public Class StammdatenTests
 
-    ''' <summary>Opens a modal form through its caller, runs the work on it once it shows, then closes it.</summary>
-    Private Shared Sub ImDialog(Of T As Form)(ByVal oeffnen As Action, ByVal arbeit As Action(Of T))
-        Dim fehler As Exception = Nothing
-        Dim f As T = Nothing
-        Dim uhr As New Timer With {.Interval = 150}
-        AddHandler uhr.Tick, Sub()
-                                 f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                 If f Is Nothing OrElse Not f.Visible OrElse Not f.Enabled Then Return
-                                 uhr.Stop()
-                                 Try
-                                     arbeit(f)
-                                 Catch ex As Exception
-                                     fehler = ex
-                                 End Try
-                                 Try
-                                     f.Close()
-                                 Catch ex As Exception
-                                     If fehler Is Nothing Then fehler = ex
-                                     f.Dispose()
-                                 End Try
-                             End Sub
-        uhr.Start()
-        Try
-            oeffnen()
-        Finally
-            uhr.Stop()
-            uhr.Dispose()
-            ' a form shown with ShowDialog stays undisposed after Close
-            If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
-        End Try
-        If fehler IsNot Nothing Then Throw New Exception("im Dialog: " & fehler.Message, fehler)
-    End Sub
-
     ' ---- code lists (frmAbkuerzung through the main window's menu handlers) ----
 
     <Fact>

@@ -4,39 +4,6 @@ Imports System.Linq
 ''' frmTurnierklassen handlers of issue 12. Test data: tournament numbers 31200-31299.</summary>
 Public Class TurnierTests
 
-    ''' <summary>Opens a modal form through its caller, runs the work on it once it shows and no
-    ''' message box of its Load is open any more, then closes it.</summary>
-    Private Shared Sub ImDialog(Of T As Form)(ByVal oeffnen As Action, ByVal arbeit As Action(Of T))
-        Dim fehler As Exception = Nothing
-        Dim ruhig As Integer = 0
-        Dim f As T = Nothing
-        Dim uhr As New Timer With {.Interval = 150}
-        AddHandler uhr.Tick, Sub()
-                                 f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                 Dim meldung = Application.OpenForms.Cast(Of Form)().Any(Function(m) m.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) IsNot Nothing)
-                                 If f Is Nothing OrElse Not f.Visible OrElse meldung Then ruhig = 0 : Return
-                                 ruhig += 1
-                                 If ruhig < 2 Then Return
-                                 uhr.Stop()
-                                 Try
-                                     arbeit(f)
-                                 Catch ex As Exception
-                                     fehler = ex
-                                 End Try
-                                 f.Close()
-                             End Sub
-        uhr.Start()
-        Try
-            oeffnen()
-        Finally
-            uhr.Stop()
-            uhr.Dispose()
-            ' a form shown with ShowDialog stays undisposed after Close
-            If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
-        End Try
-        If fehler IsNot Nothing Then Throw New Exception("im Dialog: " & fehler.Message, fehler)
-    End Sub
-
     ''' <summary>Removes tournament nr from every table the tests fill.</summary>
     Private Shared Sub Aufraeumen(ByVal ParamArray nummern() As Integer)
         For Each nr In nummern
