@@ -535,4 +535,149 @@ Public Class WertungTests
         ' when activated, and Xvfb without a window manager activates no window during Show.
     End Sub
 
+    ' ---------------------------------------------------------------------------------------------
+    ' Single scores, special states, individual results, results history (tournaments 31460-31469)
+    ' ---------------------------------------------------------------------------------------------
+
+    ''' <summary>Selects the combo entry whose item data is the given number.</summary>
+    Private Shared Sub Waehlen(ByVal cbo As ComboBox, ByVal nr As Integer)
+        For i = 0 To cbo.Items.Count - 1
+            If Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cbo, i) = nr Then cbo.SelectedIndex = i : Return
+        Next
+        Assert.True(False, "nicht in der Liste: " & nr)
+    End Sub
+
+    ''' <summary>
+    ''' frmWertung's "Einzelwertungen" on a mark round opens frmWertungTanz: crosses typed for the
+    ''' first dance (judge 1 crosses 401-403, judges 2 and 3 401 and 402) are saved into Platz_01
+    ''' of one wertung row per judge and couple.
+    ''' </summary>
+    <Fact>
+    Public Sub WertungTanzSpeichertEinzelwertungen()
+        Const nr As Integer = 31460
+        Vorrunde(nr)
+        Dim w = WertungOeffnen(nr, 1)
+        Dim f As frmWertungTanz = Nothing
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f = New frmWertungTanz
+                                                  f.Show()
+                                              End Sub)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+            For wr = 0 To 2
+                For c = 1 To f.Grid1.ColumnCount - 2
+                    Dim paar = CInt(Val(f.Grid1.Columns(c).HeaderText))
+                    f.Grid1(c, wr).Value = If(paar <= If(wr = 0, 403, 402), "1", "")
+                Next
+            Next
+            texte = Meldungen.Beantworten(Sub() f.cmdSpeichern.PerformClick())
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Finally
+            If f IsNot Nothing Then f.Close()
+            w.Close()
+        End Try
+        Assert.Equal(18L, CLng(Sql("SELECT COUNT(*) FROM wertung WHERE nr = ? AND zeile = 1 AND runde = 1", nr)))
+        Assert.Equal("401:3,402:3,403:1,404:0,405:0,406:0", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(startnummer, ':', s) ORDER BY startnummer) FROM (SELECT startnummer, SUM(platz_01) s FROM wertung WHERE nr = ? AND zeile = 1 AND runde = 1 GROUP BY startnummer) x", nr)))
+    End Sub
+
+    ''' <summary>
+    ''' frmTurnierklassen's "Sonderzustand" opens frmSonderzustand on the class: the grid shows couple
+    ''' 101 (1st) marked "L", and "Start" moves it to the last place (3rd) while 102 and 103 move up
+    ''' to 1st and 2nd. (Writing the grid back is not tested: over ODBC the command builder gets no
+    ''' key columns from the view qTurnierteilnehmer and refuses.)
+    ''' </summary>
+    <Fact>
+    Public Sub SonderzustandSpeichernUndPlaetzeVerschieben()
+        Const nr As Integer = 31461
+        Turnier(nr, 3, {101, 102, 103})
+        For i = 1 To 3
+            Sql("UPDATE turnier_teilnehmer SET platz = ?, platzbis = ? WHERE nr = ? AND paar = ?", i, i, nr, 100 + i)
+        Next
+        Sql("UPDATE turnier_teilnehmer SET sonderzustand = 'L' WHERE nr = ? AND paar = 101", nr)
+        Aktuell(nr, 1, 3)
+        PrivIniSchreiben("Nr", CStr(nr), "")
+        PrivIniSchreiben("Zeile", "1", "")
+        Dim f As New frmSonderzustand
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  Assert.Equal("L", CStr(DirectCast(f.DBGrid1.DataSource, DataTable).Select("paar = 101")(0)("sonderzustand")))
+                                                  f.cmdStart.PerformClick()
+                                              End Sub)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("101:3-3,102:1-1,103:2-2", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, ':', platz, '-', platzbis) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", nr)))
+    End Sub
+
+    ''' <summary>Persons 31480 (M) and 31481 (W) for the results forms.</summary>
+    Private Shared Sub Personen()
+        Sql("DELETE FROM einzelperson WHERE nr IN (31480, 31481)")
+        Sql("INSERT INTO einzelperson (nr, vorname, zuname, geschlecht) VALUES (31480, 'Hans', 'Zett31480', 'M'), (31481, 'Grete', 'Zett31481', 'W')")
+    End Sub
+
+    ''' <summary>
+    ''' frmEinzelergebnisse: "Neu", couple 7 of tournament 31462 class 1 with its persons, place 2
+    ''' and 5 points, "Speichern" writes the turnier_teilnehmer row.
+    ''' </summary>
+    <Fact>
+    Public Sub EinzelergebnisSpeichern()
+        Const nr As Integer = 31462
+        Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", nr)
+        Personen()
+        Programm.Starten()
+        Dim f As New frmEinzelergebnisse
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  f.cmdNeu.PerformClick()
+                                                  f.txtNr.Text = CStr(nr)
+                                                  f.txtZeile.Text = "1"
+                                                  f.txtPaar.Text = "7"
+                                                  Waehlen(f.cboHerr, 31480)
+                                                  Waehlen(f.cboDame, 31481)
+                                                  f.txtPlatz.Text = "2"
+                                                  f.txtPunkte.Text = "5"
+                                                  f.cmdSpeichern.PerformClick()
+                                              End Sub)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("7/31480/31481/2/5", CStr(Sql("SELECT CONCAT(paar, '/', herr, '/', dame, '/', platz, '/', punkte) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", nr)))
+    End Sub
+
+    ''' <summary>
+    ''' frmErgebnisse: "Neu", tournament 31463 with the couple, place 3 of 8 and 5 points,
+    ''' "Speichern" (cmdSpeichern_Click) adds the ergebnisse row.
+    ''' </summary>
+    <Fact>
+    Public Sub ErgebnisseSpeichern()
+        Const nr As Integer = 31463
+        Sql("DELETE FROM ergebnisse WHERE turnier = ?", nr)
+        Sql("DELETE FROM turnier_stammdaten WHERE nr = ?", nr)
+        Sql("INSERT INTO turnier_stammdaten (nr, ort) VALUES (?, 'Testort')", nr)
+        Personen()
+        Programm.Starten()
+        Dim f As New frmErgebnisse
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  f.cmdNeu.PerformClick()
+                                                  Waehlen(f.cboTurnier, nr)
+                                                  Waehlen(f.cboHerr, 31480)
+                                                  Waehlen(f.cboDame, 31481)
+                                                  f.txtPlatz.Text = "3"
+                                                  f.txtGesPaare.Text = "8"
+                                                  f.txtPunkte.Text = "5"
+                                                  f.cmdSpeichern.PerformClick()
+                                              End Sub)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("31480/31481/3/8/5", CStr(Sql("SELECT CONCAT(herr, '/', dame, '/', platz, '/', paare_ges, '/', punkte) FROM ergebnisse WHERE turnier = ?", nr)))
+    End Sub
+
 End Class
