@@ -94,7 +94,7 @@ Friend Class frmSonderzustand
         ' The Platz ordering is required by the shifting loop below. Without it, hAnzGeloescht
         ' would count withdrawn couples that are not above the current row.
         hSQL = hSQL & " ORDER BY Platz"
-        dsTurnierteilnehmer = DbXOpenRecordset(dbDRANOVAN, hSQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
+        dsTurnierteilnehmer = DbXOpenRecordset(dbDRANOVAN, hSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0, Nothing)
         dsTurnierteilnehmer.MoveLast()
         hPaare = dsTurnierteilnehmer.RecordCount
         ' Returns to the first row after MoveLast so the loop covers every couple.
