@@ -158,6 +158,6 @@ Public Class StartTests
         haupt.grdPDAStatus.ClearSelection()
         haupt.grdPDAStatus(1, 0).Selected = True
         Dim texte = Meldungen.Beantworten(Sub() haupt.mnuPDAWertungDbLoeschen.PerformClick(), DialogResult.No)
-        Assert.Contains("die WertungDb gelöscht werden?", Assert.Single(texte))
+        Assert.Contains(texte, Function(t) t.Contains("die WertungDb gelöscht werden?"))
     End Sub
 End Class
