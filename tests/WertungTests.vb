@@ -233,6 +233,15 @@ Public Class WertungTests
         Assert.Equal(2S, Global_Renamed.Aktuell.Runde)
     End Sub
 
+    ''' <summary>The preliminary round of the two tie tests: crosses 401 3, 402-404 2, 405 and 406 0, three go on.</summary>
+    Private Shared Sub GleichstandAmSchnitt(ByVal nr As Integer)
+        Vorrunde(nr)
+        Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
+        Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
+        Kreuze(nr, 1, 3, Sechs, 401, 403, 404)
+        Aktuell(nr, 1, 6, 3)
+    End Sub
+
     ''' <summary>
     ''' Crosses: 401 3, 402 2, 403 2, 404 2, 405 0, 406 0. Three go on, but 402-404 tie at the cut
     ''' (places 2-4). The dialog is answered "all tied couples go on": 401-404 reach round 2,
@@ -241,11 +250,7 @@ Public Class WertungTests
     <Fact>
     Public Sub MarkwertungGleichstandAmSchnittAlleWeiter()
         Const nr As Integer = 31411
-        Vorrunde(nr)
-        Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
-        Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
-        Kreuze(nr, 1, 3, Sechs, 401, 403, 404)
-        Aktuell(nr, 1, 6, 3)
+        GleichstandAmSchnitt(nr)
         Dim texte = Markwertung("A")
         Assert.True(texte.Count = 0, String.Join(" | ", texte))
         For Each p In {401, 402, 403, 404}
@@ -263,11 +268,7 @@ Public Class WertungTests
     <Fact>
     Public Sub MarkwertungStichrunde()
         Const nr As Integer = 31412
-        Vorrunde(nr)
-        Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
-        Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
-        Kreuze(nr, 1, 3, Sechs, 401, 403, 404)
-        Aktuell(nr, 1, 6, 3)
+        GleichstandAmSchnitt(nr)
         Dim texte = Markwertung("S")
         Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Assert.Equal("Finale", CStr(Sql("SELECT bez_runde FROM turnier_runden WHERE nr = ? AND zeile = 1 AND runde = 3", nr)))
