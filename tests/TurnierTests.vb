@@ -98,13 +98,14 @@ Public Class TurnierTests
                 f.cmdRuDatenErstellen.PerformClick()
                 Assert.Equal("3", f.txtAnzRunden.Text)
                 Assert.Equal(3, f.Grid1.RowCount)
+                ' 20 couples: 3 rounds; the first a preliminary (99), the last the final (101) with no marks.
+                ' Read before the form closes: closing saves the grid's round codes over these.
+                Assert.Equal("99", CStr(Sql("SELECT art_runde FROM turnier_runden WHERE nr = ? AND runde = 1", Nr)))
+                Assert.Equal(12, CInt(Sql("SELECT paare_weiter FROM turnier_runden WHERE nr = ? AND runde = 1", Nr)))
+                Assert.Equal(6, CInt(Sql("SELECT anz_vergebene_marks FROM turnier_runden WHERE nr = ? AND runde = 2", Nr)))
+                Assert.Equal("101", CStr(Sql("SELECT art_runde FROM turnier_runden WHERE nr = ? AND runde = 3", Nr)))
             End Sub))
-        ' 20 couples: 3 rounds; the first a preliminary (99), the last the final (101) with no marks
         Assert.Contains("Anzahl der Runden von 1 auf 3 ändern?", fragen)
-        Assert.Equal("99", CStr(Sql("SELECT art_runde FROM turnier_runden WHERE nr = ? AND runde = 1", Nr)))
-        Assert.Equal(12, CInt(Sql("SELECT paare_weiter FROM turnier_runden WHERE nr = ? AND runde = 1", Nr)))
-        Assert.Equal(6, CInt(Sql("SELECT anz_vergebene_marks FROM turnier_runden WHERE nr = ? AND runde = 2", Nr)))
-        Assert.Equal("101", CStr(Sql("SELECT art_runde FROM turnier_runden WHERE nr = ? AND runde = 3", Nr)))
     End Sub
 
     <Fact>
