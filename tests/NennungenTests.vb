@@ -369,6 +369,33 @@ Public Class NennungenTests
         Assert.Equal("31355/31356", Sql("SELECT GROUP_CONCAT(gartafennr ORDER BY nr SEPARATOR '/') FROM einzelperson WHERE nr IN (31392, 31393)"))
     End Sub
 
+    <Fact>
+    Public Sub PaarschluesselAusDerVerbandsdateiZuordnen()
+        Sql("INSERT INTO abkuerzung (nr, art, abk, text) VALUES (31390, 'BL', 'W', 'Wien'), (31391, 'K', 'NtD', 'Nt Standard D'), (31389, 'K', 'NtB', 'Nt Breitensport')")
+        Sql("INSERT INTO person (nr, zuname) VALUES (31394, 'Nt Klub')")
+        Sql("INSERT INTO einzelperson (nr, zuname, vorname, geschlecht, gartafennr) VALUES (31396, 'Ntschluessel', 'Karl', 'M', 0), (31397, 'Ntschluessel', 'Kati', 'W', 4711), (31398, 'Ntbreit', 'Bert', 'M', 0)")
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang, klasse) VALUES (?, 2, 'Nt Klasse 2', 31389)", TNr)
+        Sql("UPDATE turnier_klassen SET klasse = 31391 WHERE nr = ? AND zeile = 1", TNr)
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, club, bundesland, runde) VALUES (?, 1, 7, 31396, 31397, 31394, 31390, 1), (?, 2, 8, 31398, 31397, 31394, 31390, 1)", TNr, TNr)
+        IO.File.WriteAllLines(DRANOVANDbName & "gartafen_paare.csv", {"Ntschluessel;Karl;Ntschluessel;Kati;Nt Klub;W;;;;;;31355;31356"})
+        Using f As New frmImport
+            Meldungen.Beantworten(Sub() f.Show())
+            Ausloesen(f, "cmdPaarschluessel_Click")
+            ' only the man without a key, not the lady who has one nor the couple of the recreational class
+            Dim namen As New List(Of String)
+            Dim zeile = 0
+            For i = f.grdQuelle.Rows - 1 To 0 Step -1
+                f.grdQuelle.Row = i
+                If f.grdQuelle.Text <> "" Then namen.Add(f.grdQuelle.Text) : zeile = i
+            Next
+            Assert.Equal({"Ntschluessel, Karl (Nt Klub)"}, namen)
+            f.grdQuelle.Row = zeile
+            f.grdZiel.Row = 0
+            Ausloesen(f, "cmdZuordnen_Click")
+        End Using
+        Assert.Equal(31355, CInt(Sql("SELECT gartafennr FROM einzelperson WHERE nr = 31396")))
+    End Sub
+
     ''' <summary>Opens the check-in of class 1 as the hub does.</summary>
     Private Shared Function CheckInOeffnen() As frmCheckIn
         Aktuell.CheckInType = 1

@@ -17,6 +17,13 @@ Namespace DAO
             Dim lastWord As String = ""
             Dim wordsSeen As Integer = 0
             Dim limit As String = Nothing
+            ' A saved query names the fields it takes from tables it joins "Table.Field"; a SELECT on that query
+            ' alone reads them under those names, which the server sees as one quoted name.
+            Dim source As String = Nothing
+            If Regex.Matches(sql, "\bFROM\b", RegexOptions.IgnoreCase).Count = 1 AndAlso Not Regex.IsMatch(sql, "\bJOIN\b", RegexOptions.IgnoreCase) Then
+                Dim fm As Match = Regex.Match(sql, "\bFROM\s+(\w+)\s*(?:WHERE\b|ORDER\b|GROUP\b|;|$)", RegexOptions.IgnoreCase)
+                If fm.Success Then source = fm.Groups(1).Value
+            End If
             While i < n
                 Dim c As Char = sql(i)
                 If c = "'"c OrElse c = """"c Then
@@ -92,6 +99,16 @@ Namespace DAO
                             lastWord = up
                             Continue While
                         End If
+                    End If
+                    If source IsNot Nothing AndAlso j + 1 < n AndAlso sql(j) = "."c AndAlso Char.IsLetter(sql(j + 1)) AndAlso Not String.Equals(word, source, StringComparison.OrdinalIgnoreCase) Then
+                        Dim k As Integer = j + 1
+                        While k < n AndAlso (Char.IsLetterOrDigit(sql(k)) OrElse sql(k) = "_"c)
+                            k += 1
+                        End While
+                        sb.Append("`").Append(sql, i, k - i).Append("`")
+                        lastWord = ""
+                        i = k
+                        Continue While
                     End If
                     ' Jet's IIf(cond, a, b) is MySQL's IF(cond, a, b)
                     If up = "IIF" AndAlso SkipSpaces(sql, j) < n AndAlso sql(SkipSpaces(sql, j)) = "("c Then word = "IF"
