@@ -160,9 +160,6 @@ DBXADDNEW_ERR:
     DbXUpdate = True
     lockRetries = 0 '08.03.04
     xRecordset.Update()
-    ' Requery rebuilds the recordset after saving, so the current position is not kept. A lock
-    ' error here retries only the Requery.
-    xRecordset.Requery()
 
     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     Exit Function

@@ -122,13 +122,13 @@ Friend Class frmAblaufGrafisch
 
             ' An empty start time becomes 0, and a row without a time is placed at the start time,
             ' so it sits at the top.
-            If Startuhrzeit = "" Then Startuhrzeit = 0
-            If hUhrzeit = "" Then hUhrzeit = Startuhrzeit
+            If CStr(Startuhrzeit) = "" Then Startuhrzeit = Date.FromOADate(0)
+            If CStr(hUhrzeit) = "" Then hUhrzeit = Startuhrzeit
 
             ' Uhrzeit is a fraction of a day, so the difference times 24*60 gives minutes, and
             ' halving gives one step per 2 minutes. Example: 30 minutes after start gives 15, so
             ' Top = 300 and one minute is 10 px. Int rounds down.
-            hZeit = Int((hUhrzeit - Startuhrzeit) * 24 * 60 * 0.5)
+            hZeit = Int((CDate(hUhrzeit).ToOADate - CDate(Startuhrzeit).ToOADate) * 24 * 60 * 0.5)
 
             Me.lblAblauf.Load(izeile)
             lblAblauf(izeile).Top = hZeit * 20
@@ -241,7 +241,7 @@ Friend Class frmAblaufGrafisch
         rsTurnierabfolge = DbXOpenRecordset(dbDRANOVAN, "Turnier_Abfolge", DAO.RecordsetTypeEnum.dbOpenTable, Me, "Turnier_Abfolge_Index", 0, Nothing)
 
         With rsTurnierabfolge
-            .FindFirst("Nr >= " & Aktuell.Nr & " AND " & "Stream > ")
+            .FindFirst("Nr >= " & Aktuell.Nr & " AND " & "Stream > 0")
         End With
 
         Call LabelAnzeigen()

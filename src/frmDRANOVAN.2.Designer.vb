@@ -11,6 +11,7 @@ Partial Friend Class frmDRANOVAN
     Public WithEvents mnuHeatanzeige As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuDiashow As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuAblaufanzeige As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuAblaufGrafisch As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuDoppelstartsErmitteln As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuAblaufErstellen As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuWRSortieren As System.Windows.Forms.ToolStripMenuItem

@@ -102,6 +102,7 @@ Partial Friend Class frmDRANOVAN
         Me.mnuHeatanzeige = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuDiashow = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAblaufanzeige = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuAblaufGrafisch = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuDoppelstartsErmitteln = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAblaufErstellen = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuWRSortieren = New System.Windows.Forms.ToolStripMenuItem
@@ -648,7 +649,7 @@ Partial Friend Class frmDRANOVAN
         '
         'mnuTools
         '
-        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKonfiguration, Me.mnuStrich9, Me.DatenbankToolStripMenuItem, Me.mnuDbLeersetzen, Me.mnuDbPruefen, Me.mnuSysDbPruefen, Me.mnuDBRepair, Me.mnuBackup, Me.mnuStrich2, Me.mnuRundeRuecksetzen, Me.mnuStartnummerAendern, Me.mnuPaareProKlasse, Me.mnuHeatLoeschen, Me.mnuTestdatenLoeschen, Me.mnuToolDatenKopieren, Me.mnuToolZeitplanErrechnen, Me.ToolStripMenuItem2, Me.mnuStartgeldErrechnen, Me.mnuErgebnisFestschreiben, Me.mnuFreieStartnummern, Me.mnuHeatanzeige, Me.mnuDiashow, Me.mnuAblaufanzeige, Me.mnuDoppelstartsErmitteln, Me.mnuAblaufErstellen, Me.mnuWRSortieren, Me.mnuDatenuebertragen, Me.RemoteanzeigeSteuernToolStripMenuItem, Me.PDAToolStripMenuItem})
+        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKonfiguration, Me.mnuStrich9, Me.DatenbankToolStripMenuItem, Me.mnuDbLeersetzen, Me.mnuDbPruefen, Me.mnuSysDbPruefen, Me.mnuDBRepair, Me.mnuBackup, Me.mnuStrich2, Me.mnuRundeRuecksetzen, Me.mnuStartnummerAendern, Me.mnuPaareProKlasse, Me.mnuHeatLoeschen, Me.mnuTestdatenLoeschen, Me.mnuToolDatenKopieren, Me.mnuToolZeitplanErrechnen, Me.ToolStripMenuItem2, Me.mnuStartgeldErrechnen, Me.mnuErgebnisFestschreiben, Me.mnuFreieStartnummern, Me.mnuHeatanzeige, Me.mnuDiashow, Me.mnuAblaufanzeige, Me.mnuAblaufGrafisch, Me.mnuDoppelstartsErmitteln, Me.mnuAblaufErstellen, Me.mnuWRSortieren, Me.mnuDatenuebertragen, Me.RemoteanzeigeSteuernToolStripMenuItem, Me.PDAToolStripMenuItem})
         Me.mnuTools.Name = "mnuTools"
         Me.mnuTools.Size = New System.Drawing.Size(44, 20)
         Me.mnuTools.Text = "T&ools"
@@ -795,6 +796,9 @@ Partial Friend Class frmDRANOVAN
         Me.mnuAblaufanzeige.Name = "mnuAblaufanzeige"
         Me.mnuAblaufanzeige.Size = New System.Drawing.Size(209, 22)
         Me.mnuAblaufanzeige.Text = "Ablaufanzeige"
+        Me.mnuAblaufGrafisch.Name = "mnuAblaufGrafisch"
+        Me.mnuAblaufGrafisch.Size = New System.Drawing.Size(209, 22)
+        Me.mnuAblaufGrafisch.Text = "Ablauf grafisch"
         '
         'mnuDoppelstartsErmitteln
         '

@@ -22,6 +22,10 @@ Partial Friend Class frmDRANOVAN
         frmAblaufanzeige.Show()
     End Sub
 
+    Public Sub mnuAblaufGrafisch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAblaufGrafisch.Click
+        frmAblaufGrafisch.Show()
+    End Sub
+
     Public Sub mnuAblaufeingabe_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAblaufeingabe.Click
         frmAblaufeingabe.ShowDialog()
     End Sub

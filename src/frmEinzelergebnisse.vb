@@ -407,6 +407,7 @@ Err_Renamed:
         End If
         ' Runs only after all new lookup entries are stored, so the row is written with their
         ' final combo selections.
+        If NeuerSatz = 0 Then tblTurnierteilnehmer.Edit()
         Call VarTotblTurnierteilnehmer()
         Call DbXUpdate(tblTurnierteilnehmer)
         lblMeldungen01.Text = ""

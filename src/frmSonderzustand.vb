@@ -40,6 +40,11 @@ Friend Class frmSonderzustand
                 DA_OleDb.Update(DS)
 			Case "ODBC"
 				Dim cb As New System.Data.Odbc.OdbcCommandBuilder(DA)
+				' The server names no key for the view's columns; the rows are written to their table by its key.
+				DA.UpdateCommand = New OdbcCommand("UPDATE Turnier_Teilnehmer SET gesetzt_fuer_runde = ?, Platz = ?, PlatzBis = ?, Runde = ?, Aufstieg = ?, Sonderzustand = ?, Reihenfolge = ?, Platz_Urkunde = ? WHERE Nr = ? AND Zeile = ? AND Paar = ?", DA.SelectCommand.Connection)
+				For Each hSpalte As String In New String() {"gesetzt_fuer_runde", "Platz", "PlatzBis", "Runde", "Aufstieg", "Sonderzustand", "Reihenfolge", "Platz_Urkunde", "Nr", "Zeile", "Paar"}
+					DA.UpdateCommand.Parameters.Add(hSpalte, OdbcType.VarChar, 0, hSpalte).SourceVersion = If(DA.UpdateCommand.Parameters.Count > 8, DataRowVersion.Original, DataRowVersion.Current)
+				Next
                 DA.Update(DS)
 			Case Else
 				Dim cb As New System.Data.OleDb.OleDbCommandBuilder(DA_OleDb)
@@ -94,7 +99,7 @@ Friend Class frmSonderzustand
         ' The Platz ordering is required by the shifting loop below. Without it, hAnzGeloescht
         ' would count withdrawn couples that are not above the current row.
         hSQL = hSQL & " ORDER BY Platz"
-        dsTurnierteilnehmer = DbXOpenRecordset(dbDRANOVAN, hSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0, Nothing)
+        dsTurnierteilnehmer = DbXOpenRecordset(dbDRANOVAN, hSQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
         dsTurnierteilnehmer.MoveLast()
         hPaare = dsTurnierteilnehmer.RecordCount
         ' Returns to the first row after MoveLast so the loop covers every couple.

@@ -312,6 +312,27 @@ Public Class GeraeteTests
         f.Close()
     End Sub
 
+    ''' <summary>"Ablauf grafisch": one label per scheduled round, its stream's column, its time and round.</summary>
+    <Fact>
+    Public Sub AblaufGrafischZeigtRundenJeStream()
+        Dim haupt = TurnierAnlegen()
+        Sql("UPDATE turnier_abfolge SET uhrzeit = '10:00:00' WHERE nr = ? AND runde = 1", Nr)
+        Sql("UPDATE turnier_abfolge SET uhrzeit = '10:30:00', stream = 2 WHERE nr = ? AND runde = 2", Nr)
+        Sql("UPDATE turnier_runden SET art_runde = '31706' WHERE nr = ?", Nr)
+        Dim texte = Meldungen.Beantworten(Sub() haupt.mnuAblaufGrafisch.PerformClick())
+        Dim f = Application.OpenForms.OfType(Of frmAblaufGrafisch)().Single()
+        Try
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+            Assert.Equal("10:00:00: ALLG/A-Klasse/STD / 1. R.", f.lblAblauf(100).Text)
+            Assert.Equal("10:30:00: ALLG/A-Klasse/STD / 2. R.", f.lblAblauf(200).Text)
+            ' the later round lower, the second stream one column to the right
+            Assert.True(f.lblAblauf(200).Top > f.lblAblauf(100).Top)
+            Assert.Equal(f.lblAblauf(100).Left + 3000, f.lblAblauf(200).Left)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ''' <summary>Runs the board's timer once, as its interval would.</summary>
     Private Shared Function TafelTick(ByVal tafel As frmAnzeigetafel) As List(Of String)
         Return Meldungen.Beantworten(Sub() tafel.GetType().GetMethod("timerAnzeigetafel_Tick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tafel, {Nothing, EventArgs.Empty}))

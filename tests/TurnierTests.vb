@@ -37,6 +37,7 @@ Public Class TurnierTests
         TurnierMitKlasse(Nr)
         ' the tree's "Aktuelles Turnier (= Default)": a new class goes to the current tournament
         Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        Global.DRANOVAN.My.MyProject.Forms.frmTurnierstammdaten.txtNr.Text = ""
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
             Sub()
                 Dim f As New frmTurnierklassen With {.openNr = Nr, .openZeile = 1}

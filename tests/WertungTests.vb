@@ -583,12 +583,11 @@ Public Class WertungTests
 
     ''' <summary>
     ''' frmTurnierklassen's "Sonderzustand" opens frmSonderzustand on the class: the grid shows the
-    ''' couples of the class with their special state (101 "L"). Writing the grid back and "Start"
-    ''' (shifting places) are not tested: over ODBC the command builder gets no key columns from the
-    ''' view qTurnierteilnehmer, and "Start" edits a snapshot.
+    ''' couples of the class with their special state (101 "L"); "Aktualisieren" writes a changed
+    ''' state back, and "Start" moves the withdrawn couple (L) to the last places and the others up.
     ''' </summary>
     <Fact>
-    Public Sub SonderzustandZeigtPaareDerKlasse()
+    Public Sub SonderzustandSpeichernUndPlaetzeVerschieben()
         Const nr As Integer = 31461
         Turnier(nr, 3, {101, 102, 103})
         For i = 1 To 3
@@ -605,11 +604,15 @@ Public Class WertungTests
                                                   Dim t = DirectCast(f.DBGrid1.DataSource, DataTable)
                                                   Assert.Equal(3, t.Rows.Count)
                                                   Assert.Equal("L", CStr(t.Select("paar = 101")(0)("sonderzustand")))
+                                                  t.Select("paar = 103")(0)("sonderzustand") = "A"
+                                                  f.cmdRetrieve.PerformClick()
+                                                  f.cmdStart.PerformClick()
                                               End Sub)
             Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Finally
             f.Close()
         End Try
+        Assert.Equal("101:3-3:L,102:1-1:,103:2-2:A", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, ':', platz, '-', platzbis, ':', IFNULL(sonderzustand, '')) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", nr)))
     End Sub
 
     ''' <summary>Persons 31480 (M) and 31481 (W) for the results forms.</summary>
@@ -647,6 +650,33 @@ Public Class WertungTests
             f.Close()
         End Try
         Assert.Equal("7/31480/31481/2/5", CStr(Sql("SELECT CONCAT(paar, '/', herr, '/', dame, '/', platz, '/', punkte) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", nr)))
+    End Sub
+
+    ''' <summary>frmEinzelergebnisse: "Laden" of an existing couple, a changed point count, "Speichern" rewrites that row.</summary>
+    <Fact>
+    Public Sub EinzelergebnisAendern()
+        Const nr As Integer = 31464
+        Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", nr)
+        Personen()
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, platz, punkte) VALUES (?, 1, 7, 31480, 31481, 2, 5)", nr)
+        Programm.Starten()
+        Dim f As New frmEinzelergebnisse
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  f.txtNr.Text = CStr(nr)
+                                                  f.txtZeile.Text = "1"
+                                                  f.txtPaar.Text = "7"
+                                                  f.cmdRecordsLaden.PerformClick()
+                                                  Assert.Equal("5", f.txtPunkte.Text)
+                                                  f.txtPunkte.Text = "6"
+                                                  f.cmdSpeichern.PerformClick()
+                                              End Sub)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("7/2/6", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, '/', platz, '/', punkte)) FROM turnier_teilnehmer WHERE nr = ?", nr)))
     End Sub
 
     ''' <summary>

@@ -233,6 +233,27 @@ Namespace DAO
                 _baseTable = Nothing
                 Return
             End Try
+            ' A saved query (a view here) is updated through the key of its first table, as Jet did.
+            If _keyColumns.Count = 0 Then
+                Try
+                    Dim def As Object
+                    Using cmd As OdbcCommand = _db.NewCommand("SELECT VIEW_DEFINITION FROM information_schema.VIEWS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = ?", New List(Of Object)({_baseTable}))
+                        def = cmd.ExecuteScalar()
+                    End Using
+                    Dim m As Match = Regex.Match(If(TypeOf def Is String, CStr(def), ""), "\bfrom\s+\(*\s*`[^`]+`\.`([^`]+)`", RegexOptions.IgnoreCase)
+                    If m.Success Then
+                        Using cmd As OdbcCommand = _db.NewCommand("SHOW KEYS FROM " & QuoteName(m.Groups(1).Value) & " WHERE Key_name = 'PRIMARY'")
+                            Using r As OdbcDataReader = cmd.ExecuteReader()
+                                While r.Read()
+                                    _keyColumns.Add(CStr(r("Column_name")))
+                                End While
+                            End Using
+                            If Not _keyColumns.TrueForAll(Function(k) tableCols.Exists(Function(n) String.Equals(n, k, StringComparison.OrdinalIgnoreCase))) Then _keyColumns.Clear()
+                        End Using
+                    End If
+                Catch ex As OdbcException
+                End Try
+            End If
             For Each c As ColumnMeta In _cols
                 c.BaseColumn = tableCols.Find(Function(n) String.Equals(n, c.Name, StringComparison.OrdinalIgnoreCase))
                 c.AutoIncrement = c.BaseColumn IsNot Nothing AndAlso String.Equals(c.BaseColumn, _autoColumn, StringComparison.OrdinalIgnoreCase)
