@@ -26,6 +26,20 @@ Partial Friend Class frmDRANOVAN
         frmAblaufGrafisch.Show()
     End Sub
 
+    ' Deletes the heats and the heat allocation of the current round, as frmHeatErstellen does before a new one.
+    Public Sub mnuHeatLoeschen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHeatLoeschen.Click
+        Dim qd As DAO.QueryDef
+        If MessageBox.Show("ACHTUNG!!! Soll die Rundeneinteilung von Turnier " & Aktuell.Nr & ", Klasse " & Aktuell.Zeile & ", Runde " & Aktuell.Runde & " wirklich gelöscht werden?", "DRANOVAN", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.No Then Exit Sub
+        For Each hTabelle As String In New String() {"Turnier_Heats", "Turnier_Rundeneinteilung"}
+            qd = dbDRANOVAN.CreateQueryDef("", "DELETE FROM " & hTabelle & " WHERE Nr = pNr AND Zeile = pZeile AND Runde = pRunde;")
+            qd.Parameters("pNr").Value = Aktuell.Nr
+            qd.Parameters("pZeile").Value = Aktuell.Zeile
+            qd.Parameters("pRunde").Value = Aktuell.Runde
+            qd.Execute()
+            qd.Close()
+        Next
+    End Sub
+
     Public Sub mnuAblaufeingabe_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAblaufeingabe.Click
         frmAblaufeingabe.ShowDialog()
     End Sub

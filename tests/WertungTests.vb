@@ -469,6 +469,24 @@ Public Class WertungTests
         End Try
     End Sub
 
+    ''' <summary>Tools > "Heateinteilung löschen" deletes the heats of the current round once confirmed; other rounds keep theirs.</summary>
+    <Fact>
+    Public Sub HeateinteilungLoeschen()
+        Const nr As Integer = 31434
+        Turnier(nr, 2, Sechs)
+        For r = 1 To 2
+            Sql("INSERT INTO turnier_heats (nr, zeile, runde, tanz, heat, paare) VALUES (?, 1, ?, 1, 1, '401 402')", nr, r)
+            Sql("INSERT INTO turnier_rundeneinteilung (nr, zeile, runde, tanz, heat, startnummer) VALUES (?, 1, ?, 1, 1, 401)", nr, r)
+        Next
+        Aktuell(nr, 1, 6)
+        Dim haupt = Programm.Starten()
+        Meldungen.Beantworten(Sub() haupt.mnuHeatLoeschen.PerformClick(), DialogResult.No)
+        Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM turnier_heats WHERE nr = ?", nr)))
+        Dim texte = Meldungen.Beantworten(Sub() haupt.mnuHeatLoeschen.PerformClick())
+        Assert.Contains("Turnier 31434, Klasse 1, Runde 1", String.Join(" | ", texte))
+        Assert.Equal("2/2", CStr(Sql("SELECT CONCAT((SELECT GROUP_CONCAT(runde) FROM turnier_heats WHERE nr = ?), '/', (SELECT GROUP_CONCAT(runde) FROM turnier_rundeneinteilung WHERE nr = ?))", nr, nr)))
+    End Sub
+
     ''' <summary>
     ''' Tools > Runde setzen back to round 1 after a mark round: every couple is in round 1 again
     ''' without place, the tie-break entries and (confirmed) the marks of round 1 on are gone, and
