@@ -39,7 +39,7 @@ Public Class StartTests
     <Fact>
     Public Sub KonfigurationSpeichertUnterDenNamenDesStarts()
         Programm.Starten()
-        Dim alt = {"TreeNrVon", "TreeNrBis", "BackupDir", "SysDir"}.ToDictionary(Function(k) k, Function(k) PrivIniLesen(k, "", ""))
+        Dim alt = {"TreeNrVon", "TreeNrBis", "BackupDir", "SysDir", "DataDir"}.ToDictionary(Function(k) k, Function(k) PrivIniLesen(k, "", ""))
         DeleteSetting("DRANOVAN", "WinDRANOVAN", "DbAnbindungArt")
         Try
             Using f As New frmKonfiguration
