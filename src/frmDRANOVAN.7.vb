@@ -300,6 +300,8 @@ Partial Friend Class frmDRANOVAN
         If MinPlatz > 0 Then
             With New frmWertungDrucken
                 .Show()
+                ' Windows activates the window within Show; where activation comes later (Mono), its set-up runs here.
+                .frmWertungDrucken_Activated(Nothing, EventArgs.Empty)
 
                 .txtNr.Text = CStr(Global_Renamed.Aktuell.Nr)
                 ' Assumes the combo's item index equals the row number. A row beyond its item

@@ -26,7 +26,7 @@ Partial Friend Class frmWertungDrucken
         End If
     End Sub
 
-    Private Sub frmWertungDrucken_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
+    Friend Sub frmWertungDrucken_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
         Dim strStartklasse As String
         Dim strSQL As String
         Dim rsZeile As Recordset

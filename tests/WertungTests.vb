@@ -528,7 +528,7 @@ Public Class WertungTests
     ''' <summary>
     ''' "Defaultdaten lesen" takes the current round from the remote file (round 2, the final),
     ''' writes it as the current round (and to the remote file) and starts Timer3; while the final has
-    ''' no places, a tick prints nothing.
+    ''' no places, a tick prints nothing, then it prints the result once.
     ''' </summary>
     <Fact>
     Public Sub DefaultdatenLesenStartetFinaldruck()
@@ -550,8 +550,15 @@ Public Class WertungTests
         haupt.Timer3.Enabled = False
         tick.Invoke(haupt, {Nothing, EventArgs.Empty})
         Assert.Empty(New ArrayList(Application.OpenForms).OfType(Of frmWertungDrucken)())
-        ' The print itself (places set, list 17) is not run here: frmWertungDrucken fills its class list
-        ' when activated, and Xvfb without a window manager activates no window during Show.
+        ' once the final has its places, a tick prints the result (list 17) and stops the timer
+        Sql("UPDATE turnier_teilnehmer SET platz = paar - 400 WHERE nr = ? AND runde = 2", nr)
+        haupt.Timer3.Enabled = True
+        Dim b = Berichte(1, Sub() tick.Invoke(haupt, {Nothing, EventArgs.Empty}))
+        Assert.Equal(3, b.Single().Value.Select("nr = " & nr & " AND runde = 2").Length)
+        Assert.False(haupt.Timer3.Enabled)
+        For Each f In New ArrayList(Application.OpenForms).OfType(Of frmWertungDrucken)()
+            f.Close()
+        Next
     End Sub
 
     ' ---------------------------------------------------------------------------------------------
