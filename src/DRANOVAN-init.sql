@@ -61,3 +61,4 @@ CREATE OR REPLACE VIEW `qcmeinteilung` AS SELECT ab.`nr`, ab.`zeile`, ab.`runde`
 CREATE OR REPLACE VIEW `qrundeneinteilung` AS SELECT re.*, q.`einzelpersonherr_vorname`, q.`einzelpersonherr_zuname`, q.`einzelpersondame_vorname`, q.`einzelpersondame_zuname`, q.`klubname`, q.`bezeichnung_lang` FROM `turnier_rundeneinteilung` re LEFT JOIN `qturnierteilnehmer` q ON re.`nr` = q.`nr` AND re.`zeile` = q.`zeile` AND re.`startnummer` = q.`paar`;
 CREATE OR REPLACE VIEW `qturnier_rundeneinteilung_heats_pro_paar` AS SELECT re.`nr`, re.`zeile`, re.`runde`, re.`startnummer`, COUNT(*) AS `anz_heats` FROM `turnier_rundeneinteilung` re GROUP BY re.`nr`, re.`zeile`, re.`runde`, re.`startnummer`;
 INSERT IGNORE INTO `version` (`nr`, `versionsnummer`) VALUES (1, 11.15);
+INSERT IGNORE INTO `heat_logik` (`muster_nr`, `zeile`, `muster`) VALUES (1, 1, '1'), (1, 2, '1'), (1, 3, '1'), (1, 4, '1'), (1, 5, '1'), (1, 6, '1'), (1, 7, '1'), (1, 8, '1'), (1, 9, '1'), (1, 10, '1');
