@@ -12,6 +12,8 @@ Partial Friend Class frmDRANOVAN
     Public WithEvents mnuDiashow As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuAblaufanzeige As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuAblaufGrafisch As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuToolStartnummerAendern As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuKlassenstart As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuDoppelstartsErmitteln As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuAblaufErstellen As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuWRSortieren As System.Windows.Forms.ToolStripMenuItem

@@ -103,6 +103,8 @@ Partial Friend Class frmDRANOVAN
         Me.mnuDiashow = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAblaufanzeige = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAblaufGrafisch = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuToolStartnummerAendern = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuKlassenstart = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuDoppelstartsErmitteln = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAblaufErstellen = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuWRSortieren = New System.Windows.Forms.ToolStripMenuItem
@@ -649,7 +651,7 @@ Partial Friend Class frmDRANOVAN
         '
         'mnuTools
         '
-        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKonfiguration, Me.mnuStrich9, Me.DatenbankToolStripMenuItem, Me.mnuDbLeersetzen, Me.mnuDbPruefen, Me.mnuSysDbPruefen, Me.mnuDBRepair, Me.mnuBackup, Me.mnuStrich2, Me.mnuRundeRuecksetzen, Me.mnuStartnummerAendern, Me.mnuPaareProKlasse, Me.mnuHeatLoeschen, Me.mnuTestdatenLoeschen, Me.mnuToolDatenKopieren, Me.mnuToolZeitplanErrechnen, Me.ToolStripMenuItem2, Me.mnuStartgeldErrechnen, Me.mnuErgebnisFestschreiben, Me.mnuFreieStartnummern, Me.mnuHeatanzeige, Me.mnuDiashow, Me.mnuAblaufanzeige, Me.mnuAblaufGrafisch, Me.mnuDoppelstartsErmitteln, Me.mnuAblaufErstellen, Me.mnuWRSortieren, Me.mnuDatenuebertragen, Me.RemoteanzeigeSteuernToolStripMenuItem, Me.PDAToolStripMenuItem})
+        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKonfiguration, Me.mnuStrich9, Me.DatenbankToolStripMenuItem, Me.mnuDbLeersetzen, Me.mnuDbPruefen, Me.mnuSysDbPruefen, Me.mnuDBRepair, Me.mnuBackup, Me.mnuStrich2, Me.mnuRundeRuecksetzen, Me.mnuStartnummerAendern, Me.mnuPaareProKlasse, Me.mnuHeatLoeschen, Me.mnuTestdatenLoeschen, Me.mnuToolDatenKopieren, Me.mnuToolZeitplanErrechnen, Me.ToolStripMenuItem2, Me.mnuStartgeldErrechnen, Me.mnuErgebnisFestschreiben, Me.mnuFreieStartnummern, Me.mnuHeatanzeige, Me.mnuDiashow, Me.mnuAblaufanzeige, Me.mnuAblaufGrafisch, Me.mnuKlassenstart, Me.mnuDoppelstartsErmitteln, Me.mnuAblaufErstellen, Me.mnuWRSortieren, Me.mnuDatenuebertragen, Me.RemoteanzeigeSteuernToolStripMenuItem, Me.PDAToolStripMenuItem})
         Me.mnuTools.Name = "mnuTools"
         Me.mnuTools.Size = New System.Drawing.Size(44, 20)
         Me.mnuTools.Text = "T&ools"
@@ -750,7 +752,7 @@ Partial Friend Class frmDRANOVAN
         '
         'ToolStripMenuItem2
         '
-        Me.ToolStripMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuStartnummernlisteBefuellen})
+        Me.ToolStripMenuItem2.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuStartnummernlisteBefuellen, Me.mnuToolStartnummerAendern})
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
         Me.ToolStripMenuItem2.Size = New System.Drawing.Size(209, 22)
         Me.ToolStripMenuItem2.Text = "Startnummern"
@@ -760,6 +762,9 @@ Partial Friend Class frmDRANOVAN
         Me.mnuStartnummernlisteBefuellen.Name = "mnuStartnummernlisteBefuellen"
         Me.mnuStartnummernlisteBefuellen.Size = New System.Drawing.Size(213, 22)
         Me.mnuStartnummernlisteBefuellen.Text = "Startnummernliste befüllen"
+        Me.mnuToolStartnummerAendern.Name = "mnuToolStartnummerAendern"
+        Me.mnuToolStartnummerAendern.Size = New System.Drawing.Size(213, 22)
+        Me.mnuToolStartnummerAendern.Text = "Startnummern ändern"
         '
         'mnuStartgeldErrechnen
         '
@@ -799,6 +804,9 @@ Partial Friend Class frmDRANOVAN
         Me.mnuAblaufGrafisch.Name = "mnuAblaufGrafisch"
         Me.mnuAblaufGrafisch.Size = New System.Drawing.Size(209, 22)
         Me.mnuAblaufGrafisch.Text = "Ablauf grafisch"
+        Me.mnuKlassenstart.Name = "mnuKlassenstart"
+        Me.mnuKlassenstart.Size = New System.Drawing.Size(209, 22)
+        Me.mnuKlassenstart.Text = "Klassenstart"
         '
         'mnuDoppelstartsErmitteln
         '

@@ -26,6 +26,18 @@ Partial Friend Class frmDRANOVAN
         frmAblaufGrafisch.Show()
     End Sub
 
+    Public Sub mnuToolStartnummerAendern_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuToolStartnummerAendern.Click
+        Dim frm As New frmToolStartnummerAendern
+        frm.ShowDialog()
+        frm.Dispose()
+    End Sub
+
+    Public Sub mnuKlassenstart_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuKlassenstart.Click
+        Dim frm As New frmKlassenstart
+        frm.ShowDialog()
+        frm.Dispose()
+    End Sub
+
     ' Deletes the heats and the heat allocation of the current round, as frmHeatErstellen does before a new one.
     Public Sub mnuHeatLoeschen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHeatLoeschen.Click
         Dim qd As DAO.QueryDef

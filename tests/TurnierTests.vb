@@ -544,41 +544,41 @@ Public Class TurnierTests
 
     <Fact>
     Public Sub StartnummernTauschen()
-        Programm.Starten()
+        Dim haupt = Programm.Starten()
         Const Nr As Integer = 31217
         TurnierMitKlasse(Nr)
         Paar(Nr, 1, 5, 0, 0) : Paar(Nr, 1, 7, 0, 0)
         Sql("DELETE FROM turnier_teilnehmer_einzelperson WHERE nr = ?", Nr)
         Sql("INSERT INTO turnier_teilnehmer_einzelperson (nr, zeile, startnummer) VALUES (?, 1, 5)", Nr)
-        Using f As New frmToolStartnummerAendern
-            Meldungen.Beantworten(Sub()
-                                      f.Show()
-                                      f.txtNr.Text = CStr(Nr)
-                                      Klick(f, "txtNr_Leave")
-                                      f.cboZeile.SelectedIndex = 0
-                                      f.txtStartnummerAlt(0).Text = "5" : f.txtStartnummerNeu(0).Text = "7"
-                                      f.txtStartnummerAlt(1).Text = "7" : f.txtStartnummerNeu(1).Text = "5"
-                                      Klick(f, "cmdDurchfuehren_Click")
-                                      Assert.Equal("2", f.lblAnzTreffer(0).Text)
-                                  End Sub)
-        End Using
+        Meldungen.Beantworten(Sub() ImDialog(Of frmToolStartnummerAendern)(
+            Sub() haupt.mnuToolStartnummerAendern.PerformClick(),
+            Sub(f)
+                f.txtNr.Text = CStr(Nr)
+                Klick(f, "txtNr_Leave")
+                f.cboZeile.SelectedIndex = 0
+                f.txtStartnummerAlt(0).Text = "5" : f.txtStartnummerNeu(0).Text = "7"
+                f.txtStartnummerAlt(1).Text = "7" : f.txtStartnummerNeu(1).Text = "5"
+                Klick(f, "cmdDurchfuehren_Click")
+                Assert.Equal("2", f.lblAnzTreffer(0).Text)
+            End Sub))
         Assert.Equal("5|7", CStr(Sql("SELECT GROUP_CONCAT(paar ORDER BY paar SEPARATOR '|') FROM turnier_teilnehmer WHERE nr = ?", Nr)))
         Assert.Equal(7, CInt(Sql("SELECT startnummer FROM turnier_teilnehmer_einzelperson WHERE nr = ?", Nr)))
     End Sub
 
     <Fact>
     Public Sub KlassenstartZeigtDieAktuelleKlasse()
-        Programm.Starten()
+        Dim haupt = Programm.Starten()
         Const Nr As Integer = 31218
         TurnierMitKlasse(Nr)
         Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 zweite')", Nr)
         PrivIniSchreiben("Nr", CStr(Nr), "") : PrivIniSchreiben("Zeile", "2", "") : PrivIniSchreiben("Runde", "3", "")
-        Using f As New frmKlassenstart
-            Meldungen.Beantworten(Sub() f.Show())
-            Assert.Equal(2, f.cboZeile.Items.Count)
-            Assert.Equal(2, CInt(Microsoft.VisualBasic.Compatibility.VB6.GetItemData(f.cboZeile, f.cboZeile.SelectedIndex)))
-            Assert.Equal("3", f.txtRunde.Text)
-        End Using
+        Meldungen.Beantworten(Sub() ImDialog(Of frmKlassenstart)(
+            Sub() haupt.mnuKlassenstart.PerformClick(),
+            Sub(f)
+                Assert.Equal(2, f.cboZeile.Items.Count)
+                Assert.Equal(2, CInt(Microsoft.VisualBasic.Compatibility.VB6.GetItemData(f.cboZeile, f.cboZeile.SelectedIndex)))
+                Assert.Equal("3", f.txtRunde.Text)
+            End Sub))
     End Sub
 
     <Fact>
