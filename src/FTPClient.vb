@@ -69,23 +69,22 @@ Namespace FTPClient
         End Function
 
         Public Function FtpFileExists(ByVal xDatei As String) As Boolean
-            Try
-                Anfrage(xDatei, WebRequestMethods.Ftp.GetFileSize).GetResponse().Close()
-                Return True
-            Catch ex As WebException
-                If TypeOf ex.Response Is FtpWebResponse AndAlso CType(ex.Response, FtpWebResponse).StatusCode = FtpStatusCode.ActionNotTakenFileUnavailable Then
-                    Return False
-                End If
-                Throw
-            End Try
+            Return Befehl(xDatei, WebRequestMethods.Ftp.GetFileSize)
         End Function
 
         ''' <summary>
         ''' Legt das Verzeichnis an; False, wenn der Server es ablehnt (z.B. weil es schon existiert).
         ''' </summary>
         Public Function FtpCreateDirectory(ByVal xVerzeichnis As String) As Boolean
+            Return Befehl(xVerzeichnis, WebRequestMethods.Ftp.MakeDirectory)
+        End Function
+
+        ''' <summary>
+        ''' Sendet den Befehl; False, wenn der Server ihn mit "nicht verfügbar" (550) ablehnt.
+        ''' </summary>
+        Private Function Befehl(ByVal xPfad As String, ByVal xMethode As String) As Boolean
             Try
-                Anfrage(xVerzeichnis, WebRequestMethods.Ftp.MakeDirectory).GetResponse().Close()
+                Anfrage(xPfad, xMethode).GetResponse().Close()
                 Return True
             Catch ex As WebException
                 If TypeOf ex.Response Is FtpWebResponse AndAlso CType(ex.Response, FtpWebResponse).StatusCode = FtpStatusCode.ActionNotTakenFileUnavailable Then

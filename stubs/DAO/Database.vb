@@ -50,6 +50,17 @@ Namespace DAO
             Return CInt(options)
         End Function
 
+        ' Runs one statement; a server error becomes the DAO error that names the object.
+        Friend Sub Run(ByVal sql As String, ByVal objectName As String, Optional ByVal values As IList(Of Object) = Nothing)
+            Try
+                Using cmd As OdbcCommand = NewCommand(sql, values)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Catch ex As OdbcException
+                DaoErrors.RaiseOdbc(ex, objectName)
+            End Try
+        End Sub
+
         Friend Function NewCommand(ByVal sql As String, Optional ByVal values As IList(Of Object) = Nothing) As OdbcCommand
             Dim cmd As New OdbcCommand(sql, Connection)
             If values IsNot Nothing Then

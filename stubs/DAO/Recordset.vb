@@ -456,14 +456,7 @@ Namespace DAO
             Next
             If sets.Count > 0 Then
                 Dim where As String = WhereOriginal(e, values)
-                Dim sql As String = "UPDATE " & QuoteName(_baseTable) & " SET " & String.Join(", ", sets) & " WHERE " & where
-                Try
-                    Using cmd As OdbcCommand = _db.NewCommand(sql, values)
-                        cmd.ExecuteNonQuery()
-                    End Using
-                Catch ex As OdbcException
-                    DaoErrors.RaiseOdbc(ex, _baseTable)
-                End Try
+                _db.Run("UPDATE " & QuoteName(_baseTable) & " SET " & String.Join(", ", sets) & " WHERE " & where, _baseTable, values)
             End If
             Dim key As Dictionary(Of String, Object) = KeyOf(_buffer)
             e.Values = CType(_buffer.Clone(), Object())
@@ -480,14 +473,7 @@ Namespace DAO
             Dim e As RowEntry = CurrentRow()
             _editMode = EditNone
             Dim values As New List(Of Object)
-            Dim sql As String = "DELETE FROM " & QuoteName(_baseTable) & " WHERE " & WhereOriginal(e, values)
-            Try
-                Using cmd As OdbcCommand = _db.NewCommand(sql, values)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Catch ex As OdbcException
-                DaoErrors.RaiseOdbc(ex, _baseTable)
-            End Try
+            _db.Run("DELETE FROM " & QuoteName(_baseTable) & " WHERE " & WhereOriginal(e, values), _baseTable, values)
             e.Deleted = True
         End Sub
 

@@ -94,14 +94,7 @@ Namespace DAO
         End Function
 
         Friend Sub AddColumn(ByVal f As Field)
-            Dim sql As String = "ALTER TABLE " & Recordset.QuoteName(_name) & " ADD COLUMN " & ColumnSql(f)
-            Try
-                Using cmd As OdbcCommand = Database.NewCommand(sql)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Catch ex As OdbcException
-                DaoErrors.RaiseOdbc(ex, _name)
-            End Try
+            Database.Run("ALTER TABLE " & Recordset.QuoteName(_name) & " ADD COLUMN " & ColumnSql(f), _name)
         End Sub
 
         Public Property Name() As String
@@ -157,13 +150,7 @@ Namespace DAO
                 cols.Add(TableDef.ColumnSql(f).Replace(", ADD KEY (", ", KEY ("))
             Next
             If cols.Count = 0 Then DaoErrors.Raise(3264, "No field defined--cannot append TableDef or Index.")
-            Try
-                Using cmd As OdbcCommand = _db.NewCommand("CREATE TABLE " & Recordset.QuoteName(t.Name) & " (" & String.Join(", ", cols) & ")")
-                    cmd.ExecuteNonQuery()
-                End Using
-            Catch ex As OdbcException
-                DaoErrors.RaiseOdbc(ex, t.Name)
-            End Try
+            _db.Run("CREATE TABLE " & Recordset.QuoteName(t.Name) & " (" & String.Join(", ", cols) & ")", t.Name)
             t.Database = _db
         End Sub
     End Class
@@ -221,13 +208,7 @@ Namespace DAO
 
         Private Sub Run(ByVal sql As String, ByVal name As String)
             If _table.Database Is Nothing Then DaoErrors.Raise(3219, "Invalid operation.")
-            Try
-                Using cmd As OdbcCommand = _table.Database.NewCommand(sql)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Catch ex As OdbcException
-                DaoErrors.RaiseOdbc(ex, name)
-            End Try
+            _table.Database.Run(sql, name)
         End Sub
 
         Public Sub Delete(ByVal Name As String)
@@ -297,15 +278,7 @@ Namespace DAO
             End Get
             Set(ByVal value As String)
                 _sql = value
-                If _name <> "" Then
-                    Try
-                        Using cmd As OdbcCommand = _db.NewCommand("CREATE OR REPLACE VIEW " & Recordset.QuoteName(_name) & " AS " & JetSql.Translate(value).TrimEnd().TrimEnd(";"c))
-                            cmd.ExecuteNonQuery()
-                        End Using
-                    Catch ex As OdbcException
-                        DaoErrors.RaiseOdbc(ex, _name)
-                    End Try
-                End If
+                If _name <> "" Then _db.Run("CREATE OR REPLACE VIEW " & Recordset.QuoteName(_name) & " AS " & JetSql.Translate(value).TrimEnd().TrimEnd(";"c), _name)
             End Set
         End Property
 
@@ -350,14 +323,7 @@ Namespace DAO
 
         Public Sub Execute(Optional ByVal Options As Object = Nothing)
             Dim values As New List(Of Object)
-            Dim sql As String = JetSql.Translate(Bound(values))
-            Try
-                Using cmd As OdbcCommand = _db.NewCommand(sql, values)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Catch ex As OdbcException
-                DaoErrors.RaiseOdbc(ex, _name)
-            End Try
+            _db.Run(JetSql.Translate(Bound(values)), _name, values)
         End Sub
 
         Public Sub Close()
