@@ -552,6 +552,8 @@ Public Class WertungTests
         Assert.Empty(New ArrayList(Application.OpenForms).OfType(Of frmWertungDrucken)())
         ' once the final has its places, a tick prints the result (list 17) and stops the timer
         Sql("UPDATE turnier_teilnehmer SET platz = paar - 400 WHERE nr = ? AND runde = 2", nr)
+        ' no print from the tournament tree before (its tournament would be the one printed)
+        glbDruckenNr = 0
         haupt.Timer3.Enabled = True
         Dim b = Berichte(1, Sub() tick.Invoke(haupt, {Nothing, EventArgs.Empty}))
         Assert.Equal(3, b.Single().Value.Select("nr = " & nr & " AND runde = 2").Length)
