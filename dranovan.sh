@@ -72,8 +72,14 @@ start_printer() {
   $SUDO lpadmin -d PDF
 }
 
+make_locale() {
+  # the program reads and writes dates and numbers in German form, as on the Austrian Windows it was written for
+  locale -a 2>/dev/null | grep -qi '^de_AT.utf-\?8$' || { dpkg -s locales >/dev/null 2>&1 || $SUDO env DEBIAN_FRONTEND=noninteractive apt-get install -y -qq locales >/dev/null; $SUDO localedef -i de_AT -f UTF-8 de_AT.UTF-8; }
+}
+
 setup() {
   install_packages
+  make_locale
   start_printer
   $SUDO stubs/ftp/setup-ftp.sh >/dev/null
   start_mariadb
@@ -90,7 +96,7 @@ case "${1:-}" in
     setup
     dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
     runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-    MONO_IOMAP=all timeout 2700 xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -parallel none \
+    LANG=de_AT.UTF-8 MONO_IOMAP=all timeout 2700 xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -parallel none \
       > /tmp/dranovan-tests.log 2>&1 || true
     grep -vE '^\s+at ' /tmp/dranovan-tests.log | grep -v '^\s*$' || true
     # the summary decides: the runner's exit code can also carry a fault of Mono's shutdown after it
@@ -99,6 +105,6 @@ case "${1:-}" in
   start)
     setup
     build
-    cd src/bin && MONO_IOMAP=all exec mono DRANOVAN.EXE MYSQLOK ;;
+    cd src/bin && LANG=de_AT.UTF-8 MONO_IOMAP=all exec mono DRANOVAN.EXE MYSQLOK ;;
   *) echo "usage: $0 test|start" >&2; exit 2 ;;
 esac
