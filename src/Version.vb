@@ -126,7 +126,7 @@ Err_ReportsKopieren:
 		
 		If (Math.Round(1115) > Math.Round(Version * 100)) Then
 			Call ProgrammUpgrade(Version)
-			xSQL = "UPDATE version " & " SET versionsnummer = '" & 11.15 & "' " & " WHERE nr = 1;"
+			xSQL = "UPDATE version " & " SET versionsnummer = '" & Str(11.15) & "' " & " WHERE nr = 1;"
 			Call DbXExecute(DB, xSQL, 0, 0, Nothing)
 		End If
 		

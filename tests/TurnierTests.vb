@@ -148,10 +148,13 @@ Public Class TurnierTests
             Sub() haupt.mnuTurniere_Click(Nothing, Nothing),
             Sub(f)
                 Assert.Equal(Nr, CInt(Val(f.txtNr.Text)))
+                ' issue 25: the date is shown and saved back in the German form the program uses
+                Assert.Equal("01.05.2030", f.txtDatum.Text)
                 f.txtOrt.Text = "T16 Neustadt"
                 f.txtAnzWRichter.Text = "7"
                 f.cmdSpeichern.PerformClick()
                 Assert.Equal("T16 Neustadt", CStr(Sql("SELECT ort FROM turnier_stammdaten WHERE nr = ?", Nr)))
+                Assert.Equal(#5/1/2030#, CDate(Sql("SELECT datum FROM turnier_stammdaten WHERE nr = ?", Nr)))
                 Assert.Equal(7, CInt(Sql("SELECT anz_wrichter FROM turnier_stammdaten WHERE nr = ?", Nr)))
                 f.cmdLoeschen.PerformClick()
             End Sub))
