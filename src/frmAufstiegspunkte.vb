@@ -110,6 +110,7 @@ L0:
 		If NeuerSatz = 0 Then tblAufstiegspunkte.Edit()
 		VarToTblAufstiegspunkte()
 		DbXUpdate(tblAufstiegspunkte)
+		If NeuerSatz Then tblAufstiegspunkte.Move(0, tblAufstiegspunkte.LastModified)
 		NeuerSatz = 0
 	End Sub
 	

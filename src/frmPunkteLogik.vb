@@ -132,6 +132,7 @@ L0:
 		If NeuerSatz = 0 Then tblPunkte_Logik.Edit()
 		Call VarToTblPunkte_Logik()
 		Call DbXUpdate(tblPunkte_Logik)
+		If NeuerSatz Then tblPunkte_Logik.Move(0, tblPunkte_Logik.LastModified)
 		NeuerSatz = 0
 	End Sub
 	

@@ -144,7 +144,7 @@ Public Class StammdatenTests
     ' ---- promotion points, points logic ----
 
     <Fact>
-    Public Sub AufstiegspunkteNeu()
+    Public Sub AufstiegspunkteNeuUndAendern()
         Programm.Starten()
         Sql("DELETE a FROM aufstiegspunkte a JOIN abkuerzung k ON k.nr = a.alternr WHERE k.abk LIKE 'T15%'")
         Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
@@ -159,14 +159,16 @@ Public Class StammdatenTests
                 Waehlen(f.cboDisziplin, "T15 Code D")
                 f.txtPunkte.Text = "12"
                 f.cmdSpeichern.PerformClick()
+                f.txtPunkte.Text = "14"
+                f.cmdSpeichern.PerformClick()
                 f.Close()
             End Sub)
         Assert.Empty(texte)
-        Assert.Equal(12.0, CDbl(Sql("SELECT punkte FROM aufstiegspunkte WHERE alternr = ? AND klasse = ? AND disziplin = ?", nr("AK"), nr("K"), nr("D"))))
+        Assert.Equal(14.0, CDbl(Sql("SELECT punkte FROM aufstiegspunkte WHERE alternr = ? AND klasse = ? AND disziplin = ?", nr("AK"), nr("K"), nr("D"))))
     End Sub
 
     <Fact>
-    Public Sub PunktelogikNeu()
+    Public Sub PunktelogikNeuUndAendern()
         Programm.Starten()
         Sql("DELETE FROM punkte_logik WHERE bezeichnung LIKE 'T15%'")
         Dim f As New frmPunkteLogik
@@ -175,14 +177,17 @@ Public Class StammdatenTests
                 f.Show()
                 f.cmdNeu.PerformClick()
                 f.txtBezeichnung.Text = "T15 Punkte"
-                f.txtMaxPunkte.Text = "20"
+                f.txtMaxPunkte.Text = "18"
                 f.txtMaxPlatz.Text = "10"
                 f.txtPunkteProPaar.Text = "1"
                 f.txtGleichheit.Text = "1"
                 f.cmdSpeichern.PerformClick()
+                f.txtMaxPunkte.Text = "20"
+                f.cmdSpeichern.PerformClick()
                 f.Close()
             End Sub)
         Assert.Empty(texte)
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
         Assert.Equal(20.0, CDbl(Sql("SELECT maxpunkte FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
         Assert.Equal(10, CInt(Sql("SELECT maxplatz FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
     End Sub
