@@ -180,7 +180,8 @@ Public Class StammdatenTests
                 f.txtMaxPunkte.Text = "18"
                 f.txtMaxPlatz.Text = "10"
                 f.txtPunkteProPaar.Text = "1"
-                f.txtGleichheit.Text = "1"
+                f.txtGleichheit.Text = "2"
+                f.txtLetzter.Text = "3"
                 f.cmdSpeichern.PerformClick()
                 f.txtMaxPunkte.Text = "20"
                 f.cmdSpeichern.PerformClick()
@@ -189,7 +190,8 @@ Public Class StammdatenTests
         Assert.Empty(texte)
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
         Assert.Equal(20.0, CDbl(Sql("SELECT maxpunkte FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
-        Assert.Equal(10, CInt(Sql("SELECT maxplatz FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
+        ' the tie rule (1 or 2) and the points for the last place are numbers
+        Assert.Equal("2 3", CStr(Sql("SELECT CONCAT(gleichheit, ' ', letzter) FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
     End Sub
     ' ---- schedule entry grid, tournament calendar, prize basis ----
 
