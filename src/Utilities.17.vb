@@ -78,12 +78,7 @@ Partial Module Utilities
                 Case Else : xKon = ""
             End Select
         Else
-            Select Case VarType(xKon)
-                Case VariantType.String : xKon = CStr(xTab.Fields.Item(xVar).Value)
-                Case VariantType.Short : xKon = CShort(xTab.Fields.Item(xVar).Value)
-                Case VariantType.Integer : xKon = CInt(xTab.Fields.Item(xVar).Value)
-                Case Else : xKon = xTab.Fields.Item(xVar).Value
-            End Select
+            xKon = xTab.Fields.Item(xVar).Value
         End If
         Exit Sub
 Err1:

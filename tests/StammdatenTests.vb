@@ -141,6 +141,27 @@ Public Class StammdatenTests
         Assert.Equal(-1, CInt(Sql("SELECT tanzt_mit FROM einzelperson WHERE nr = ?", nrPerson)))
     End Sub
 
+    <Fact>
+    Public Sub PersonMitPartnerNeu()
+        Programm.Starten()
+        Sql("DELETE FROM einzelperson WHERE zuname LIKE 'T15%'")
+        Sql("INSERT INTO einzelperson (zuname, vorname, tanzt_mit) VALUES ('T15Partnerin', 'Erika', -1)")
+        Dim f As New frmPersonen
+        Dim texte = Meldungen.Beantworten(
+            Sub()
+                f.Show()
+                f.cmdNeu.PerformClick()
+                f.txtZuname.Text = "T15Tänzer"
+                f.txtVorname.Text = "Max"
+                Waehlen(f.cbotanztmit, "T15Partnerin Erika")
+                f.cmdSpeichern.PerformClick()
+                Waehlen(f.cbotanztmit, "T15Tänzer Max")
+                f.Close()
+            End Sub)
+        Assert.Empty(texte)
+        Assert.Equal(CInt(Sql("SELECT nr FROM einzelperson WHERE zuname = 'T15Tänzer'")), CInt(Sql("SELECT tanzt_mit FROM einzelperson WHERE zuname = 'T15Partnerin'")))
+    End Sub
+
     ' ---- promotion points, points logic ----
 
     <Fact>
