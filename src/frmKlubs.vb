@@ -130,13 +130,13 @@ L0:
 
         'NEU!!! Keine Mulis
         If NeuerSatz Then
-            ' For a new record this shows the number that Save assigned to KLUB.
-            txtNr.Text = CStr(KLUB.Nr)
             DbXCloseRecordset(rsKlubs)
             ' The recordset is reopened and moved to its last record so that the just-saved record
             ' is the current one.
             rsKlubs = DbXOpenRecordset(dbDRANOVAN, "person", DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
             rsKlubs.MoveLast()
+            ' For a new record this shows the number that Save assigned to KLUB.
+            txtNr.Text = CStr(KLUB.Nr)
         End If
 
         NeuerSatz = False

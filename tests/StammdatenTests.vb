@@ -102,8 +102,7 @@ Public Class StammdatenTests
                 f.cmdSpeichern.PerformClick()
                 f.Close()
             End Sub)
-        ' the form's own recordset, opened before the save, does not hold the new club yet
-        Assert.Equal({"I31010: Datensatz nicht gefunden"}, texte.ToArray())
+        Assert.Empty(texte)
         Assert.Equal("T15 Blau-Weiß", CStr(Sql("SELECT zuname FROM person WHERE vorname = 'T15 TSC'")))
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM person WHERE vorname = 'T15 TSC'")))
     End Sub
