@@ -264,6 +264,20 @@ Error_Renamed:
 	End Sub
 	
 	''' <summary>
+	''' A number set from outside (frmBrowseDaten) looks up that record and shows it; the 0 of a
+	''' new record looks up nothing.
+	''' </summary>
+	Private Sub txtNr_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNr.TextChanged
+		If Val(txtNr.Text) = 0 Then Exit Sub
+		tblAbkuerzung.FindFirst("Nr = " & Val(txtNr.Text))
+		If tblAbkuerzung.NoMatch Then
+			X = Utilities.DoMsg(31010, "", Nothing)
+		Else
+			TblAbkuerzungToVar()
+		End If
+	End Sub
+	
+	''' <summary>
 	''' Setting this hidden box to "N" starts a new record and "S" saves. Any other text shows
 	''' message 31032 naming the value.
 	''' </summary>

@@ -380,13 +380,16 @@ Public Class StammdatenTests
         Dim haupt = Programm.Starten()
         Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
         Dim nr = Codes("T", "SZ")
+        Sql("INSERT INTO abkuerzung (abk, text, art) VALUES ('T15Z', 'T15 Zuletzt', 'T')")
         Dim zeilen As String() = Nothing
         Dim texte = Meldungen.Beantworten(
             Sub() ImDialog(Of frmAbkuerzung)(Sub() haupt.mnuTaenze_Click(Nothing, Nothing),
                 Sub(f)
+                    f.cmdLast.PerformClick()
                     f.cmdSuchen.PerformClick()
                     zeilen = SuchenUndWaehlen("T15 Code*", nr("T"))
                     Assert.Equal(CStr(nr("T")), f.txtNr.Text)
+                    Assert.Equal("T15T", f.txtAbk.Text)
                 End Sub))
         Assert.Empty(texte)
         ' the search runs over the whole table, not only the form's own Art
