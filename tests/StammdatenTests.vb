@@ -102,8 +102,7 @@ Public Class StammdatenTests
                 f.cmdSpeichern.PerformClick()
                 f.Close()
             End Sub)
-        ' the form's own recordset, opened before the save, does not hold the new club yet
-        Assert.Equal({"I31010: Datensatz nicht gefunden"}, texte.ToArray())
+        Assert.Empty(texte)
         Assert.Equal("T15 Blau-Weiß", CStr(Sql("SELECT zuname FROM person WHERE vorname = 'T15 TSC'")))
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM person WHERE vorname = 'T15 TSC'")))
     End Sub
@@ -141,10 +140,31 @@ Public Class StammdatenTests
         Assert.Equal(-1, CInt(Sql("SELECT tanzt_mit FROM einzelperson WHERE nr = ?", nrPerson)))
     End Sub
 
+    <Fact>
+    Public Sub PersonMitPartnerNeu()
+        Programm.Starten()
+        Sql("DELETE FROM einzelperson WHERE zuname LIKE 'T15%'")
+        Sql("INSERT INTO einzelperson (zuname, vorname, tanzt_mit) VALUES ('T15Partnerin', 'Erika', -1)")
+        Dim f As New frmPersonen
+        Dim texte = Meldungen.Beantworten(
+            Sub()
+                f.Show()
+                f.cmdNeu.PerformClick()
+                f.txtZuname.Text = "T15Tänzer"
+                f.txtVorname.Text = "Max"
+                Waehlen(f.cbotanztmit, "T15Partnerin Erika")
+                f.cmdSpeichern.PerformClick()
+                Waehlen(f.cbotanztmit, "T15Tänzer Max")
+                f.Close()
+            End Sub)
+        Assert.Empty(texte)
+        Assert.Equal(CInt(Sql("SELECT nr FROM einzelperson WHERE zuname = 'T15Tänzer'")), CInt(Sql("SELECT tanzt_mit FROM einzelperson WHERE zuname = 'T15Partnerin'")))
+    End Sub
+
     ' ---- promotion points, points logic ----
 
     <Fact>
-    Public Sub AufstiegspunkteNeu()
+    Public Sub AufstiegspunkteNeuUndAendern()
         Programm.Starten()
         Sql("DELETE a FROM aufstiegspunkte a JOIN abkuerzung k ON k.nr = a.alternr WHERE k.abk LIKE 'T15%'")
         Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
@@ -159,14 +179,16 @@ Public Class StammdatenTests
                 Waehlen(f.cboDisziplin, "T15 Code D")
                 f.txtPunkte.Text = "12"
                 f.cmdSpeichern.PerformClick()
+                f.txtPunkte.Text = "14"
+                f.cmdSpeichern.PerformClick()
                 f.Close()
             End Sub)
         Assert.Empty(texte)
-        Assert.Equal(12.0, CDbl(Sql("SELECT punkte FROM aufstiegspunkte WHERE alternr = ? AND klasse = ? AND disziplin = ?", nr("AK"), nr("K"), nr("D"))))
+        Assert.Equal(14.0, CDbl(Sql("SELECT punkte FROM aufstiegspunkte WHERE alternr = ? AND klasse = ? AND disziplin = ?", nr("AK"), nr("K"), nr("D"))))
     End Sub
 
     <Fact>
-    Public Sub PunktelogikNeu()
+    Public Sub PunktelogikNeuUndAendern()
         Programm.Starten()
         Sql("DELETE FROM punkte_logik WHERE bezeichnung LIKE 'T15%'")
         Dim f As New frmPunkteLogik
@@ -175,16 +197,21 @@ Public Class StammdatenTests
                 f.Show()
                 f.cmdNeu.PerformClick()
                 f.txtBezeichnung.Text = "T15 Punkte"
-                f.txtMaxPunkte.Text = "20"
+                f.txtMaxPunkte.Text = "18"
                 f.txtMaxPlatz.Text = "10"
                 f.txtPunkteProPaar.Text = "1"
-                f.txtGleichheit.Text = "1"
+                f.txtGleichheit.Text = "2"
+                f.txtLetzter.Text = "3"
+                f.cmdSpeichern.PerformClick()
+                f.txtMaxPunkte.Text = "20"
                 f.cmdSpeichern.PerformClick()
                 f.Close()
             End Sub)
         Assert.Empty(texte)
+        Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
         Assert.Equal(20.0, CDbl(Sql("SELECT maxpunkte FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
-        Assert.Equal(10, CInt(Sql("SELECT maxplatz FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
+        ' the tie rule (1 or 2) and the points for the last place are numbers
+        Assert.Equal("2 3", CStr(Sql("SELECT CONCAT(gleichheit, ' ', letzter) FROM punkte_logik WHERE bezeichnung = 'T15 Punkte'")))
     End Sub
     ' ---- schedule entry grid, tournament calendar, prize basis ----
 
@@ -353,13 +380,16 @@ Public Class StammdatenTests
         Dim haupt = Programm.Starten()
         Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
         Dim nr = Codes("T", "SZ")
+        Sql("INSERT INTO abkuerzung (abk, text, art) VALUES ('T15Z', 'T15 Zuletzt', 'T')")
         Dim zeilen As String() = Nothing
         Dim texte = Meldungen.Beantworten(
             Sub() ImDialog(Of frmAbkuerzung)(Sub() haupt.mnuTaenze_Click(Nothing, Nothing),
                 Sub(f)
+                    f.cmdLast.PerformClick()
                     f.cmdSuchen.PerformClick()
                     zeilen = SuchenUndWaehlen("T15 Code*", nr("T"))
                     Assert.Equal(CStr(nr("T")), f.txtNr.Text)
+                    Assert.Equal("T15T", f.txtAbk.Text)
                 End Sub))
         Assert.Empty(texte)
         ' the search runs over the whole table, not only the form's own Art
