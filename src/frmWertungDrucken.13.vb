@@ -557,7 +557,7 @@ Partial Friend Class frmWertungDrucken
                 Dim i As Integer : i = TKL.AnzWR
                 ' The summary table is built for judges 1 to AnzWR. The query below reads the rows
                 ' it stores under Runde = 0.
-                Call ErgebnisDruck_Tabelle_erstellen_Zusammenfassung(1, i, 13)
+                Call ErgebnisDruck_Tabelle_erstellen_Zusammenfassung(1, i, 0)
                 ' In this branch txtRunde carries the participant value matched against Paar_29,
                 ' not a round number. Single quotes are doubled for the SQL literal, e.g. O'Neil
                 ' becomes O''Neil.
