@@ -74,7 +74,7 @@ Partial Public Class frmStartnummernlisteBefuellen
 
         Sql = "UPDATE startnummernbasis SET " & "bewerb = NULL, " & "    bewerb_kurz = NULL, " & "    zusatzinfo01 = NULL;"
 
-        lAnzModifiziert = DbXExecute(dbDRANOVAN, Sql, 64)
+        DbXExecute(dbDRANOVAN, Sql, 64, lAnzModifiziert)
 		' Zero rows means startnummernbasis is empty; the run still continues after the message.
 		If lAnzModifiziert = 0 Then
 			MessageBox.Show("[StartnummernlisteBefuellen_Starten]: Beim Löschen keine Datensätze modifiziert!")
