@@ -242,6 +242,14 @@ Public Class DruckTests
         f.Close()
     End Sub
     <Fact>
+    Public Sub GesamtergebnisProTeilnehmerZeigtAllePaare()
+        TurnierAnlegen()
+        Dim b = ListeDrucken(29)
+        Assert.Single(b)
+        Assert.Equal({101, 102, 103}, b(0).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("wertungsrichter"))).Distinct().OrderBy(Function(x) x).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub WertungsrichterzettelFuerJedenRichter()
         TurnierAnlegen()
         ' leaving the list box sets the dances 1 to 99; the sheets need heats (turnier_rundeneinteilung)
@@ -290,6 +298,15 @@ Public Class DruckTests
         Assert.All(zeilen, Sub(r) Assert.Equal("Allgemeine A Standard", CStr(r("bewerb"))))
         Assert.All(zeilen, Sub(r) Assert.Equal("Drucktest-Turnier", CStr(r("turnierbezeichnung"))))
         Sql("DELETE FROM startnummernbasis WHERE startnummer BETWEEN 101 AND 104")
+    End Sub
+
+    <Fact>
+    Public Sub StartnummernlisteBefuellenMeldetLeereListe()
+        Dim haupt = Programm.Starten()
+        Sql("DELETE FROM startnummernbasis")
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmStartnummernlisteBefuellen)(Sub() haupt.mnuStartnummernlisteBefuellen.PerformClick(),
+                                                                                          Sub(f) f.cmdStarten.PerformClick()))
+        Assert.Contains("[StartnummernlisteBefuellen_Starten]: Beim Löschen keine Datensätze modifiziert!", texte)
     End Sub
 
     <Fact>
