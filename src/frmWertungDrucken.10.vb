@@ -578,7 +578,8 @@ Partial Friend Class frmWertungDrucken
     ''' 1 to AnzahlWR the judges, AnzahlWR + 3 the sum of marks, AnzahlWR + 6 the start numbers
     ''' again and AnzahlWR + 7 an empty row. A judge's Tanz 0 row holds his marks, and for xArt ""
     ''' each dance adds a row with Tanz = dance number. "GESAMT" writes Tanz 0 rows only, the only
-    ''' ones the overall table reads. xWRvon and xWRbis are ByRef and come back clamped.
+    ''' ones the overall table reads. xWRvon and xWRbis are ByRef and come back clamped. A skating
+    ''' round (xArt "") also gets its result table under Tanz 99 and 201, see the end.
     ''' </summary>
     Sub ErgebnisDruck_Tabelle_erstellen(ByRef xWRvon As Integer, ByRef xWRbis As Integer, ByVal xNr As Integer, ByVal xZeile As Integer, ByVal xRunde As Integer, ByVal xArt As String)
         Dim objTurnierstammdaten As New cTurnierstammdaten
@@ -601,6 +602,11 @@ Partial Friend Class frmWertungDrucken
         Dim ReserveZeilen, Zeilen, AnzahlWR As Integer
         Dim Gruppe, AnzGruppen, PaarVon, PaarBis As Integer
         Dim Zeile, WR, Tanz, TanzBis, iPaar As Integer
+        Dim qd, qdProTanz, qdRegel As Object
+        Dim rsProTanz, rsRegel As DAO.Recordset
+        Dim objPaar As New cTurnierteilnehmer
+        Dim dblPlaetze As Double
+        Dim strR10, strR11 As String
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         strKZ_Redance = PrivIniLesen("KZ_Redance", "H", "")
@@ -788,6 +794,90 @@ Partial Friend Class frmWertungDrucken
                 End Select
             Next Zeile
         Next Gruppe
+
+        ' A skating round adds its result table, which HTML_Wertungen reads from Tanz 99: the
+        ' caption (-1), the dances (0), per couple its place in each dance, the sum after an empty
+        ' column and its place, as in the summary's row 195, and the closing row (9999). Each
+        ' couple placed by rule 10 or 11 gets a text line (Tanz 201).
+        If Wertung.Auswertungsart = "S" And xArt = "" Then
+            qdProTanz = dbDRANOVAN.CreateQueryDef("", "SELECT * FROM Turnier_ErgebnisProTanz WHERE Nr = pNr AND Zeile = pZeile AND Runde = pRunde;")
+            qdRegel = dbDRANOVAN.CreateQueryDef("", "SELECT * FROM Turnier_ErgebnisR10R11 WHERE Nr = pNr AND Zeile = pZeile AND Runde = pRunde ORDER BY Startnummer;")
+            For Each qd In {qdProTanz, qdRegel}
+                qd.Parameters("pNr").Value = xNr
+                qd.Parameters("pZeile").Value = xZeile
+                qd.Parameters("pRunde").Value = xRunde
+            Next qd
+            rsProTanz = qdProTanz.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+            rsRegel = qdRegel.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+            For iPaar = -1 To AnzPaare + 1
+                tbaExternat.AddNew()
+                Call DbKonToTbl(tbaExternat, xNr, "Nr")
+                Call DbKonToTbl(tbaExternat, xZeile, "Zeile")
+                Call DbKonToTbl(tbaExternat, xRunde, "Runde")
+                Call DbKonToTbl(tbaExternat, 99, "Tanz")
+                Select Case iPaar
+                    Case -1
+                        Call DbKonToTbl(tbaExternat, -1, "Wertungsrichter")
+                        Call DbKonToTbl(tbaExternat, Sprache.lblText("summenplazierungen", Sprache_Renamed), "Tanz_Name")
+                    Case 0
+                        Call DbKonToTbl(tbaExternat, 0, "Wertungsrichter")
+                        For Tanz = 1 To AnzTaenze
+                            Call DbKonToTbl(tbaExternat, Taenze(Tanz).Abk, "Paar_" & VB6.Format(Tanz, "00"))
+                        Next Tanz
+                    Case AnzPaare + 1
+                        Call DbKonToTbl(tbaExternat, 9999, "Wertungsrichter")
+                    Case Else
+                        Call DbKonToTbl(tbaExternat, Startnr(iPaar), "Wertungsrichter")
+                        dblPlaetze = 0
+                        For Tanz = 1 To AnzTaenze
+                            rsProTanz.FindFirst("Startnummer = " & Startnr(iPaar) & " AND Tanz = " & Tanz)
+                            If rsProTanz.NoMatch Then
+                                strWert = "???"
+                            Else
+                                Call DbTblToKon(rsProTanz, strWert, "Plazierung")
+                                dblPlaetze = dblPlaetze + CDbl(strWert)
+                            End If
+                            Call DbKonToTbl(tbaExternat, strWert, "Paar_" & VB6.Format(Tanz, "00"))
+                        Next Tanz
+                        Call DbKonToTbl(tbaExternat, dblPlaetze, "Paar_" & VB6.Format(AnzTaenze + 2, "00"))
+                        objPaar.Nr = xNr
+                        objPaar.Zeile = xZeile
+                        objPaar.Paar = Startnr(iPaar)
+                        objPaar.SeekNr()
+                        Call DbKonToTbl(tbaExternat, Trim(Str(objPaar.PlatzVon)) & ". " & Sprache.lblText("platz", Sprache_Renamed), "Feld_01")
+                        Call DbKonToTbl(tbaExternat, objPaar.NamePaar, "Feld_02")
+                End Select
+                Call DbXUpdate(tbaExternat)
+            Next iPaar
+            ' The evaluation stores "***" for a rule not applied.
+            Do While Not rsRegel.EOF
+                Call DbTblToKon(rsRegel, iPaar, "Startnummer")
+                Call DbTblToKon(rsRegel, strR10, "R10")
+                Call DbTblToKon(rsRegel, strR11, "R10R11")
+                If strR11 <> "" And strR11 <> "***" Then
+                    strWert = Sprache.lblText("skatingr11", Sprache_Renamed)
+                ElseIf strR10 <> "" And strR10 <> "***" Then
+                    strWert = Sprache.lblText("skatingr10", Sprache_Renamed)
+                Else
+                    strWert = ""
+                End If
+                If strWert <> "" Then
+                    tbaExternat.AddNew()
+                    Call DbKonToTbl(tbaExternat, xNr, "Nr")
+                    Call DbKonToTbl(tbaExternat, xZeile, "Zeile")
+                    Call DbKonToTbl(tbaExternat, xRunde, "Runde")
+                    Call DbKonToTbl(tbaExternat, iPaar, "Wertungsrichter")
+                    Call DbKonToTbl(tbaExternat, 201, "Tanz")
+                    Call DbKonToTbl(tbaExternat, iPaar & ": " & strWert, "Tanz_Name")
+                    Call DbXUpdate(tbaExternat)
+                End If
+                rsRegel.MoveNext()
+            Loop
+            Call DbXCloseRecordset(rsProTanz)
+            Call DbXCloseRecordset(rsRegel)
+            qdProTanz.Close()
+            qdRegel.Close()
+        End If
         Call DbXCloseRecordset(tbaExternat)
         Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub

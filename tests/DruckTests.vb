@@ -9,7 +9,7 @@ Public Class DruckTests
         Programm.Starten()
         ' messages of the start-up (other tests' data) are not this test's
         Meldungen.Texte.Clear()
-        For Each t In {"turnier_stammdaten", "turnier_klassen", "turnier_teilnehmer", "turnier_runden", "turnier_abfolge", "turnier_wertungsrichter", "wertung", "turnier_ergebnisdruck", "turnier_rundeneinteilung"}
+        For Each t In {"turnier_stammdaten", "turnier_klassen", "turnier_teilnehmer", "turnier_runden", "turnier_abfolge", "turnier_wertungsrichter", "wertung", "turnier_ergebnisdruck", "turnier_rundeneinteilung", "turnier_ergebnisprotanz", "turnier_ergebnisr10r11"}
             Sql("DELETE FROM " & t & " WHERE nr BETWEEN 31500 AND 31599")
         Next
         Sql("DELETE FROM einzelperson WHERE nr BETWEEN 31500 AND 31599")
@@ -247,6 +247,26 @@ Public Class DruckTests
         Dim b = ListeDrucken(29)
         Assert.Single(b)
         Assert.Equal({101, 102, 103}, b(0).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("wertungsrichter"))).Distinct().OrderBy(Function(x) x).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SkatingReportZeigtPlaetzeProTanzUndPlatz()
+        TurnierAnlegen()
+        ' 101 (1st, 2nd) and 102 (2nd, 1st) tie on 3 and on rule 10; rule 11 placed them
+        Dim lw = {1, 2, 3}, tg = {2, 1, 3}
+        For i = 1 To 3
+            Sql("INSERT INTO turnier_ergebnisprotanz (nr, zeile, runde, startnummer, tanz, plazierung, tanz_str) VALUES (?, 1, 1, ?, 1, ?, 'LW'), (?, 1, 1, ?, 2, ?, 'TG')", Nr, 100 + i, CStr(lw(i - 1)), Nr, 100 + i, CStr(tg(i - 1)))
+            Sql("INSERT INTO turnier_ergebnisr10r11 (nr, zeile, runde, startnummer, r10, r10r11) VALUES (?, 1, 1, ?, ?, ?)", Nr, 100 + i,
+                If(i < 3, "9700#01-9900#00-0000#00-0000#", "***"), If(i < 3, "R10/9700#01-9900#00-0000#00-0000#/R11/9700#004-994#000-000#000-000#", "***"))
+        Next
+        ListeDrucken(13, "1", 0, 0)
+        Dim inhalt = Function(d As String) Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(Programm.DatenOrdner & d), "(<[^>]*>|\s)+", " ")
+        Dim ws = inhalt("DRANOVAN_31501_WS_01_01.HTM")
+        Assert.Contains(" LW TG ", ws)
+        Assert.Contains(" 101 1 2 3 1. Platz ", ws)
+        Assert.Contains(" 102 2 1 3 2. Platz ", ws)
+        Assert.Contains(" 103 3 3 6 3. Platz ", ws)
+        Assert.Contains(" 101: Regel 11 ", inhalt("DRANOVAN_31501_WE_01_01.HTM"))
     End Sub
 
     <Fact>
