@@ -45,9 +45,9 @@ Partial Module Utilities
             End If
         End If
 
-        ' The high bit marks an OLE system colour, so the background follows the Windows theme
-        ' instead of a fixed RGB value.
-        xForm.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        ' The system colour for button faces, so the background follows the Windows theme instead
+        ' of a fixed RGB value.
+        xForm.BackColor = System.Drawing.SystemColors.Control
 
         Dim gefunden As Short = 0
         ' From here on, errors go to the handler below. Errors in the lines above reach the
@@ -89,7 +89,7 @@ Partial Module Utilities
                     xCtl.Font = VB6.FontChangeSize(xCtl.Font, FontCommand.Size)
                     xCtl.Font = VB6.FontChangeBold(xCtl.Font, False)
                     xCtl.Font = VB6.FontChangeItalic(xCtl.Font, False)
-                    If xCtl.Enabled = False Then xCtl.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    If xCtl.Enabled = False Then xCtl.BackColor = System.Drawing.SystemColors.Control
                     xCtl.Width = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(xCtl.Width) * FontCommand.FontFaktor)
                     xCtl.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(xCtl.Top) * FontCommand.FontFaktor)
 
@@ -98,7 +98,7 @@ Partial Module Utilities
                     xCtl.Font = VB6.FontChangeSize(xCtl.Font, FontCommand.Size)
                     xCtl.Font = VB6.FontChangeBold(xCtl.Font, False)
                     xCtl.Font = VB6.FontChangeItalic(xCtl.Font, False)
-                    xCtl.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    xCtl.BackColor = System.Drawing.SystemColors.Control
                     xCtl.Width = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(xCtl.Width) * FontCommand.FontFaktor)
                     xCtl.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(xCtl.Top) * FontCommand.FontFaktor)
 
@@ -114,14 +114,14 @@ Partial Module Utilities
                     xCtl.Font = VB6.FontChangeSize(xCtl.Font, FontCommand.Size)
                     xCtl.Font = VB6.FontChangeBold(xCtl.Font, False)
                     xCtl.Font = VB6.FontChangeItalic(xCtl.Font, False)
-                    xCtl.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    xCtl.BackColor = System.Drawing.SystemColors.Control
 
                 Case "OptionButton", "RadioButton"
                     xCtl.Font = VB6.FontChangeName(xCtl.Font, FontCommand.name)
                     xCtl.Font = VB6.FontChangeSize(xCtl.Font, FontCommand.Size)
                     xCtl.Font = VB6.FontChangeBold(xCtl.Font, False)
                     xCtl.Font = VB6.FontChangeItalic(xCtl.Font, False)
-                    xCtl.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    xCtl.BackColor = System.Drawing.SystemColors.Control
 
                 Case "MSFlexGrid"
                     xCtl.Font = VB6.FontChangeName(xCtl.Font, FontCommand.name)
@@ -134,7 +134,7 @@ Partial Module Utilities
                     xCtl.Font = VB6.FontChangeSize(xCtl.Font, FontCommand.Size)
                     xCtl.Font = VB6.FontChangeBold(xCtl.Font, False)
                     xCtl.Font = VB6.FontChangeItalic(xCtl.Font, False)
-                    xCtl.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    xCtl.BackColor = System.Drawing.SystemColors.Control
 
                 Case "ImgScan"
                 Case "ImgEdit"

@@ -756,7 +756,7 @@ err_cmdNeu_Click:
 
         ' The start number field is locked again after every save, undoing cmdNrFreigaben_Click.
         txtPaar.Enabled = False
-        txtPaar.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        txtPaar.BackColor = System.Drawing.SystemColors.Control
         txtPaar.BorderStyle = System.Windows.Forms.BorderStyle.None
 
         Exit Sub
