@@ -60,6 +60,7 @@ Public Class frmAnzeigetafel001
             .Alignment = DataGridViewContentAlignment.MiddleRight
             .SelectionBackColor = FormBackColor
             .BackColor = FormBackColor
+            .ForeColor = Color.Black
         End With
         gridAnzeige1.DefaultCellStyle = colBmHandle1
 
@@ -180,6 +181,7 @@ Public Class frmAnzeigetafel001
             .Alignment = DataGridViewContentAlignment.MiddleRight
             .SelectionBackColor = FormBackColor
             .BackColor = FormBackColor
+            .ForeColor = Color.Black
         End With
         gridAnzeige2.DefaultCellStyle = colBmHandle2
 

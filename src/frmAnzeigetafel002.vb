@@ -70,6 +70,7 @@ Public Class frmAnzeigetafel002
             .Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
             .SelectionBackColor = hiBackColor
             .BackColor = hiBackColor
+            .ForeColor = System.Drawing.Color.Black
         End With
         Me.gridAnzeige1.DefaultCellStyle = hCellStyle
         ''

@@ -73,6 +73,7 @@ Public Class frmAnzeigetafel004
             ' cell.
             .SelectionBackColor = lBackColor
             .BackColor = lBackColor
+            .ForeColor = Color.Black
         End With
         gridAnzeige1.DefaultCellStyle = style1
         ' The grid is 98 % of the form width. The fractional result is rounded when stored in
@@ -204,6 +205,7 @@ Public Class frmAnzeigetafel004
             .Alignment = DataGridViewContentAlignment.MiddleRight
             .SelectionBackColor = lBackColor
             .BackColor = lBackColor
+            .ForeColor = Color.Black
         End With
         gridAnzeige2.DefaultCellStyle = style2
         gridAnzeige2.Width = Me.Width * 0.98
@@ -323,6 +325,7 @@ Public Class frmAnzeigetafel004
             .Alignment = DataGridViewContentAlignment.MiddleRight
             .SelectionBackColor = lBackColor
             .BackColor = lBackColor
+            .ForeColor = Color.Black
         End With
         gridAnzeige3.DefaultCellStyle = style3
         gridAnzeige3.Width = Me.Width * 0.98

@@ -262,6 +262,7 @@ Public Class GeraeteTests
         Dim b = Application.OpenForms.OfType(Of frmAnzeigetafel001)().Single()
         Assert.Equal("Gerätetest-Klasse", b.lblTitel1.Text)
         Assert.Equal("Finale", b.lblText1.Text)
+        Assert.Equal(Drawing.Color.Black, b.gridAnzeige1.DefaultCellStyle.ForeColor)
         Assert.True(Application.OpenForms.OfType(Of frmAnzeigetafel003)().Single().Visible)
         tafel.Close() : b.Close() : Application.OpenForms.OfType(Of frmAnzeigetafel003)().Single().Close()
     End Sub
@@ -353,6 +354,8 @@ Public Class GeraeteTests
         Dim b2 = Application.OpenForms.OfType(Of frmAnzeigetafel002)().Single()
         Assert.Equal("Ergebnis", b2.lblTitel1.Text)
         Assert.Equal("2. Paar 12", CStr(b2.gridAnzeige1.Item("TEXT", 1).Value))
+        ' the text is drawn in black, not in an empty colour
+        Assert.Equal(Drawing.Color.Black, b2.gridAnzeige1.Item("TEXT", 1).InheritedStyle.ForeColor)
         ' a new file naming layout 004 closes 002 and fills the three blocks of 004
         File.WriteAllLines(datei, {"FORM=frmAnzeigetafel004", "TITLE3=Runde 2", "CT3_1=Paar", "C3_1=11;12"})
         File.SetLastWriteTime(datei, Date.Now.AddMinutes(1))
@@ -363,6 +366,7 @@ Public Class GeraeteTests
         Assert.Equal("Runde 2", b4.lblTitel3.Text)
         Assert.Equal("Paar", CStr(b4.gridAnzeige3.Item("CT1", 0).Value))
         Assert.Equal("12", CStr(b4.gridAnzeige3.Item(2, 0).Value))
+        Assert.Equal(Drawing.Color.Black, b4.gridAnzeige3.Item(2, 0).InheritedStyle.ForeColor)
         tafel.Close() : b4.Close() : Application.OpenForms.OfType(Of frmAnzeigetafel003)().Single().Close()
     End Sub
 
