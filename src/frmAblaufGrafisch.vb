@@ -115,8 +115,8 @@ Friend Class frmAblaufGrafisch
                 .Runde = hRunde
 
                 Call .SeekNr()
-                ' Each heat counts 10 steps, so Height = AnzHeats*200 px. At 10 px per minute that
-                ' is 20 minutes per heat: 3 heats give 600 px.
+                ' Each heat counts 10 steps, so Height = AnzHeats*200 twips. At 10 twips per minute
+                ' that is 20 minutes per heat: 3 heats give 600 twips.
                 Abfolgezeilen = .AnzHeats * 10
             End With
 
@@ -125,18 +125,17 @@ Friend Class frmAblaufGrafisch
             If CStr(Startuhrzeit) = "" Then Startuhrzeit = Date.FromOADate(0)
             If CStr(hUhrzeit) = "" Then hUhrzeit = Startuhrzeit
 
-            ' Uhrzeit is a fraction of a day, so the difference times 24*60 gives minutes, and
-            ' halving gives one step per 2 minutes. Example: 30 minutes after start gives 15, so
-            ' Top = 300 and one minute is 10 px. Int rounds down.
-            hZeit = Int((CDate(hUhrzeit).ToOADate - CDate(Startuhrzeit).ToOADate) * 24 * 60 * 0.5)
+            ' Whole minutes since the start, halved: one step per 2 minutes. Example: 30 minutes
+            ' after start gives 15, so Top = 300 twips and one minute is 10 twips. Int rounds down.
+            hZeit = Int(DateDiff(DateInterval.Minute, CDate(Startuhrzeit), CDate(hUhrzeit)) * 0.5)
 
             Me.lblAblauf.Load(izeile)
-            lblAblauf(izeile).Top = hZeit * 20
-            ' Stream 1 starts at 300, stream 2 at 3300. With width 2900 this leaves a 100 px gap
-            ' between columns.
-            lblAblauf(izeile).Left = (hStream - 1) * 3000 + 300
+            lblAblauf(izeile).Top = Compatibility.VB6.Support.TwipsToPixelsY(hZeit * 20)
+            ' Stream 1 starts at 300 twips, stream 2 at 3300. With width 2900 this leaves a 100
+            ' twips gap between columns.
+            lblAblauf(izeile).Left = Compatibility.VB6.Support.TwipsToPixelsX((hStream - 1) * 3000 + 300)
 
-            lblAblauf(izeile).Width = 2900
+            lblAblauf(izeile).Width = Compatibility.VB6.Support.TwipsToPixelsX(2900)
 
             With cTKla
                 .Nr = Aktuell.Nr
@@ -168,7 +167,7 @@ Friend Class frmAblaufGrafisch
             lblAblauf(izeile).BackColor = System.Drawing.ColorTranslator.FromOle(hFarben(iFarben))
 
             lblAblauf(izeile).Visible = True
-            lblAblauf(izeile).Height = Abfolgezeilen * 20
+            lblAblauf(izeile).Height = Compatibility.VB6.Support.TwipsToPixelsY(Abfolgezeilen * 20)
 
             With rsTurnierrunden
                 .FindFirst("Nr = " & hNr & " AND Zeile = " & hZeile & " AND Runde = " & hRunde)
@@ -210,7 +209,7 @@ Friend Class frmAblaufGrafisch
         lineAktuell = CreateGraphics()
 
         ' hZeit still holds the last row read, so the line marks its start.
-        lineAktuell.DrawLine(Pens.Black, New Point(0, hZeit * 20), New Point(10000, hZeit * 20))
+        lineAktuell.DrawLine(Pens.Black, New Point(0, Compatibility.VB6.Support.TwipsToPixelsY(hZeit * 20)), New Point(10000, Compatibility.VB6.Support.TwipsToPixelsY(hZeit * 20)))
 
     End Sub
     Private Sub frmAblaufGrafisch_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

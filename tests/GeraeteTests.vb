@@ -326,9 +326,25 @@ Public Class GeraeteTests
             Assert.True(texte.Count = 0, String.Join(" | ", texte))
             Assert.Equal("10:00:00: ALLG/A-Klasse/STD / 1. R.", f.lblAblauf(100).Text)
             Assert.Equal("10:30:00: ALLG/A-Klasse/STD / 2. R.", f.lblAblauf(200).Text)
-            ' the later round lower, the second stream one column to the right
+            ' the later round lower, the second stream one column to the right, both inside the window
             Assert.True(f.lblAblauf(200).Top > f.lblAblauf(100).Top)
-            Assert.Equal(f.lblAblauf(100).Left + 3000, f.lblAblauf(200).Left)
+            Assert.True(f.lblAblauf(200).Left > f.lblAblauf(100).Right, f.lblAblauf(100).Bounds.ToString())
+            Assert.True(f.lblAblauf(200).Right < f.ClientSize.Width, f.lblAblauf(200).Bounds.ToString())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>"Ablauf grafisch": a round 30 minutes after the first lies 15 steps of 20 twips (300 twips = 20 px) lower.</summary>
+    <Fact>
+    Public Sub AblaufGrafischSetztRundeNachMinuten()
+        Dim haupt = TurnierAnlegen()
+        Sql("UPDATE turnier_abfolge SET uhrzeit = IF(runde = 1, '10:00:00', '10:30:00') WHERE nr = ?", Nr)
+        Sql("UPDATE turnier_runden SET art_runde = '31706' WHERE nr = ?", Nr)
+        Meldungen.Beantworten(Sub() haupt.mnuAblaufGrafisch.PerformClick())
+        Dim f = Application.OpenForms.OfType(Of frmAblaufGrafisch)().Single()
+        Try
+            Assert.Equal(20, f.lblAblauf(101).Top - f.lblAblauf(100).Top)
         Finally
             f.Close()
         End Try
