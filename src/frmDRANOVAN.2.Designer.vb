@@ -14,6 +14,9 @@ Partial Friend Class frmDRANOVAN
     Public WithEvents mnuAblaufGrafisch As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuToolStartnummerAendern As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuKlassenstart As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuIni As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEinzelergebnisse As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuErgebnisse As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuDoppelstartsErmitteln As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuAblaufErstellen As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuWRSortieren As System.Windows.Forms.ToolStripMenuItem

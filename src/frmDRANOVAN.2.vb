@@ -105,6 +105,9 @@ Partial Friend Class frmDRANOVAN
         Me.mnuAblaufGrafisch = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuToolStartnummerAendern = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuKlassenstart = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuIni = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuEinzelergebnisse = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuErgebnisse = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuDoppelstartsErmitteln = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAblaufErstellen = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuWRSortieren = New System.Windows.Forms.ToolStripMenuItem
@@ -456,7 +459,7 @@ Partial Friend Class frmDRANOVAN
         '
         'mnuTurnier
         '
-        Me.mnuTurnier.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTurniere, Me.mnuEinzelpersonen, Me.mnuDefault, Me.mnuPaareSortieren, Me.mnuListenDrucken, Me.mnuTurnierkalender, Me.mnuAblauf, Me.cmdCheckIn, Me.AnzeigetafelToolStripMenuItem, Me.PDAToolStripMenuItem1, Me.ErgebnisdruckPaareToolStripMenuItem})
+        Me.mnuTurnier.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTurniere, Me.mnuEinzelpersonen, Me.mnuDefault, Me.mnuPaareSortieren, Me.mnuListenDrucken, Me.mnuTurnierkalender, Me.mnuAblauf, Me.cmdCheckIn, Me.AnzeigetafelToolStripMenuItem, Me.PDAToolStripMenuItem1, Me.ErgebnisdruckPaareToolStripMenuItem, Me.mnuEinzelergebnisse, Me.mnuErgebnisse})
         Me.mnuTurnier.Name = "mnuTurnier"
         Me.mnuTurnier.Size = New System.Drawing.Size(53, 20)
         Me.mnuTurnier.Text = "&Turnier"
@@ -526,6 +529,12 @@ Partial Friend Class frmDRANOVAN
         Me.ErgebnisdruckPaareToolStripMenuItem.Name = "ErgebnisdruckPaareToolStripMenuItem"
         Me.ErgebnisdruckPaareToolStripMenuItem.Size = New System.Drawing.Size(201, 22)
         Me.ErgebnisdruckPaareToolStripMenuItem.Text = "Ergebnisdruck Paare"
+        Me.mnuEinzelergebnisse.Name = "mnuEinzelergebnisse"
+        Me.mnuEinzelergebnisse.Size = New System.Drawing.Size(201, 22)
+        Me.mnuEinzelergebnisse.Text = "Einzelergebnisse"
+        Me.mnuErgebnisse.Name = "mnuErgebnisse"
+        Me.mnuErgebnisse.Size = New System.Drawing.Size(201, 22)
+        Me.mnuErgebnisse.Text = "Ergebnisse"
         '
         'mnuStammdaten
         '
@@ -651,7 +660,7 @@ Partial Friend Class frmDRANOVAN
         '
         'mnuTools
         '
-        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKonfiguration, Me.mnuStrich9, Me.DatenbankToolStripMenuItem, Me.mnuDbLeersetzen, Me.mnuDbPruefen, Me.mnuSysDbPruefen, Me.mnuDBRepair, Me.mnuBackup, Me.mnuStrich2, Me.mnuRundeRuecksetzen, Me.mnuStartnummerAendern, Me.mnuPaareProKlasse, Me.mnuHeatLoeschen, Me.mnuTestdatenLoeschen, Me.mnuToolDatenKopieren, Me.mnuToolZeitplanErrechnen, Me.ToolStripMenuItem2, Me.mnuStartgeldErrechnen, Me.mnuErgebnisFestschreiben, Me.mnuFreieStartnummern, Me.mnuHeatanzeige, Me.mnuDiashow, Me.mnuAblaufanzeige, Me.mnuAblaufGrafisch, Me.mnuKlassenstart, Me.mnuDoppelstartsErmitteln, Me.mnuAblaufErstellen, Me.mnuWRSortieren, Me.mnuDatenuebertragen, Me.RemoteanzeigeSteuernToolStripMenuItem, Me.PDAToolStripMenuItem})
+        Me.mnuTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKonfiguration, Me.mnuIni, Me.mnuStrich9, Me.DatenbankToolStripMenuItem, Me.mnuDbLeersetzen, Me.mnuDbPruefen, Me.mnuSysDbPruefen, Me.mnuDBRepair, Me.mnuBackup, Me.mnuStrich2, Me.mnuRundeRuecksetzen, Me.mnuStartnummerAendern, Me.mnuPaareProKlasse, Me.mnuHeatLoeschen, Me.mnuTestdatenLoeschen, Me.mnuToolDatenKopieren, Me.mnuToolZeitplanErrechnen, Me.ToolStripMenuItem2, Me.mnuStartgeldErrechnen, Me.mnuErgebnisFestschreiben, Me.mnuFreieStartnummern, Me.mnuHeatanzeige, Me.mnuDiashow, Me.mnuAblaufanzeige, Me.mnuAblaufGrafisch, Me.mnuKlassenstart, Me.mnuDoppelstartsErmitteln, Me.mnuAblaufErstellen, Me.mnuWRSortieren, Me.mnuDatenuebertragen, Me.RemoteanzeigeSteuernToolStripMenuItem, Me.PDAToolStripMenuItem})
         Me.mnuTools.Name = "mnuTools"
         Me.mnuTools.Size = New System.Drawing.Size(44, 20)
         Me.mnuTools.Text = "T&ools"
@@ -661,6 +670,9 @@ Partial Friend Class frmDRANOVAN
         Me.mnuKonfiguration.Name = "mnuKonfiguration"
         Me.mnuKonfiguration.Size = New System.Drawing.Size(209, 22)
         Me.mnuKonfiguration.Text = "Einstellungen"
+        Me.mnuIni.Name = "mnuIni"
+        Me.mnuIni.Size = New System.Drawing.Size(209, 22)
+        Me.mnuIni.Text = "INI-Editor"
         '
         'mnuStrich9
         '

@@ -38,6 +38,18 @@ Partial Friend Class frmDRANOVAN
         frm.Dispose()
     End Sub
 
+    Public Sub mnuEinzelergebnisse_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEinzelergebnisse.Click
+        frmEinzelergebnisse.ShowDialog()
+    End Sub
+
+    Public Sub mnuErgebnisse_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuErgebnisse.Click
+        frmErgebnisse.ShowDialog()
+    End Sub
+
+    Public Sub frmTestformula_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles frmTestformula.Click
+        frmKommunikation.Show()
+    End Sub
+
     ' Deletes the heats and the heat allocation of the current round, as frmHeatErstellen does before a new one.
     Public Sub mnuHeatLoeschen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHeatLoeschen.Click
         Dim qd As DAO.QueryDef
@@ -538,7 +550,7 @@ Partial Friend Class frmDRANOVAN
         SDKarteScannen("ONCE", False, 0)
     End Sub
 
-    Private Sub mnuIni_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuIni_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIni.Click
         frmIni.ShowDialog()
     End Sub
 

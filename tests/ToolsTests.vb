@@ -151,13 +151,14 @@ Public Class ToolsTests
         End Try
     End Sub
 
-    ''' <summary>frmKommunikation: one form hosts, a second joins the port the host shows; they talk over loopback.</summary>
+    ''' <summary>Testhilfen > Testformular (frmKommunikation) hosts, a second form joins the port the host shows; they talk over loopback.</summary>
     <Fact>
     Public Sub KommunikationHostUndJoin()
-        Dim host As New frmKommunikation
+        Programm.Starten().frmTestformula.PerformClick()
+        Dim host = Application.OpenForms.OfType(Of frmKommunikation)().Single()
         Dim gast As New frmKommunikation
         Try
-            host.Show() : gast.Show()
+            gast.Show()
             host.cmdHost.PerformClick()
             Assert.Equal("Cancel ...", host.cmdHost.Text)
             gast.txtIP.Text = host.txtIP.Text
@@ -208,27 +209,28 @@ Public Class ToolsTests
         End Try
     End Sub
 
-    ''' <summary>frmIni: a chosen key is shown and saved; without a key nothing is saved.</summary>
+    ''' <summary>Tools > INI-Editor (frmIni): a chosen key is shown and saved; without a key nothing is saved.</summary>
     <Fact>
     Public Sub IniEditorZeigtUndSpeichert()
-        Programm.Starten()
+        Dim haupt = Programm.Starten()
         Dim alt = PrivIniLesen("MinutenDbBackup", "***", "")
-        Dim f As New frmIni
         Try
-            f.Show()
-            Assert.Contains("DbODBCDatabase", f.cboParameter.Items.Cast(Of Object).Select(Function(o) CStr(o)))
-            Assert.Equal("", f.txtInhalt.Text)
-            f.txtInhalt.Text = "99"
-            f.cmdSpeichern.PerformClick()
-            PrivIniSchreiben("MinutenDbBackup", "17", "")
-            f.cboParameter.SelectedItem = "MinutenDbBackup"
-            Ereignis(f, "cboParameter_Leave", EventArgs.Empty)
-            Assert.Equal("17", f.txtInhalt.Text)
-            f.txtInhalt.Text = "23"
-            f.cmdSpeichern.PerformClick()
-            Assert.Equal("23", PrivIniLesen("MinutenDbBackup", "***", ""))
+            ImDialog(Of frmIni)(
+                Sub() haupt.mnuIni.PerformClick(),
+                Sub(f)
+                    Assert.Contains("DbODBCDatabase", f.cboParameter.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+                    Assert.Equal("", f.txtInhalt.Text)
+                    f.txtInhalt.Text = "99"
+                    f.cmdSpeichern.PerformClick()
+                    PrivIniSchreiben("MinutenDbBackup", "17", "")
+                    f.cboParameter.SelectedItem = "MinutenDbBackup"
+                    Ereignis(f, "cboParameter_Leave", EventArgs.Empty)
+                    Assert.Equal("17", f.txtInhalt.Text)
+                    f.txtInhalt.Text = "23"
+                    f.cmdSpeichern.PerformClick()
+                    Assert.Equal("23", PrivIniLesen("MinutenDbBackup", "***", ""))
+                End Sub)
         Finally
-            f.Close()
             PrivIniSchreiben("MinutenDbBackup", alt, "")
         End Try
     End Sub

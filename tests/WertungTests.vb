@@ -649,33 +649,29 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
-    ''' frmEinzelergebnisse: "Neu", couple 7 of tournament 31462 class 1 with its persons, place 2
-    ''' and 5 points, "Speichern" writes the turnier_teilnehmer row.
+    ''' Turnier > Einzelergebnisse (frmEinzelergebnisse): "Neu", couple 7 of tournament 31462 class 1
+    ''' with its persons, place 2 and 5 points, "Speichern" writes the turnier_teilnehmer row.
     ''' </summary>
     <Fact>
     Public Sub EinzelergebnisSpeichern()
         Const nr As Integer = 31462
         Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", nr)
         Personen()
-        Programm.Starten()
-        Dim f As New frmEinzelergebnisse
-        Try
-            Dim texte = Meldungen.Beantworten(Sub()
-                                                  f.Show()
-                                                  f.cmdNeu.PerformClick()
-                                                  f.txtNr.Text = CStr(nr)
-                                                  f.txtZeile.Text = "1"
-                                                  f.txtPaar.Text = "7"
-                                                  Waehlen(f.cboHerr, 31480)
-                                                  Waehlen(f.cboDame, 31481)
-                                                  f.txtPlatz.Text = "2"
-                                                  f.txtPunkte.Text = "5"
-                                                  f.cmdSpeichern.PerformClick()
-                                              End Sub)
-            Assert.True(texte.Count = 0, String.Join(" | ", texte))
-        Finally
-            f.Close()
-        End Try
+        Dim haupt = Programm.Starten()
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmEinzelergebnisse)(
+            Sub() haupt.mnuEinzelergebnisse.PerformClick(),
+            Sub(f)
+                f.cmdNeu.PerformClick()
+                f.txtNr.Text = CStr(nr)
+                f.txtZeile.Text = "1"
+                f.txtPaar.Text = "7"
+                Waehlen(f.cboHerr, 31480)
+                Waehlen(f.cboDame, 31481)
+                f.txtPlatz.Text = "2"
+                f.txtPunkte.Text = "5"
+                f.cmdSpeichern.PerformClick()
+            End Sub))
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Assert.Equal("7/31480/31481/2/5", CStr(Sql("SELECT CONCAT(paar, '/', herr, '/', dame, '/', platz, '/', punkte) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", nr)))
     End Sub
 
@@ -707,8 +703,8 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
-    ''' frmErgebnisse: "Neu", tournament 31463 with the couple, place 3 of 8 and 5 points,
-    ''' "Speichern" (cmdSpeichern_Click) adds the ergebnisse row.
+    ''' Turnier > Ergebnisse (frmErgebnisse): "Neu", tournament 31463 with the couple, place 3 of 8
+    ''' and 5 points, "Speichern" (cmdSpeichern_Click) adds the ergebnisse row.
     ''' </summary>
     <Fact>
     Public Sub ErgebnisseSpeichern()
@@ -717,24 +713,20 @@ Public Class WertungTests
         Sql("DELETE FROM turnier_stammdaten WHERE nr = ?", nr)
         Sql("INSERT INTO turnier_stammdaten (nr, ort) VALUES (?, 'Testort')", nr)
         Personen()
-        Programm.Starten()
-        Dim f As New frmErgebnisse
-        Try
-            Dim texte = Meldungen.Beantworten(Sub()
-                                                  f.Show()
-                                                  f.cmdNeu.PerformClick()
-                                                  Waehlen(f.cboTurnier, nr)
-                                                  Waehlen(f.cboHerr, 31480)
-                                                  Waehlen(f.cboDame, 31481)
-                                                  f.txtPlatz.Text = "3"
-                                                  f.txtGesPaare.Text = "8"
-                                                  f.txtPunkte.Text = "5"
-                                                  f.cmdSpeichern.PerformClick()
-                                              End Sub)
-            Assert.True(texte.Count = 0, String.Join(" | ", texte))
-        Finally
-            f.Close()
-        End Try
+        Dim haupt = Programm.Starten()
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmErgebnisse)(
+            Sub() haupt.mnuErgebnisse.PerformClick(),
+            Sub(f)
+                f.cmdNeu.PerformClick()
+                Waehlen(f.cboTurnier, nr)
+                Waehlen(f.cboHerr, 31480)
+                Waehlen(f.cboDame, 31481)
+                f.txtPlatz.Text = "3"
+                f.txtGesPaare.Text = "8"
+                f.txtPunkte.Text = "5"
+                f.cmdSpeichern.PerformClick()
+            End Sub))
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Assert.Equal("31480/31481/3/8/5", CStr(Sql("SELECT CONCAT(herr, '/', dame, '/', platz, '/', paare_ges, '/', punkte) FROM ergebnisse WHERE turnier = ?", nr)))
     End Sub
 
