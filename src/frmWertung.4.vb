@@ -72,6 +72,7 @@ Partial Friend Class frmWertung
         HFontCur = New DataGridViewCellStyle(Grid1.DefaultCellStyle)
         With HFontCur
             .Alignment = DataGridViewContentAlignment.MiddleCenter
+            .ForeColor = Color.Black
         End With
         Grid1.DefaultCellStyle = HFontCur
 

@@ -308,6 +308,8 @@ Public Class WertungTests
         Dim f = WertungOeffnen(nr, 1)
         Try
             Assert.Equal("6", f.txtAnzPaare.Text)
+            ' the judges' letters are drawn in black, not in an empty colour
+            Assert.Equal(Drawing.Color.Black, f.Grid1(0, 0).InheritedStyle.ForeColor)
             Dim kreuze = {({401, 402, 403}), ({401, 402, 404}), ({401, 402, 403})}
             For wr = 0 To 2
                 For c = 1 To 6
