@@ -262,6 +262,7 @@ Public Class GeraeteTests
         Dim b = Application.OpenForms.OfType(Of frmAnzeigetafel001)().Single()
         Assert.Equal("Gerätetest-Klasse", b.lblTitel1.Text)
         Assert.Equal("Finale", b.lblText1.Text)
+        Assert.Equal(Drawing.Color.Black, b.gridAnzeige1.DefaultCellStyle.ForeColor)
         Assert.True(Application.OpenForms.OfType(Of frmAnzeigetafel003)().Single().Visible)
         tafel.Close() : b.Close() : Application.OpenForms.OfType(Of frmAnzeigetafel003)().Single().Close()
     End Sub
@@ -325,9 +326,25 @@ Public Class GeraeteTests
             Assert.True(texte.Count = 0, String.Join(" | ", texte))
             Assert.Equal("10:00:00: ALLG/A-Klasse/STD / 1. R.", f.lblAblauf(100).Text)
             Assert.Equal("10:30:00: ALLG/A-Klasse/STD / 2. R.", f.lblAblauf(200).Text)
-            ' the later round lower, the second stream one column to the right
+            ' the later round lower, the second stream one column to the right, both inside the window
             Assert.True(f.lblAblauf(200).Top > f.lblAblauf(100).Top)
-            Assert.Equal(f.lblAblauf(100).Left + 3000, f.lblAblauf(200).Left)
+            Assert.True(f.lblAblauf(200).Left > f.lblAblauf(100).Right, f.lblAblauf(100).Bounds.ToString())
+            Assert.True(f.lblAblauf(200).Right < f.ClientSize.Width, f.lblAblauf(200).Bounds.ToString())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>"Ablauf grafisch": a round 30 minutes after the first lies 15 steps of 20 twips (300 twips = 20 px) lower.</summary>
+    <Fact>
+    Public Sub AblaufGrafischSetztRundeNachMinuten()
+        Dim haupt = TurnierAnlegen()
+        Sql("UPDATE turnier_abfolge SET uhrzeit = IF(runde = 1, '10:00:00', '10:30:00') WHERE nr = ?", Nr)
+        Sql("UPDATE turnier_runden SET art_runde = '31706' WHERE nr = ?", Nr)
+        Meldungen.Beantworten(Sub() haupt.mnuAblaufGrafisch.PerformClick())
+        Dim f = Application.OpenForms.OfType(Of frmAblaufGrafisch)().Single()
+        Try
+            Assert.Equal(20, f.lblAblauf(101).Top - f.lblAblauf(100).Top)
         Finally
             f.Close()
         End Try
@@ -353,6 +370,8 @@ Public Class GeraeteTests
         Dim b2 = Application.OpenForms.OfType(Of frmAnzeigetafel002)().Single()
         Assert.Equal("Ergebnis", b2.lblTitel1.Text)
         Assert.Equal("2. Paar 12", CStr(b2.gridAnzeige1.Item("TEXT", 1).Value))
+        ' the text is drawn in black, not in an empty colour
+        Assert.Equal(Drawing.Color.Black, b2.gridAnzeige1.Item("TEXT", 1).InheritedStyle.ForeColor)
         ' a new file naming layout 004 closes 002 and fills the three blocks of 004
         File.WriteAllLines(datei, {"FORM=frmAnzeigetafel004", "TITLE3=Runde 2", "CT3_1=Paar", "C3_1=11;12"})
         File.SetLastWriteTime(datei, Date.Now.AddMinutes(1))
@@ -363,6 +382,7 @@ Public Class GeraeteTests
         Assert.Equal("Runde 2", b4.lblTitel3.Text)
         Assert.Equal("Paar", CStr(b4.gridAnzeige3.Item("CT1", 0).Value))
         Assert.Equal("12", CStr(b4.gridAnzeige3.Item(2, 0).Value))
+        Assert.Equal(Drawing.Color.Black, b4.gridAnzeige3.Item(2, 0).InheritedStyle.ForeColor)
         tafel.Close() : b4.Close() : Application.OpenForms.OfType(Of frmAnzeigetafel003)().Single().Close()
     End Sub
 
