@@ -16,7 +16,7 @@ Partial Friend Class frmWertung
         Dim iPaar, iTanz, iWR As Short
         Dim iStartnummer As Short
         Dim sTanz_Str As String
-        Dim tmp0, tmp1 As Short
+        Dim tmp0, tmp1, hVersatz As Short
         Dim sGPPOK As Boolean
         Dim sNr, sZeile, sRunde As String
 
@@ -324,11 +324,14 @@ Partial Friend Class frmWertung
                 ' The count is reset here, so it covers only the current check. The completeness
                 ' check does not reset it for "M"/"A".
                 hAnzWertungenFehlen = 0
+                ' Grid1_CellValidated keeps PO and PE places under the couple's 0-based grid
+                ' position, PV and PZ places under the dance's 0-based grid row.
+                hVersatz = IIf(Wertung.Wertungsart = "PO" Or Wertung.Wertungsart = "PE", 1, 0)
                 With Aktuell
                     'UPGRADE_WARNING: Es wurde eine Obergrenze von Wertung.AnzTaenze angegeben. Klicken Sie hier, um weitere Informationen zu erhalten: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="8AE1DE22-2FFD-4D83-8E85-3BBD0314CAA5"'
-                    For tmp0 = 1 To Wertung.AnzTaenze
+                    For tmp0 = hVersatz To Wertung.AnzTaenze - 1 + hVersatz
 						'UPGRADE_WARNING: Es wurde eine Obergrenze von .AnzPaare angegeben. Klicken Sie hier, um weitere Informationen zu erhalten: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="8AE1DE22-2FFD-4D83-8E85-3BBD0314CAA5"'
-						For tmp1 = 1 To .AnzPaare
+						For tmp1 = 1 - hVersatz To .AnzPaare - hVersatz
 							'UPGRADE_WARNING: Es wurde eine Obergrenze von Wertung.AnzWRichter angegeben. Klicken Sie hier, um weitere Informationen zu erhalten: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="8AE1DE22-2FFD-4D83-8E85-3BBD0314CAA5"'
 							For iWR = 1 To Wertung.AnzWRichter
 								' tabGPP is indexed (dance, couple, judge), and a 0 entry counts

@@ -365,6 +365,28 @@ Public Class WertungTests
         Assert.StartsWith("(1) Doppelte Wertung gefunden: LW /  1. Paar / WR A", meldung)
     End Sub
 
+    ''' <summary>A final entered by places with every place typed in (judge A-C: couples 101-103 1st-3rd): Speichern offers the evaluation.</summary>
+    <Fact>
+    Public Sub FrmWertungPlaetzeVollstaendigBietetWertungAn()
+        Const nr As Integer = 31422
+        Turnier(nr, 3, {101, 102, 103})
+        Runde(nr, 1, "F", "PO", "S", 0, 0, {"LW"})
+        Dim f = WertungOeffnen(nr, 1)
+        Dim pruefen = GetType(frmWertung).GetMethod("Grid1_CellValidated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Try
+            For r = 0 To 2
+                For c = 1 To 3
+                    f.Grid1(c, r).Value = CStr(r + 1)
+                    pruefen.Invoke(f, {f.Grid1, New DataGridViewCellEventArgs(c, r)})
+                Next
+            Next
+            Dim texte = Meldungen.Beantworten(Sub() f.cmdSpeichern.PerformClick(), DialogResult.No)
+            Assert.Equal({"Q31059: Alle Wertungen sind erfasst - Wertung starten?"}, texte.ToArray())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ''' <summary>Tools > Ergebnis festschreiben copies the tournament's couples with their names and places into Ergebnisse.</summary>
     <Fact>
     Public Sub ErgebnisFestschreibenSchreibtErgebnisse()
