@@ -395,7 +395,11 @@ ICT_Err_Handler:
 		' the shown round is made current first, so the evaluation uses these marks.
 		If Aktuell.Nr <> txtTurnier.Text Or Aktuell.Zeile <> txtStartklasse.Text Or Aktuell.Runde <> txtRunde.Text Then
 			X = DoMsg(31040, Nothing, Nothing)
+            ' Show raises the form's Load so its class list is filled before the fields below are
+            ' set. Hide keeps it out of sight.
             frmR = New frmRundeSetzen
+            frmR.Show()
+            frmR.Hide()
             frmR.txtNr.Text = txtTurnier.Text
             ' Class numbers start at 1 and combo indexes at 0, so class 1 selects index 0.
             frmR.cboZeile.SelectedIndex = txtStartklasse.Text - 1

@@ -330,6 +330,31 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
+    ''' "Wertung starten" on round 1 while an earlier wrong run left round 2 current (404 on, 403
+    ''' 4th): the round is set back to 1 and evaluated again, 403 goes on and 404 is 4th.
+    ''' </summary>
+    <Fact>
+    Public Sub FrmWertungWertetNichtAktuelleRunde()
+        Const nr As Integer = 31423
+        Vorrunde(nr)
+        Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
+        Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
+        Kreuze(nr, 1, 3, Sechs, 401, 402, 403)
+        Dim f = WertungOeffnen(nr, 1)
+        Sql("UPDATE turnier_teilnehmer SET runde = 2 WHERE nr = ? AND paar IN (401, 402, 404)", nr)
+        Sql("UPDATE turnier_teilnehmer SET platz = 4, platzbis = 4 WHERE nr = ? AND paar = 403", nr)
+        AktuelleRundeSchreiben(nr, 1S, 2S, 1S)
+        Try
+            Dim texte = Meldungen.Beantworten(Sub() f.cmdWertung.PerformClick())
+            Assert.Equal({"I31040", "Q31045"}, texte.Select(Function(t) t.Substring(0, 6)).ToArray())
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("2/0-0", Teilnehmer(nr, 403))
+        Assert.Equal("1/4-4", Teilnehmer(nr, 404))
+    End Sub
+
+    ''' <summary>
     ''' Issue 10's frmMeldung: in a final entered by places (a row per couple, a column per judge),
     ''' judge A giving place 1 to two couples opens frmMeldung with the doubled mark.
     ''' </summary>
