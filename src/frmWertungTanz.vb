@@ -542,8 +542,8 @@ Fehlerbehandlung:
 
 
         ' Mark is the total of all ten Platz columns, for every judge and couple of the round. For
-        ' example, marks 1, 0, 1, 1, 0 in five dances and 0 in the rest give 3. In SQL a NULL in
-        ' any of the ten columns makes that row's Mark NULL.
+        ' example, marks 1, 0, 1, 1, 0 in five dances and 0 in the rest give 3. The columns of
+        ' dances not saved hold their default 0.
         cmdText = "UPDATE wertung" & _
                 " SET Mark = Platz_01 + Platz_02 + Platz_03 + " & _
                 "           Platz_04 + Platz_05 + Platz_06 + Platz_07 + " & _

@@ -390,8 +390,9 @@ Public Class GeraeteTests
     Private Const KurzNr As Integer = 9750
 
     ''' <summary>The test tournament under a four-digit number with two couples and two dances; judge 1's
-    ''' score file written by the program's own writer (as frmHeatErstellen calls it) with preset marks (couple 11 gets 1, 12 gets 2).</summary>
-    Private Shared Function WertungDbErzeugen() As String
+    ''' score file written by the program's own writer (as frmHeatErstellen calls it) with preset marks (couple 11 gets 1, 12 gets 2);
+    ''' as a mark round ("M", two marks a dance, both couples on) when asked.</summary>
+    Private Shared Function WertungDbErzeugen(Optional ByVal markrunde As Boolean = False) As String
         TurnierAnlegen().chkStopAlleSchleifen.Checked = False
         glbStopAlleSchleifen = False
         For Each t In {"turnier_stammdaten", "turnier_klassen", "turnier_runden", "turnier_abfolge", "turnier_wertungsrichter", "turnier_wr_aktion", "turnier_wr_aktion_tanz", "wertung", "turnier_teilnehmer"}
@@ -399,9 +400,10 @@ Public Class GeraeteTests
             Sql("UPDATE " & t & " SET nr = ? WHERE nr = ?", KurzNr, Nr)
         Next
         Sql("INSERT INTO abkuerzung (nr, abk, text, texten, art) VALUES (31751, 'LW', 'Langsamer Walzer', 'Slow Waltz', 'GERAETETEST'), (31752, 'T', 'Tango', 'Tango', 'GERAETETEST'), " &
-            "(31753, 'V', 'Vorrunde', 'First round', 'GERAETETEST'), (31754, 'F', 'Finale', 'Final', 'GERAETETEST')")
+            "(31753, 'V', 'Vorrunde', 'First round', 'GERAETETEST'), (31754, 'F', 'Finale', 'Final', 'GERAETETEST'), (31755, 'M', 'Marks', 'Marks', 'GERAETETEST')")
         ' the round kind is an abbreviation number
         Sql("UPDATE turnier_runden SET taenze_in_runde = '31751;31752', art_runde = IF(runde = 2, '31754', '31753') WHERE nr = ?", KurzNr)
+        If markrunde Then Sql("UPDATE turnier_runden SET art_wtg = '31755', art_auswtg = '31755', anz_vergebene_marks = 2, paare_weiter = 2 WHERE nr = ? AND runde = 1", KurzNr)
         Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, runde, reihenfolge) VALUES (?, 1, 11, 1, 1), (?, 1, 12, 1, 2)", KurzNr, KurzNr)
         Aktuell.Nr = KurzNr : PrivIniSchreiben("Nr", CStr(KurzNr), "")
         Aktuell.PDAWertungenErzeugen = "J"
@@ -438,5 +440,28 @@ Public Class GeraeteTests
         Assert.Equal(1.0, CDbl(Sql("SELECT platz_02 FROM wertung WHERE nr = ? AND wrichter = 1 AND startnummer = 11", KurzNr)))
         Assert.Equal(2.0, CDbl(Sql("SELECT platz_01 FROM wertung WHERE nr = ? AND wrichter = 1 AND startnummer = 12", KurzNr)))
         Assert.False(File.Exists(name & ".lock"))
+    End Sub
+
+    ''' <summary>A running mark round read from both judges' score files on the net share (judge 1's pass evaluates a
+    ''' complete round): each mark is the sum of the dances (2), evaluated (both on to round 2) without "Nicht alle Wertungen vorhanden".</summary>
+    <Fact>
+    Public Sub NetShareWertetVollstaendigeRundeAus()
+        WertungDbErzeugen(True)
+        Sql("UPDATE turnier_wr_aktion SET aktion = 2 WHERE nr = ?", KurzNr)
+        Sql("UPDATE turnier_abfolge SET status = 'L' WHERE nr = ? AND runde = 1", KurzNr)
+        For Each d In Directory.GetFiles(NetShare) : File.Delete(d) : Next
+        For wr = 1 To 2
+            Dim name = NetShare & "Net_WDb_" & KurzNr & "_001_001_00" & wr & "_01"
+            File.Copy(Programm.DatenOrdner & KurzNr & "0101" & wr.ToString("00") & "DRANOVAN_WertungDB.txt", name & ".txt")
+            File.WriteAllText(name & ".lock", "")
+        Next
+        AktuelleRundeSchreiben(KurzNr, 1S, 1S, 1S)
+        Dim texte = Meldungen.Beantworten(Sub()
+                                              PDA.NetShareScannen("ONCE", False, 0, 2)
+                                              PDA.NetShareScannen("ONCE", False, 0, 1)
+                                          End Sub, DialogResult.No)
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Assert.Equal("11:2,11:2,12:2,12:2", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(startnummer, ':', mark) ORDER BY startnummer) FROM wertung WHERE nr = ?", KurzNr)))
+        Assert.Equal("W:2,2", CStr(Sql("SELECT CONCAT(status, ':', (SELECT GROUP_CONCAT(runde) FROM turnier_teilnehmer WHERE nr = ?)) FROM turnier_abfolge WHERE nr = ? AND runde = 1", KurzNr, KurzNr)))
     End Sub
 End Class

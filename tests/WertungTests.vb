@@ -656,6 +656,28 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
+    ''' "Wertungen addieren" in frmWertungTanz (opened by frmWertung's "Einzelwertungen") with judge
+    ''' 1's crosses of the one dance saved (Platz_01: 401-403): the marks are the sums, and
+    ''' frmWertung's grid shows them (401: 1, 404: 0).
+    ''' </summary>
+    <Fact>
+    Public Sub WertungTanzWertungenAddieren()
+        Const nr As Integer = 31465
+        Vorrunde(nr)
+        For Each p In Sechs
+            Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, platz_01) VALUES (?, 1, 1, 1, ?, ?)", nr, p, If(p <= 403, 1, 0))
+        Next
+        Dim w = WertungOeffnen(nr, 1)
+        Try
+            Meldungen.Beantworten(Sub() ImDialog(Of frmWertungTanz)(Sub() w.cmdEinzelwertungen.PerformClick(), Sub(f) f.cmdWertungenAddieren.PerformClick()))
+            Assert.Equal("1/0", CStr(w.Grid1(" 401", 0).Value) & "/" & CStr(w.Grid1(" 404", 0).Value))
+        Finally
+            w.Close()
+        End Try
+        Assert.Equal(3.0, CDbl(Sql("SELECT SUM(mark) FROM wertung WHERE nr = ? AND mark IS NOT NULL", nr)))
+    End Sub
+
+    ''' <summary>
     ''' frmTurnierklassen's "Sonderzustand" opens frmSonderzustand on the class: the grid shows the
     ''' couples of the class with their special state (101 "L"); "Aktualisieren" writes a changed
     ''' state back, and "Start" moves the withdrawn couple (L) to the last places and the others up.
