@@ -214,8 +214,8 @@ Friend Class frmSonderzustand
                 Dim cb As New System.Data.OleDb.OleDbCommandBuilder(DA_OleDb)
                 DA_OleDb.Update(DS)
             Case "ODBC"
-                Dim cb As New System.Data.Odbc.OdbcCommandBuilder(DA)
-                DA.Update(DS)
+                ' "Aktualisieren" sets the update command the view needs and writes the edits.
+                cmdRetrieve_Click(cmdRetrieve, New System.EventArgs())
             Case Else
                 Dim cb As New System.Data.OleDb.OleDbCommandBuilder(DA_OleDb)
                 DA_OleDb.Update(DS)

@@ -711,6 +711,28 @@ Public Class WertungTests
         Assert.Equal("101:3-3:L,102:1-1:,103:2-2:A", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, ':', platz, '-', platzbis, ':', IFNULL(sonderzustand, '')) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", nr)))
     End Sub
 
+    ''' <summary>frmSonderzustand: a state typed into the grid (102 "A") is written by "speichern + beenden".</summary>
+    <Fact>
+    Public Sub SonderzustandSpeichernBeenden()
+        Const nr As Integer = 31466
+        Turnier(nr, 3, {101, 102})
+        Aktuell(nr, 1, 2)
+        PrivIniSchreiben("Nr", CStr(nr), "")
+        PrivIniSchreiben("Zeile", "1", "")
+        Dim f As New frmSonderzustand
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  DirectCast(f.DBGrid1.DataSource, DataTable).Select("paar = 102")(0)("sonderzustand") = "A"
+                                                  f.cmdSpeichernBeenden.PerformClick()
+                                              End Sub)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Finally
+            f.Dispose()
+        End Try
+        Assert.Equal("101:,102:A", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, ':', IFNULL(sonderzustand, '')) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", nr)))
+    End Sub
+
     ''' <summary>Persons 31480 (M) and 31481 (W) for the results forms.</summary>
     Private Shared Sub Personen()
         Sql("DELETE FROM einzelperson WHERE nr IN (31480, 31481)")
