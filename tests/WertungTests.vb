@@ -412,7 +412,8 @@ Public Class WertungTests
         End Try
     End Sub
 
-    ''' <summary>Tools > Ergebnis festschreiben copies the tournament's couples with their names and places into Ergebnisse.</summary>
+    ''' <summary>Tools > Ergebnis festschreiben copies the tournament's couples with their names, places and the class's
+    ''' age, class and discipline codes (three aliases of Abkuerzung) into Ergebnisse.</summary>
     <Fact>
     Public Sub ErgebnisFestschreibenSchreibtErgebnisse()
         Const nr As Integer = 31430
@@ -440,6 +441,7 @@ Public Class WertungTests
         End Try
         Assert.Equal("V31450 Z31450 / V31470 Z31470 / 1", CStr(Sql("SELECT CONCAT(strherrvorname, ' ', strherrzuname, ' / ', strdamevorname, ' ', strdamezuname, ' / ', platz) FROM ergebnisse WHERE turnier = ? ORDER BY platz LIMIT 1", nr)))
         Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM ergebnisse WHERE turnier = ?", nr)))
+        Assert.Equal("JUN/D/TEST", CStr(Sql("SELECT CONCAT(stralter, '/', strklasse, '/', strdisziplin) FROM ergebnisse WHERE turnier = ? LIMIT 1", nr)))
     End Sub
 
     ' ---------------------------------------------------------------------------------------------

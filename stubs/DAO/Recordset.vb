@@ -119,6 +119,7 @@ Namespace DAO
                             schema = reader.GetSchemaTable()
                         Catch
                         End Try
+                        Dim qualifiers() As String = SelectQualifiers(reader.FieldCount)
                         For i As Integer = 0 To reader.FieldCount - 1
                             Dim c As New ColumnMeta()
                             c.Name = reader.GetName(i)
@@ -129,6 +130,7 @@ Namespace DAO
                                 If schema.Columns.Contains("ColumnSize") AndAlso Not IsDBNull(r("ColumnSize")) Then size = CInt(r("ColumnSize"))
                                 If schema.Columns.Contains("BaseTableName") AndAlso Not IsDBNull(r("BaseTableName")) Then c.TableName = CStr(r("BaseTableName"))
                             End If
+                            If qualifiers IsNot Nothing AndAlso qualifiers(i) IsNot Nothing Then c.TableName = qualifiers(i)
                             SetDaoType(c, size)
                             ' Jet's Yes/No field is TINYINT(1) here: the driver gives 0/1, DAO gave Boolean (True = -1).
                             If c.ClrType Is GetType(Short) AndAlso size = 1 AndAlso String.Equals(reader.GetDataTypeName(i), "tinyint", StringComparison.OrdinalIgnoreCase) Then
@@ -163,6 +165,29 @@ Namespace DAO
                 _pos = 0 : _bof = True : _eof = True
             End If
         End Sub
+
+        ' Jet names a column of the select list written Table.Column or Alias.Column by that qualifier, so three
+        ' aliases of one table keep their own Abk. Nothing when the list does not give one item a column.
+        Private Function SelectQualifiers(ByVal count As Integer) As String()
+            Dim m As Match = Regex.Match(_sql, "^\s*SELECT\s+(?:DISTINCT\s+)?(?<list>.*?)\s+FROM\b", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            If Not m.Success Then Return Nothing
+            Dim list As String = m.Groups("list").Value
+            Dim items As New List(Of String)
+            Dim depth As Integer = 0, start As Integer = 0
+            For i As Integer = 0 To list.Length - 1
+                If list(i) = "("c Then depth += 1
+                If list(i) = ")"c Then depth -= 1
+                If list(i) = ","c AndAlso depth = 0 Then items.Add(list.Substring(start, i - start)) : start = i + 1
+            Next
+            items.Add(list.Substring(start))
+            If items.Count <> count Then Return Nothing
+            Dim result(count - 1) As String
+            For i As Integer = 0 To count - 1
+                Dim q As Match = Regex.Match(items(i), "^\s*(?<q>\w+|`\w+`|\[\w+\])\.(?:\w+|`\w+`|\[\w+\])\s*$")
+                If q.Success Then result(i) = q.Groups("q").Value.Trim("`"c, "["c, "]"c)
+            Next
+            Return result
+        End Function
 
         Private Shared Function ReadValue(ByVal reader As OdbcDataReader, ByVal i As Integer, Optional ByVal c As ColumnMeta = Nothing) As Object
             If reader.IsDBNull(i) Then Return DBNull.Value
