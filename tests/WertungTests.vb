@@ -332,6 +332,31 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
+    ''' "Wertung starten" on round 1 while an earlier wrong run left round 2 current (404 on, 403
+    ''' 4th): the round is set back to 1 and evaluated again, 403 goes on and 404 is 4th.
+    ''' </summary>
+    <Fact>
+    Public Sub FrmWertungWertetNichtAktuelleRunde()
+        Const nr As Integer = 31423
+        Vorrunde(nr)
+        Kreuze(nr, 1, 1, Sechs, 401, 402, 403)
+        Kreuze(nr, 1, 2, Sechs, 401, 402, 404)
+        Kreuze(nr, 1, 3, Sechs, 401, 402, 403)
+        Dim f = WertungOeffnen(nr, 1)
+        Sql("UPDATE turnier_teilnehmer SET runde = 2 WHERE nr = ? AND paar IN (401, 402, 404)", nr)
+        Sql("UPDATE turnier_teilnehmer SET platz = 4, platzbis = 4 WHERE nr = ? AND paar = 403", nr)
+        AktuelleRundeSchreiben(nr, 1S, 2S, 1S)
+        Try
+            Dim texte = Meldungen.Beantworten(Sub() f.cmdWertung.PerformClick())
+            Assert.Equal({"I31040", "Q31045"}, texte.Select(Function(t) t.Substring(0, 6)).ToArray())
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal("2/0-0", Teilnehmer(nr, 403))
+        Assert.Equal("1/4-4", Teilnehmer(nr, 404))
+    End Sub
+
+    ''' <summary>
     ''' Issue 10's frmMeldung: in a final entered by places (a row per couple, a column per judge),
     ''' judge A giving place 1 to two couples opens frmMeldung with the doubled mark.
     ''' </summary>
@@ -367,7 +392,30 @@ Public Class WertungTests
         Assert.StartsWith("(1) Doppelte Wertung gefunden: LW /  1. Paar / WR A", meldung)
     End Sub
 
-    ''' <summary>Tools > Ergebnis festschreiben copies the tournament's couples with their names and places into Ergebnisse.</summary>
+    ''' <summary>A final entered by places with every place typed in (judge A-C: couples 101-103 1st-3rd): Speichern offers the evaluation.</summary>
+    <Fact>
+    Public Sub FrmWertungPlaetzeVollstaendigBietetWertungAn()
+        Const nr As Integer = 31422
+        Turnier(nr, 3, {101, 102, 103})
+        Runde(nr, 1, "F", "PO", "S", 0, 0, {"LW"})
+        Dim f = WertungOeffnen(nr, 1)
+        Dim pruefen = GetType(frmWertung).GetMethod("Grid1_CellValidated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Try
+            For r = 0 To 2
+                For c = 1 To 3
+                    f.Grid1(c, r).Value = CStr(r + 1)
+                    pruefen.Invoke(f, {f.Grid1, New DataGridViewCellEventArgs(c, r)})
+                Next
+            Next
+            Dim texte = Meldungen.Beantworten(Sub() f.cmdSpeichern.PerformClick(), DialogResult.No)
+            Assert.Equal({"Q31059: Alle Wertungen sind erfasst - Wertung starten?"}, texte.ToArray())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Tools > Ergebnis festschreiben copies the tournament's couples with their names, places and the class's
+    ''' age, class and discipline codes (three aliases of Abkuerzung) into Ergebnisse.</summary>
     <Fact>
     Public Sub ErgebnisFestschreibenSchreibtErgebnisse()
         Const nr As Integer = 31430
@@ -395,6 +443,7 @@ Public Class WertungTests
         End Try
         Assert.Equal("V31450 Z31450 / V31470 Z31470 / 1", CStr(Sql("SELECT CONCAT(strherrvorname, ' ', strherrzuname, ' / ', strdamevorname, ' ', strdamezuname, ' / ', platz) FROM ergebnisse WHERE turnier = ? ORDER BY platz LIMIT 1", nr)))
         Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM ergebnisse WHERE turnier = ?", nr)))
+        Assert.Equal("JUN/D/TEST", CStr(Sql("SELECT CONCAT(stralter, '/', strklasse, '/', strdisziplin) FROM ergebnisse WHERE turnier = ? LIMIT 1", nr)))
     End Sub
 
     ' ---------------------------------------------------------------------------------------------
@@ -611,6 +660,28 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
+    ''' "Wertungen addieren" in frmWertungTanz (opened by frmWertung's "Einzelwertungen") with judge
+    ''' 1's crosses of the one dance saved (Platz_01: 401-403): the marks are the sums, and
+    ''' frmWertung's grid shows them (401: 1, 404: 0).
+    ''' </summary>
+    <Fact>
+    Public Sub WertungTanzWertungenAddieren()
+        Const nr As Integer = 31465
+        Vorrunde(nr)
+        For Each p In Sechs
+            Sql("INSERT INTO wertung (nr, zeile, runde, wrichter, startnummer, platz_01) VALUES (?, 1, 1, 1, ?, ?)", nr, p, If(p <= 403, 1, 0))
+        Next
+        Dim w = WertungOeffnen(nr, 1)
+        Try
+            Meldungen.Beantworten(Sub() ImDialog(Of frmWertungTanz)(Sub() w.cmdEinzelwertungen.PerformClick(), Sub(f) f.cmdWertungenAddieren.PerformClick()))
+            Assert.Equal("1/0", CStr(w.Grid1(" 401", 0).Value) & "/" & CStr(w.Grid1(" 404", 0).Value))
+        Finally
+            w.Close()
+        End Try
+        Assert.Equal(3.0, CDbl(Sql("SELECT SUM(mark) FROM wertung WHERE nr = ? AND mark IS NOT NULL", nr)))
+    End Sub
+
+    ''' <summary>
     ''' frmTurnierklassen's "Sonderzustand" opens frmSonderzustand on the class: the grid shows the
     ''' couples of the class with their special state (101 "L"); "Aktualisieren" writes a changed
     ''' state back, and "Start" moves the withdrawn couple (L) to the last places and the others up.
@@ -642,6 +713,28 @@ Public Class WertungTests
             f.Close()
         End Try
         Assert.Equal("101:3-3:L,102:1-1:,103:2-2:A", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, ':', platz, '-', platzbis, ':', IFNULL(sonderzustand, '')) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", nr)))
+    End Sub
+
+    ''' <summary>frmSonderzustand: a state typed into the grid (102 "A") is written by "speichern + beenden".</summary>
+    <Fact>
+    Public Sub SonderzustandSpeichernBeenden()
+        Const nr As Integer = 31466
+        Turnier(nr, 3, {101, 102})
+        Aktuell(nr, 1, 2)
+        PrivIniSchreiben("Nr", CStr(nr), "")
+        PrivIniSchreiben("Zeile", "1", "")
+        Dim f As New frmSonderzustand
+        Try
+            Dim texte = Meldungen.Beantworten(Sub()
+                                                  f.Show()
+                                                  DirectCast(f.DBGrid1.DataSource, DataTable).Select("paar = 102")(0)("sonderzustand") = "A"
+                                                  f.cmdSpeichernBeenden.PerformClick()
+                                              End Sub)
+            Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Finally
+            f.Dispose()
+        End Try
+        Assert.Equal("101:,102:A", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, ':', IFNULL(sonderzustand, '')) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", nr)))
     End Sub
 
     ''' <summary>Persons 31480 (M) and 31481 (W) for the results forms.</summary>
