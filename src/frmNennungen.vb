@@ -733,6 +733,7 @@ err_cmdNeu_Click:
 
         ' The entry itself is written only after any new club and persons exist, so the combos
         ' already carry their numbers.
+        If NeuerSatz = 0 Then tblTurnierteilnehmer.Edit()
         VarTotblTurnierteilnehmer()
         stbMeldung.Panels(1).Text = ""
         stbMeldung.Refresh()

@@ -293,6 +293,19 @@ Public Class NennungenTests
     End Sub
 
     <Fact>
+    Public Sub NennungAendernSpeichertDasGezeigtePaar()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        Dim f = NennungenOeffnen()
+        Try
+            f.txtPunkteVor.Text = "12"
+            Assert.Empty(Ausloesen(f, "cmdSpeichern_Click"))
+        Finally
+            Schliessen(f)
+        End Try
+        Assert.Equal(12, CInt(Sql("SELECT punktevor FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar = 3", TNr)))
+    End Sub
+
+    <Fact>
     Public Sub NennungenUeberDasKlassenendeMeldetUndKehrtZumErstenZurueck()
         PaarAnlegen(3, "Ntaaa", "Ntaaa")
         PaarAnlegen(4, "Ntbbb", "Ntbbb")
