@@ -97,7 +97,7 @@ Exit_:
 
         ' Only participants without an assigned state number are listed, each abbreviation once
         ' because of the GROUP BY.
-        rsQuelle = DbXOpenRecordset(dbDRANOVAN, "SELECT Bundesland_Abk From Import_Teilnehmer WHERE Bundesland_Nr IS NULL GROUP BY Bundesland_Abk ORDER BY Bundesland_Abk;", DAO.RecordsetTypeEnum.dbOpenSnapshot, DBNull.Value, Nothing, 0, Nothing)
+        rsQuelle = DbXOpenRecordset(dbDRANOVAN, "SELECT Bundesland_Abk From Import_Teilnehmer WHERE Bundesland_Nr = 0 OR Bundesland_Nr IS NULL GROUP BY Bundesland_Abk ORDER BY Bundesland_Abk;", DAO.RecordsetTypeEnum.dbOpenSnapshot, DBNull.Value, Nothing, 0, Nothing)
 
         ' ColWidth is set in twips, so the pixel width is converted first.
         grdQuelle.set_ColWidth(0, CInt(PixelsToTwipsX(grdQuelle.Width - 5)))

@@ -161,6 +161,18 @@ Public Class NennungenTests
     End Sub
 
     <Fact>
+    Public Sub BundeslaenderOhneNummerWerdenZumZuordnenAngeboten()
+        ' the entries-database import writes 0 for a state it could not resolve
+        Sql("INSERT INTO import_teilnehmer (herr_zuname, bundesland_abk, bundesland_nr) VALUES ('Ntland', 'NtX', 0)")
+        Using f As New frmImport
+            Meldungen.Beantworten(Sub() f.Show())
+            Ausloesen(f, "cmdBundeslaender_Click")
+            f.grdQuelle.Row = 0 : f.grdQuelle.Col = 0
+            Assert.Equal("NtX", f.grdQuelle.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DateiImportNachFeldzuordnung()
         Sql("DELETE FROM interface_feld WHERE nr = 31301")
         Sql("DELETE FROM interface_stammdaten WHERE nr = 31301")
