@@ -1047,10 +1047,15 @@ Friend Class frmCheckIn
                 zeNennungen = New frmNennungen
                 ' The last row is the end marker and has no couple behind it.
                 If grdPaare.Row = grdPaare.Rows - 1 Then Exit Sub
+                grdPaare.Col = spZeile
+                glbNennungenNr = CInt(ExtractFldFromStr((grdPaare.Text), 1, "T"))
+                glbNennungenZeile = CInt(ExtractFldFromStr((grdPaare.Text), 2, "T"))
                 grdPaare.Col = spPaarGetrennt
                 ' The Tag is then "HerrZN;HerrVN;DameZN;DameVN;search text".
                 zeNennungen.Tag = grdPaare.Text & ";" & Trim(txtSuche.Text) 'damit zeigt frmNennungenGross auf das gewählte Paar
                 zeNennungen.ShowDialog()
+                glbNennungenNr = 0
+                glbNennungenZeile = 0
 
         End Select
 

@@ -840,6 +840,7 @@ err_cmdSpeichern_Click:
         Dim SQL As String
         Dim Zeile As Integer
         Dim iZeile As Integer
+        Dim iHerr, iDame As Integer
 
         cmdFirst.Enabled = True
         cmdPrev.Enabled = True
@@ -988,6 +989,22 @@ err_cmdSpeichern_Click:
                     NeuerSatz = 0
                 End If
             Else
+            End If
+        End If
+
+        ' A couple handed in Tag ("HerrZuname;HerrVorname;DameZuname;DameVorname") is shown; one
+        ' not entered in this class begins a new entry with that man and lady.
+        If CStr(Me.Tag) <> "" Then
+            iHerr = cboHerr.FindStringExact(Utilities.ExtractFldFromStr(CStr(Me.Tag), 1, "T") & " " & Utilities.ExtractFldFromStr(CStr(Me.Tag), 2, "T"))
+            iDame = cboDame.FindStringExact(Utilities.ExtractFldFromStr(CStr(Me.Tag), 3, "T") & " " & Utilities.ExtractFldFromStr(CStr(Me.Tag), 4, "T"))
+            tblTurnierteilnehmer.FindFirst("Herr = " & CStr(Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cboHerr, iHerr)) & " AND Dame = " & CStr(Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cboDame, iDame)))
+            If tblTurnierteilnehmer.NoMatch Then
+                cmdNeu_Click(cmdNeu, New System.EventArgs())
+                cboHerr.SelectedIndex = iHerr
+                cboDame.SelectedIndex = iDame
+            Else
+                tblTurnierteilnehmerToVar()
+                NeuerSatz = 0
             End If
         End If
 

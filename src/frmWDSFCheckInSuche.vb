@@ -81,10 +81,14 @@ Public Class frmWDSFCheckInSuche
             Else
                 ' Paar ist korrekt und wird angemeldet
                 Dim neueNennung As New frmNennungen
+                DbTblToKon(rs, glbNennungenNr, "Nr")
+                DbTblToKon(rs, glbNennungenZeile, "Zeile")
                 ' The receiving form gets four fields joined by ";"; a ";" inside a name would
                 ' shift them.
                 neueNennung.Tag = herr_znam & ";" & herr_vnam & ";" & dame_znam & ";" & dame_vnam
                 neueNennung.ShowDialog()
+                glbNennungenNr = 0
+                glbNennungenZeile = 0
             End If
 
             DbXCloseRecordset(rs2)

@@ -232,17 +232,22 @@ Public Class NennungenTests
     End Sub
 
     <Fact>
-    Public Sub CheckInTyp2OeffnetDieNennungenDesPaares()
+    Public Sub CheckInTyp2ZeigtDasAngeklicktePaarSeinerKlasse()
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang, flaeche, zusammen_mit) VALUES (?, 2, 'Nt Klasse 2', 1, 0)", TNr)
+        PaarAnlegen(6, "Ntklein", "Ntklein")
         PaarAnlegen(7, "Ntgross", "Ntgross")
+        PaarAnlegen(8, "Ntgrosz", "Ntgrosz")
+        Sql("UPDATE turnier_teilnehmer SET zeile = 2 WHERE nr = ? AND paar > 6", TNr)
         Aktuell.CheckInType = 2
-        glbCheckInZeile = 1
+        Aktuell.Zeile = 1
+        glbCheckInZeile = 2
         Dim f As New frmCheckIn
         Try
             Meldungen.Beantworten(Sub() f.Show())
-            f.grdPaare.Row = 1 : f.grdPaare.Col = 1
-            Dim tag As String = Nothing
-            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "grdPaare_ClickEvent"), Sub(n) tag = CStr(n.Tag)))
-            Assert.StartsWith("Ntgross", tag)
+            f.grdPaare.Row = 2 : f.grdPaare.Col = 1
+            Dim gezeigt As String = Nothing
+            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "grdPaare_ClickEvent"), Sub(n) gezeigt = n.txtZeile.Text & "/" & n.txtPaar.Text & "/" & n.cboHerr.Text))
+            Assert.Equal("2/8/Ntgrosz Hans", gezeigt)
         Finally
             Aktuell.CheckInType = 1
             f.Close()
@@ -481,6 +486,7 @@ Public Class NennungenTests
 
     <Fact>
     Public Sub WdsfCheckInNachMinSuchenUndBezahlen()
+        PaarAnlegen(5, "Ntvorher", "Ntvorher")
         PaarAnlegen(6, "Ntwdsf", "Ntwdsf")
         Sql("UPDATE einzelperson SET wdsf_min = CONCAT('NT', nr) WHERE nr IN (31312, 31313)")
         Sql("INSERT INTO wdsf_paare (herr_min, dame_min) VALUES ('NT31312', 'NT31313')")
@@ -492,9 +498,9 @@ Public Class NennungenTests
             Meldungen.Beantworten(Sub() f.Show())
             f.txtMINherr.Text = "NT31312"
             f.txtMINdame.Text = "NT31313"
-            Dim tag As String = Nothing
-            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "cmdSuchen_Click"), Sub(n) tag = CStr(n.Tag)))
-            Assert.Equal("Ntwdsf;Hans;Ntwdsf;Eva", tag)
+            Dim paar As String = Nothing
+            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "cmdSuchen_Click"), Sub(n) paar = n.txtPaar.Text))
+            Assert.Equal("6", paar)
             Ausloesen(f, "cmdBezahlt_Click")
             ' a couple the federation does not know is refused
             f.txtMINdame.Text = "NT00000"
