@@ -512,6 +512,26 @@ Public Class NennungenTests
     End Sub
 
     <Fact>
+    Public Sub WdsfNenngeldZeigtDieKlasse()
+        PaarAnlegen(9, "Ntfee", "Ntfee")
+        Sql("UPDATE turnier_klassen SET klassenbezeichnung_kurz = 'NtK1' WHERE nr = ? AND zeile = 1", TNr)
+        Sql("UPDATE einzelperson SET wdsf_min = CONCAT('NT', nr) WHERE nr IN (31318, 31319)")
+        Sql("INSERT INTO wdsf_paare (herr_min, dame_min) VALUES ('NT31318', 'NT31319')")
+        PrivIniSchreiben("CheckInMehrtaegig", "", "")
+        PrivIniSchreiben("CheckInWDSFSelf", "0", "")
+        Dim f As New frmWDSFCheckInSuche
+        Try
+            Meldungen.Beantworten(Sub() f.Show())
+            f.txtMINherr.Text = "NT31318"
+            f.txtMINdame.Text = "NT31319"
+            Assert.Empty(Ausloesen(f, "cmdEntryFee_Click"))
+            Assert.Equal("NtK1", CStr(f.gridKlassen.Rows(0).Cells(0).Value))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CheckInAbschliessenEntschuldigtDieNichtEingechecktenUndSchliesstDieNennung()
         PaarAnlegen(3, "Ntaaa", "Ntaaa")
         PaarAnlegen(4, "Ntbbb", "Ntbbb")
