@@ -25,8 +25,6 @@ Friend Class frmCheckInAbschliessen
 
         Dim rptParams As Utilities.ReportParameter
         Dim rpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument
-        Dim ConnectString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DRANOVANDbName & "DRANOVAN.mdb;User Id=admin;Password=;"
-        Dim Connect As OleDbConnection = New OleDbConnection(ConnectString)
 
         Dim rptThread As System.Threading.Thread
 

@@ -532,6 +532,28 @@ Public Class NennungenTests
     End Sub
 
     <Fact>
+    Public Sub CheckInAbschliessenDrucktDieKontrollliste()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PrivIniSchreiben("Zeile", "1", "")
+        Dim f As New frmCheckInAbschliessen
+        Try
+            Meldungen.Beantworten(Sub() f.Show())
+            Assert.Empty(Ausloesen(f, "cmdBrowse_Click"))
+            Dim v As frmCRViewer = Nothing
+            Dim bis = Now.AddSeconds(20)
+            Do While v Is Nothing AndAlso Now < bis
+                Application.DoEvents()
+                Threading.Thread.Sleep(100)
+                v = New ArrayList(Application.OpenForms).OfType(Of frmCRViewer)().FirstOrDefault()
+            Loop
+            Assert.NotNull(v)
+            v.Invoke(Sub() v.Close())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CheckInAbschliessenEntschuldigtDieNichtEingechecktenUndSchliesstDieNennung()
         PaarAnlegen(3, "Ntaaa", "Ntaaa")
         PaarAnlegen(4, "Ntbbb", "Ntbbb")
