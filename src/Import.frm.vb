@@ -105,6 +105,7 @@ Partial Friend Class frmImport
                 frmDRANOVAN.stbMeldung.Text = "Datei " & sFileLokal & " übertragen"
             Else
                 frmDRANOVAN.stbMeldung.Text = "Remote-Datei " & sFilePath & " nicht gefunden!"
+                Exit Sub
             End If
             frmDRANOVAN.ssMeldung.Refresh()
         End If

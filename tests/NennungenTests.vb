@@ -624,6 +624,18 @@ Public Class NennungenTests
     End Sub
 
     <Fact>
+    Public Sub TurnierImportOhneDateiAmServerEndetMitDerMeldung()
+        PrivIniSchreiben("StammdatenFTPAdresse", "ftp://127.0.0.1:2021", "")
+        PrivIniSchreiben("StammdatenFTPUID", "nt", "")
+        Using f As New frmImport
+            Meldungen.Beantworten(Sub() f.Show())
+            f.txtTKNr.Text = "31303"
+            Assert.Empty(Ausloesen(f, "cmdTurnierImportieren_Click", DialogResult.No))
+        End Using
+        Assert.EndsWith("gartafen_turniere_31303.csv nicht gefunden!", Programm.Starten().stbMeldung.Text)
+    End Sub
+
+    <Fact>
     Public Sub CheckInStreichtEntschuldigte()
         PaarAnlegen(3, "Ntaaa", "Ntaaa")
         PaarAnlegen(4, "Ntbbb", "Ntbbb")
