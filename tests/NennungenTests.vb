@@ -161,6 +161,18 @@ Public Class NennungenTests
     End Sub
 
     <Fact>
+    Public Sub BundeslaenderOhneNummerWerdenZumZuordnenAngeboten()
+        ' the entries-database import writes 0 for a state it could not resolve
+        Sql("INSERT INTO import_teilnehmer (herr_zuname, bundesland_abk, bundesland_nr) VALUES ('Ntland', 'NtX', 0)")
+        Using f As New frmImport
+            Meldungen.Beantworten(Sub() f.Show())
+            Ausloesen(f, "cmdBundeslaender_Click")
+            f.grdQuelle.Row = 0 : f.grdQuelle.Col = 0
+            Assert.Equal("NtX", f.grdQuelle.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DateiImportNachFeldzuordnung()
         Sql("DELETE FROM interface_feld WHERE nr = 31301")
         Sql("DELETE FROM interface_stammdaten WHERE nr = 31301")
@@ -220,17 +232,22 @@ Public Class NennungenTests
     End Sub
 
     <Fact>
-    Public Sub CheckInTyp2OeffnetDieNennungenDesPaares()
+    Public Sub CheckInTyp2ZeigtDasAngeklicktePaarSeinerKlasse()
+        Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang, flaeche, zusammen_mit) VALUES (?, 2, 'Nt Klasse 2', 1, 0)", TNr)
+        PaarAnlegen(6, "Ntklein", "Ntklein")
         PaarAnlegen(7, "Ntgross", "Ntgross")
+        PaarAnlegen(8, "Ntgrosz", "Ntgrosz")
+        Sql("UPDATE turnier_teilnehmer SET zeile = 2 WHERE nr = ? AND paar > 6", TNr)
         Aktuell.CheckInType = 2
-        glbCheckInZeile = 1
+        Aktuell.Zeile = 1
+        glbCheckInZeile = 2
         Dim f As New frmCheckIn
         Try
             Meldungen.Beantworten(Sub() f.Show())
-            f.grdPaare.Row = 1 : f.grdPaare.Col = 1
-            Dim tag As String = Nothing
-            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "grdPaare_ClickEvent"), Sub(n) tag = CStr(n.Tag)))
-            Assert.StartsWith("Ntgross", tag)
+            f.grdPaare.Row = 2 : f.grdPaare.Col = 1
+            Dim gezeigt As String = Nothing
+            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "grdPaare_ClickEvent"), Sub(n) gezeigt = n.txtZeile.Text & "/" & n.txtPaar.Text & "/" & n.cboHerr.Text))
+            Assert.Equal("2/8/Ntgrosz Hans", gezeigt)
         Finally
             Aktuell.CheckInType = 1
             f.Close()
@@ -290,6 +307,19 @@ Public Class NennungenTests
             Schliessen(f)
         End Try
         Assert.Equal(31391, CInt(Sql("SELECT tanzt_mit FROM einzelperson WHERE nr = 31390")))
+    End Sub
+
+    <Fact>
+    Public Sub NennungAendernSpeichertDasGezeigtePaar()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        Dim f = NennungenOeffnen()
+        Try
+            f.txtPunkteVor.Text = "12"
+            Assert.Empty(Ausloesen(f, "cmdSpeichern_Click"))
+        Finally
+            Schliessen(f)
+        End Try
+        Assert.Equal(12, CInt(Sql("SELECT punktevor FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar = 3", TNr)))
     End Sub
 
     <Fact>
@@ -456,6 +486,7 @@ Public Class NennungenTests
 
     <Fact>
     Public Sub WdsfCheckInNachMinSuchenUndBezahlen()
+        PaarAnlegen(5, "Ntvorher", "Ntvorher")
         PaarAnlegen(6, "Ntwdsf", "Ntwdsf")
         Sql("UPDATE einzelperson SET wdsf_min = CONCAT('NT', nr) WHERE nr IN (31312, 31313)")
         Sql("INSERT INTO wdsf_paare (herr_min, dame_min) VALUES ('NT31312', 'NT31313')")
@@ -467,9 +498,9 @@ Public Class NennungenTests
             Meldungen.Beantworten(Sub() f.Show())
             f.txtMINherr.Text = "NT31312"
             f.txtMINdame.Text = "NT31313"
-            Dim tag As String = Nothing
-            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "cmdSuchen_Click"), Sub(n) tag = CStr(n.Tag)))
-            Assert.Equal("Ntwdsf;Hans;Ntwdsf;Eva", tag)
+            Dim paar As String = Nothing
+            Assert.True(MitDialog(Of frmNennungen)(Sub() Ausloesen(f, "cmdSuchen_Click"), Sub(n) paar = n.txtPaar.Text))
+            Assert.Equal("6", paar)
             Ausloesen(f, "cmdBezahlt_Click")
             ' a couple the federation does not know is refused
             f.txtMINdame.Text = "NT00000"
@@ -478,6 +509,48 @@ Public Class NennungenTests
             f.Close()
         End Try
         Assert.Equal("1/1", Sql("SELECT CONCAT(nenngeld_bezahlt <> 0, '/', checkedin <> 0) FROM turnier_teilnehmer WHERE nr = ? AND paar = 6", TNr))
+    End Sub
+
+    <Fact>
+    Public Sub WdsfNenngeldZeigtDieKlasse()
+        PaarAnlegen(9, "Ntfee", "Ntfee")
+        Sql("UPDATE turnier_klassen SET klassenbezeichnung_kurz = 'NtK1' WHERE nr = ? AND zeile = 1", TNr)
+        Sql("UPDATE einzelperson SET wdsf_min = CONCAT('NT', nr) WHERE nr IN (31318, 31319)")
+        Sql("INSERT INTO wdsf_paare (herr_min, dame_min) VALUES ('NT31318', 'NT31319')")
+        PrivIniSchreiben("CheckInMehrtaegig", "", "")
+        PrivIniSchreiben("CheckInWDSFSelf", "0", "")
+        Dim f As New frmWDSFCheckInSuche
+        Try
+            Meldungen.Beantworten(Sub() f.Show())
+            f.txtMINherr.Text = "NT31318"
+            f.txtMINdame.Text = "NT31319"
+            Assert.Empty(Ausloesen(f, "cmdEntryFee_Click"))
+            Assert.Equal("NtK1", CStr(f.gridKlassen.Rows(0).Cells(0).Value))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CheckInAbschliessenDrucktDieKontrollliste()
+        PaarAnlegen(3, "Ntaaa", "Ntaaa")
+        PrivIniSchreiben("Zeile", "1", "")
+        Dim f As New frmCheckInAbschliessen
+        Try
+            Meldungen.Beantworten(Sub() f.Show())
+            Assert.Empty(Ausloesen(f, "cmdBrowse_Click"))
+            Dim v As frmCRViewer = Nothing
+            Dim bis = Now.AddSeconds(20)
+            Do While v Is Nothing AndAlso Now < bis
+                Application.DoEvents()
+                Threading.Thread.Sleep(100)
+                v = New ArrayList(Application.OpenForms).OfType(Of frmCRViewer)().FirstOrDefault()
+            Loop
+            Assert.NotNull(v)
+            v.Invoke(Sub() v.Close())
+        Finally
+            f.Close()
+        End Try
     End Sub
 
     <Fact>
@@ -548,6 +621,18 @@ Public Class NennungenTests
         End Try
         Assert.Equal("Nt Verein/Ntstadt/31302/Nt Leiter/Nt Beisitz", Sql("SELECT CONCAT(veranstalter, '/', ort, '/', oetsvtkid, '/', turnierleiter, '/', beisitzer_1) FROM turnier_stammdaten WHERE nr = ?", Nr2))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM turnier_klassen WHERE nr = ? AND klasse = 31301 AND disziplin = 31302 AND `alter` = (SELECT nr FROM abkuerzung WHERE art = 'AK' AND abk = 'ALG')", Nr2)))
+    End Sub
+
+    <Fact>
+    Public Sub TurnierImportOhneDateiAmServerEndetMitDerMeldung()
+        PrivIniSchreiben("StammdatenFTPAdresse", "ftp://127.0.0.1:2021", "")
+        PrivIniSchreiben("StammdatenFTPUID", "nt", "")
+        Using f As New frmImport
+            Meldungen.Beantworten(Sub() f.Show())
+            f.txtTKNr.Text = "31303"
+            Assert.Empty(Ausloesen(f, "cmdTurnierImportieren_Click", DialogResult.No))
+        End Using
+        Assert.EndsWith("gartafen_turniere_31303.csv nicht gefunden!", Programm.Starten().stbMeldung.Text)
     End Sub
 
     <Fact>
