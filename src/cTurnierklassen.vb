@@ -150,9 +150,9 @@ Friend Class cTurnierklassen
 
             DbKonToTbl(rsTurnierklassen, MinStartnummer, "Min_Startnummer")
             DbKonToTbl(rsTurnierklassen, NenngeldBetrag, "NenngeldBetrag")
-            DbKonToTbl(rsTurnierklassen, Flaeche, "Stream")
-            DbKonToTbl(rsTurnierklassen, AnzRunden, "Anz_Runden")
             DbKonToTbl(rsTurnierklassen, WRPanel, "Flaeche")
+            DbKonToTbl(rsTurnierklassen, AnzRunden, "Anz_Runden")
+            DbKonToTbl(rsTurnierklassen, Flaeche, "Flaeche")
             DbKonToTbl(rsTurnierklassen, PDAFunk, "PDAFunk")
             If PDAFunk Is System.DBNull.Value Or PDAFunk = "" Then
                 PDAFunk = "J"

@@ -83,6 +83,21 @@ Public Class TurnierTests
     End Sub
 
     <Fact>
+    Public Sub KlasseFindetStattUmschaltenBehaeltDenStream()
+        Programm.Starten()
+        Const Nr As Integer = 31228
+        TurnierMitKlasse(Nr)
+        Sql("UPDATE turnier_klassen SET stream = 2 WHERE nr = ?", Nr)
+        Dim baum As New frmTreeTurniere
+        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
+        GetType(frmTreeTurniere).GetField("hTreeZeile", Privat).SetValue(baum, "1")
+        Meldungen.Beantworten(Sub() Klick(baum, "mnuKlasseFindetStatt_Click"))
+        baum.Dispose()
+        Assert.Equal(0, CInt(Sql("SELECT flaeche FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
+        Assert.Equal(2, CInt(Sql("SELECT stream FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
+    End Sub
+
+    <Fact>
     Public Sub RundendatenAusPaarzahl()
         Programm.Starten()
         Const Nr As Integer = 31225
