@@ -215,6 +215,22 @@ Public Class TurnierTests
     End Sub
 
     <Fact>
+    Public Sub WertungsrichterZeigtDieGeraete()
+        Programm.Starten()
+        Const Nr As Integer = 31229
+        TurnierMitKlasse(Nr)
+        Sql("DELETE FROM pda_hw_kennung WHERE nr = 31229")
+        Sql("INSERT INTO pda_hw_kennung (nr, hw_kennung) VALUES (31229, 'T16-PDA-229')")
+        Dim baum As New frmTreeTurniere
+        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierWertungsrichter)(
+            Sub() Klick(baum, "mnuWertungsrichter_Click"),
+            Sub(f) Assert.True(f.cboPDAHWKennungSpezifisch.FindStringExact("T16-PDA-229") >= 0)), DialogResult.No)
+        baum.Dispose()
+        Assert.True(texte.Count = 0, String.Join("|", texte))
+    End Sub
+
+    <Fact>
     Public Sub WertungsrichterOhneGueltigenNamen()
         Programm.Starten()
         Const Nr As Integer = 31222
