@@ -330,6 +330,7 @@ Partial Friend Class frmTurnierabfolge
             ' DoEvents lets the Abbrechen button and grid clicks set the flags that the loop
             ' condition checks.
             System.Windows.Forms.Application.DoEvents()
+            If hAbbrechen Then Exit Sub
             DbTblToKon(rsTurnierabfolge, hNr, "Nr")
             DbTblToKon(rsTurnierabfolge, hZeile, "Zeile")
             DbTblToKon(rsTurnierabfolge, hRunde, "Runde")
@@ -993,11 +994,12 @@ FehlerTimer:
     ''' </summary>
     Private Sub frmTurnierabfolge_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
+        Timer1.Enabled = False
+        hAbbrechen = True
         DbXCloseRecordset(Me.rsTurnierrunden)
         DbXCloseRecordset(Me.rsTurnierklassen)
         DbXCloseRecordset(Me.rsAbkuerzung)
         DbXCloseRecordset(Me.rsTurnierabfolge)
-        Timer1.Enabled = False
 
         FensterPosSchreiben(Me, Nothing)
     End Sub

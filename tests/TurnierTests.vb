@@ -415,6 +415,38 @@ Public Class TurnierTests
     End Sub
 
     <Fact>
+    Public Sub TurnierabfolgeSchliessenWaehrendDesStatuslaufs()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31230
+        TurnierMitKlasse(Nr)
+        For r = 1 To 8
+            Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge) VALUES (?, 1, ?, 1, ?)", Nr, r, r)
+        Next
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        PrivIniSchreiben("Stream", "1", "") : PrivIniSchreiben("AutoAblauf", "0", "") : PrivIniSchreiben("AutoAblaufSekunden", "10", "")
+        ' the window is closed while a tick's status pass lets events through (DoEvents)
+        Dim f = Global.DRANOVAN.My.MyProject.Forms.frmTurnierabfolge
+        Dim imLauf = GetType(frmTurnierabfolge).GetField("hInGridFuellenStatus", Privat)
+        Dim geschlossen As Boolean = False
+        Dim bis = Now.AddSeconds(30)
+        Dim uhr As New Timer With {.Interval = 5}
+        AddHandler uhr.Tick, Sub()
+                                 If Not f.Visible OrElse Not (CBool(imLauf.GetValue(f)) OrElse Now > bis) Then Return
+                                 uhr.Stop()
+                                 geschlossen = CBool(imLauf.GetValue(f))
+                                 f.Close()
+                             End Sub
+        uhr.Start()
+        Dim texte = Meldungen.Beantworten(Sub() haupt.mnuAblauf_Click(Nothing, Nothing))
+        uhr.Dispose()
+        Assert.False(f.Timer1.Enabled)
+        f.Dispose()
+        Assert.True(geschlossen)
+        ' no box from a closed recordset (3420), which the pass would otherwise show without end
+        Assert.DoesNotContain(texte, Function(t) t.Contains("3420"))
+    End Sub
+
+    <Fact>
     Public Sub AblaufautomatisationSchaltetDieRundeWeiter()
         Programm.Starten()
         Const Nr As Integer = 31210
