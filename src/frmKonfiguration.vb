@@ -76,7 +76,7 @@ Public Class frmKonfiguration
         Utilities.ComboFindKey(cboCheckInAnwesend, 0, PrivIniLesen("CheckInAnwesend", "0", ""))
         cboCheckInType.Items.Add("1 - Check In-Liste ganze Klasse")
         cboCheckInType.Items.Add("2 - Check In großes Fenster")
-        Utilities.ComboFindKey(cboCheckInType, 0, PrivIniLesen("CheckInType", "0", ""))
+        Utilities.ComboFindKey(cboCheckInType, 0, PrivIniLesen("CheckInType", "1", ""))
         cboNachnennungKlub.Items.Add("J - Ja")
         cboNachnennungKlub.Items.Add("N - Nein")
         Utilities.ComboFindKey(cboNachnennungKlub, 0, PrivIniLesen("NachnennungKlub", "J", ""))

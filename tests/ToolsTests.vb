@@ -233,6 +233,22 @@ Public Class ToolsTests
         End Try
     End Sub
 
+    ''' <summary>Tools > Einstellungen on a settings home without CheckInType saves start-up's own default 1.</summary>
+    <Fact>
+    Public Sub EinstellungenOhneCheckInTypeSpeichernDenStartwert()
+        Dim haupt = Programm.Starten()
+        Dim alt = {"DataDir", "SysDir", "BackupDir", "ReportDir"}.ToDictionary(Function(k) k, Function(k) PrivIniLesen(k, "", ""))
+        PrivIniSchreiben("CheckInType", "2", "") : DeleteSetting("DRANOVAN", "WinDRANOVAN", "CheckInType")
+        Try
+            Meldungen.Beantworten(Sub() ImDialog(Of frmKonfiguration)(
+                Sub() Ereignis(haupt, "mnuKonfiguration_Click_2", EventArgs.Empty),
+                Sub(f) f.cmdSpeichern.PerformClick()))
+            Assert.Equal("1", PrivIniLesen("CheckInType", "***", ""))
+        Finally
+            For Each k In alt : PrivIniSchreiben(k.Key, k.Value, "") : Next
+        End Try
+    End Sub
+
     ''' <summary>Copy.CopyFile (frmBackup): a copy, and the message when the source is missing.</summary>
     <Fact>
     Public Sub BackupKopiert()
