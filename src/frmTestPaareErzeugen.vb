@@ -74,9 +74,9 @@ Friend Class frmTestPaareErzeugen
         Else
             iStartnummer = kltestpaareerzeugen.MinStartnummer
         End If
-        ' Both bounds are inclusive. With MinStartnummer 100 and 10 couples, numbers 100 to 110
+        ' Both bounds are inclusive. With MinStartnummer 100 and 10 couples, numbers 100 to 109
         ' are checked.
-        For iPaar = iStartnummer To iStartnummer + Val(txtAnzPaare.Text)
+        For iPaar = iStartnummer To iStartnummer + Val(txtAnzPaare.Text) - 1
             tblTurnierteilnehmer.FindFirst("Nr = " & Val(txtNr.Text) & " AND Zeile = " & Val(cboZeile.Text) & " AND Paar = " & iPaar)
 
             ' Only start numbers without an entry get a new couple; existing couples are left as

@@ -50,7 +50,7 @@ Public Class ToolsTests
                                                   f.cmdStart.PerformClick()
                                               End Sub)
             Assert.Empty(texte)
-            Assert.Equal(CLng(anzahl + 1), CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar BETWEEN 100 AND ? AND platz = 0 AND runde = 1", Nr, 100 + anzahl)))
+            Assert.Equal(CLng(anzahl), CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND platz = 0 AND runde = 1", Nr)))
             Assert.Equal(CLng(anzahl), CLng(Sql("SELECT anz_paare FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
             ' our men bring their partner, club and state
             Assert.True(CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr BETWEEN 31800 AND 31899 AND t.dame = h.tanzt_mit AND t.club = h.klub AND t.bundesland = h.bundesland", Nr)) >= 2)
