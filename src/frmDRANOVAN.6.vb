@@ -636,10 +636,6 @@ Partial Friend Class frmDRANOVAN
 
         objWR.Nr = vNr
         objWR.Zeile = vZeile
-        objWR.BuchstabeNr = vWertungsrichter
-        ' The seek uses the column index as BuchstabeNr, so column 0 seeks judge 0. This judge's
-        ' PDAHWKennung is written for every judge in the loop below.
-        objWR.SeekNr()
 
         objTurnierklassen.Nr = vNr
         objTurnierklassen.Zeile = vZeile
@@ -668,6 +664,8 @@ Partial Friend Class frmDRANOVAN
             End If
             If antwort = MsgBoxResult.Yes Then
                 For vDummy = vWRCode To vWertungsrichter
+                    objWR.BuchstabeNr = vDummy
+                    objWR.SeekNr()
 
                     ' INSERT ... SET ... ON DUPLICATE KEY UPDATE is not Jet SQL, so it goes to the
                     ' server as pass-through. If a row already exists, aktion is set back to 1 and

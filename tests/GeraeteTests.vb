@@ -91,6 +91,15 @@ Public Class GeraeteTests
     End Sub
 
     <Fact>
+    Public Sub SdKarteRuecksetzenFuerAlleBehaeltJedesGeraet()
+        Dim haupt = TurnierAnlegen()
+        ZelleWaehlen(haupt, 0, "1/1")
+        Meldungen.Beantworten(Sub() haupt.mnuSDKarteRuecksetzen.PerformClick())
+        Assert.Equal("PDA-001", CStr(Sql("SELECT hwkennung FROM turnier_wr_aktion WHERE nr = ? AND zeile = 1 AND runde = 1 AND wrichter = 1", Nr)))
+        Assert.Equal("PDA-002", CStr(Sql("SELECT hwkennung FROM turnier_wr_aktion WHERE nr = ? AND zeile = 1 AND runde = 1 AND wrichter = 2", Nr)))
+    End Sub
+
+    <Fact>
     Public Sub PdaBefehleWertungDbLoeschenMarksCheckUndAbbruch()
         Dim haupt = TurnierAnlegen()
         Dim ziel = "/srv/dranovan-ftp/pda001/DRANOVAN-CMD.txt"
