@@ -53,7 +53,7 @@ Partial Module PDA
             xWert = Trim(xJ)
             ' Record k of the file is xWRArr(k Mod 10), a string of 1,000,000 copies of the digit
             ' k Mod 10.
-            SeqFileWrite(Lfnr, xWRArr(xJ))
+            PrintLine(Lfnr, xWRArr(xJ))
             xJ = xJ + 1
             If xJ > 9 Then xJ = 0
             xK = xK + 1
