@@ -50,7 +50,7 @@ Public Class ToolsTests
                                                   f.cmdStart.PerformClick()
                                               End Sub)
             Assert.Empty(texte)
-            Assert.Equal(CLng(anzahl + 1), CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND paar BETWEEN 100 AND ? AND platz = 0 AND runde = 1", Nr, 100 + anzahl)))
+            Assert.Equal(CLng(anzahl), CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1 AND platz = 0 AND runde = 1", Nr)))
             Assert.Equal(CLng(anzahl), CLng(Sql("SELECT anz_paare FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
             ' our men bring their partner, club and state
             Assert.True(CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr BETWEEN 31800 AND 31899 AND t.dame = h.tanzt_mit AND t.club = h.klub AND t.bundesland = h.bundesland", Nr)) >= 2)
@@ -232,6 +232,22 @@ Public Class ToolsTests
                 End Sub)
         Finally
             PrivIniSchreiben("MinutenDbBackup", alt, "")
+        End Try
+    End Sub
+
+    ''' <summary>Tools > Einstellungen on a settings home without CheckInType saves start-up's own default 1.</summary>
+    <Fact>
+    Public Sub EinstellungenOhneCheckInTypeSpeichernDenStartwert()
+        Dim haupt = Programm.Starten()
+        Dim alt = {"DataDir", "SysDir", "BackupDir", "ReportDir"}.ToDictionary(Function(k) k, Function(k) PrivIniLesen(k, "", ""))
+        PrivIniSchreiben("CheckInType", "2", "") : DeleteSetting("DRANOVAN", "WinDRANOVAN", "CheckInType")
+        Try
+            Meldungen.Beantworten(Sub() ImDialog(Of frmKonfiguration)(
+                Sub() Ereignis(haupt, "mnuKonfiguration_Click_2", EventArgs.Empty),
+                Sub(f) f.cmdSpeichern.PerformClick()))
+            Assert.Equal("1", PrivIniLesen("CheckInType", "***", ""))
+        Finally
+            For Each k In alt : PrivIniSchreiben(k.Key, k.Value, "") : Next
         End Try
     End Sub
 

@@ -83,6 +83,21 @@ Public Class TurnierTests
     End Sub
 
     <Fact>
+    Public Sub KlasseFindetStattUmschaltenBehaeltDenStream()
+        Programm.Starten()
+        Const Nr As Integer = 31228
+        TurnierMitKlasse(Nr)
+        Sql("UPDATE turnier_klassen SET stream = 2 WHERE nr = ?", Nr)
+        Dim baum As New frmTreeTurniere
+        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
+        GetType(frmTreeTurniere).GetField("hTreeZeile", Privat).SetValue(baum, "1")
+        Meldungen.Beantworten(Sub() Klick(baum, "mnuKlasseFindetStatt_Click"))
+        baum.Dispose()
+        Assert.Equal(0, CInt(Sql("SELECT flaeche FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
+        Assert.Equal(2, CInt(Sql("SELECT stream FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
+    End Sub
+
+    <Fact>
     Public Sub RundendatenAusPaarzahl()
         Programm.Starten()
         Const Nr As Integer = 31225
@@ -200,6 +215,22 @@ Public Class TurnierTests
             End Sub), DialogResult.No)
         baum.Dispose()
         Assert.True(CStr(Sql("SELECT name FROM turnier_wertungsrichter WHERE nr = ? AND flaeche = 1 AND buchstabe = 2", Nr)) = "31200", String.Join("|", texte))
+    End Sub
+
+    <Fact>
+    Public Sub WertungsrichterZeigtDieGeraete()
+        Programm.Starten()
+        Const Nr As Integer = 31229
+        TurnierMitKlasse(Nr)
+        Sql("DELETE FROM pda_hw_kennung WHERE nr = 31229")
+        Sql("INSERT INTO pda_hw_kennung (nr, hw_kennung) VALUES (31229, 'T16-PDA-229')")
+        Dim baum As New frmTreeTurniere
+        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
+        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierWertungsrichter)(
+            Sub() Klick(baum, "mnuWertungsrichter_Click"),
+            Sub(f) Assert.True(f.cboPDAHWKennungSpezifisch.FindStringExact("T16-PDA-229") >= 0)), DialogResult.No)
+        baum.Dispose()
+        Assert.True(texte.Count = 0, String.Join("|", texte))
     End Sub
 
     <Fact>
@@ -384,6 +415,38 @@ Public Class TurnierTests
                 Assert.Equal("Start", f.cmdStopSofort.Text)
             End Sub))
         Assert.True(texte.Count = 0, String.Join(" || ", texte))
+    End Sub
+
+    <Fact>
+    Public Sub TurnierabfolgeSchliessenWaehrendDesStatuslaufs()
+        Dim haupt = Programm.Starten()
+        Const Nr As Integer = 31230
+        TurnierMitKlasse(Nr)
+        For r = 1 To 8
+            Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge) VALUES (?, 1, ?, 1, ?)", Nr, r, r)
+        Next
+        Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
+        PrivIniSchreiben("Stream", "1", "") : PrivIniSchreiben("AutoAblauf", "0", "") : PrivIniSchreiben("AutoAblaufSekunden", "10", "")
+        ' the window is closed while a tick's status pass lets events through (DoEvents)
+        Dim f = Global.DRANOVAN.My.MyProject.Forms.frmTurnierabfolge
+        Dim imLauf = GetType(frmTurnierabfolge).GetField("hInGridFuellenStatus", Privat)
+        Dim geschlossen As Boolean = False
+        Dim bis = Now.AddSeconds(30)
+        Dim uhr As New Timer With {.Interval = 5}
+        AddHandler uhr.Tick, Sub()
+                                 If Not f.Visible OrElse Not (CBool(imLauf.GetValue(f)) OrElse Now > bis) Then Return
+                                 uhr.Stop()
+                                 geschlossen = CBool(imLauf.GetValue(f))
+                                 f.Close()
+                             End Sub
+        uhr.Start()
+        Dim texte = Meldungen.Beantworten(Sub() haupt.mnuAblauf_Click(Nothing, Nothing))
+        uhr.Dispose()
+        Assert.False(f.Timer1.Enabled)
+        f.Dispose()
+        Assert.True(geschlossen)
+        ' no box from a closed recordset (3420), which the pass would otherwise show without end
+        Assert.DoesNotContain(texte, Function(t) t.Contains("3420"))
     End Sub
 
     <Fact>
