@@ -34,6 +34,8 @@ start_mariadb() {
 }
 
 create_databases() {
+  # the tests run on databases made from this checkout's schema, not on one left by an older checkout
+  if [ "${1:-}" = fresh ]; then mysql -uroot -proot -e 'DROP DATABASE IF EXISTS dranovan; DROP DATABASE IF EXISTS nennungen'; fi
   if [ -f src/DRANOVAN-init.sql ] && ! mysql -uroot -proot -e 'use dranovan' >/dev/null 2>&1; then
     mysql -uroot -proot -e 'CREATE DATABASE dranovan CHARACTER SET utf8mb4'
     mysql -uroot -proot dranovan < src/DRANOVAN-init.sql
@@ -84,7 +86,7 @@ setup() {
   $SUDO stubs/ftp/setup-ftp.sh >/dev/null
   start_mariadb
   register_odbc
-  create_databases
+  create_databases "${1:-}"
 }
 
 build() {
@@ -93,7 +95,7 @@ build() {
 
 case "${1:-}" in
   test)
-    setup
+    setup fresh
     dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
     runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
     LANG=de_AT.UTF-8 MONO_IOMAP=all timeout 2700 xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -parallel none \
