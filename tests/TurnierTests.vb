@@ -69,12 +69,9 @@ Public Class TurnierTests
         Const Nr As Integer = 31224
         TurnierMitKlasse(Nr)
         Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 zweite')", Nr)
-        Dim baum As New frmTreeTurniere
-        Dim typ = GetType(frmTreeTurniere)
-        typ.GetField("hTreeNr", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(baum, CStr(Nr))
-        typ.GetField("hTreeZeile", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(baum, "2")
+        Dim baum = BaumAuf(Nr, "2")
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
-            Sub() typ.GetMethod("mnuKlasseLoeschen_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(baum, {Nothing, EventArgs.Empty}),
+            Sub() Klick(baum, "mnuKlasseLoeschen_Click"),
             Sub(f) Assert.Equal("1", f.txtZeile.Text)))
         baum.Dispose()
         Assert.Contains(texte, Function(t) t.StartsWith("Q31003"))
@@ -88,9 +85,7 @@ Public Class TurnierTests
         Const Nr As Integer = 31228
         TurnierMitKlasse(Nr)
         Sql("UPDATE turnier_klassen SET stream = 2 WHERE nr = ?", Nr)
-        Dim baum As New frmTreeTurniere
-        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
-        GetType(frmTreeTurniere).GetField("hTreeZeile", Privat).SetValue(baum, "1")
+        Dim baum = BaumAuf(Nr, "1")
         Meldungen.Beantworten(Sub() Klick(baum, "mnuKlasseFindetStatt_Click"))
         baum.Dispose()
         Assert.Equal(0, CInt(Sql("SELECT flaeche FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
@@ -187,6 +182,14 @@ Public Class TurnierTests
         f.GetType().GetMethod(handler, Privat).Invoke(f, {Nothing, EventArgs.Empty})
     End Sub
 
+    ''' <summary>The tournament tree with tournament nr (and class zeile) as its chosen node.</summary>
+    Private Shared Function BaumAuf(ByVal nr As Integer, Optional ByVal zeile As String = Nothing) As frmTreeTurniere
+        Dim baum As New frmTreeTurniere
+        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(nr))
+        If zeile IsNot Nothing Then GetType(frmTreeTurniere).GetField("hTreeZeile", Privat).SetValue(baum, zeile)
+        Return baum
+    End Function
+
     Private Shared Sub Person(ByVal nr As Integer, ByVal zuname As String, Optional ByVal status As String = "W")
         Sql("DELETE FROM einzelperson WHERE nr = ?", nr)
         Sql("INSERT INTO einzelperson (nr, zuname, vorname, status) VALUES (?, ?, 'T16', ?)", nr, zuname, status)
@@ -202,8 +205,7 @@ Public Class TurnierTests
         Const Nr As Integer = 31200
         TurnierMitKlasse(Nr)
         Person(31200, "T16 Richterin")
-        Dim baum As New frmTreeTurniere
-        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
+        Dim baum = BaumAuf(Nr)
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierWertungsrichter)(
             Sub() Klick(baum, "mnuWertungsrichter_Click"),
             Sub(f)
@@ -224,8 +226,7 @@ Public Class TurnierTests
         TurnierMitKlasse(Nr)
         Sql("DELETE FROM pda_hw_kennung WHERE nr = 31229")
         Sql("INSERT INTO pda_hw_kennung (nr, hw_kennung) VALUES (31229, 'T16-PDA-229')")
-        Dim baum As New frmTreeTurniere
-        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
+        Dim baum = BaumAuf(Nr)
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierWertungsrichter)(
             Sub() Klick(baum, "mnuWertungsrichter_Click"),
             Sub(f) Assert.True(f.cboPDAHWKennungSpezifisch.FindStringExact("T16-PDA-229") >= 0)), DialogResult.No)
@@ -238,8 +239,7 @@ Public Class TurnierTests
         Programm.Starten()
         Const Nr As Integer = 31222
         TurnierMitKlasse(Nr)
-        Dim baum As New frmTreeTurniere
-        GetType(frmTreeTurniere).GetField("hTreeNr", Privat).SetValue(baum, CStr(Nr))
+        Dim baum = BaumAuf(Nr)
         ' a name typed that is not in the list: the conversion error is reported, not thrown
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierWertungsrichter)(
             Sub() Klick(baum, "mnuWertungsrichter_Click"),
