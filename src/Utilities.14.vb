@@ -297,6 +297,8 @@ ErrorHandler:
 	End Sub
 #End Region
 
+	Private ReadOnly IniSperre As New Object
+
 #Region "INI: Schlüssel lesen"
 	'**************************************************************************************************
 	'Liest, oder schreibt einen Datenwert in winDRANOVAN.ini
@@ -317,6 +319,8 @@ ErrorHandler:
 			Sektion = xSektion
 		End If
 
+		' Mono's settings store is not safe across threads: a read and its default write run as one.
+		SyncLock IniSperre
 		' * wird auch beim Aufruf als xSektion mit ****** übergeben.
 		Inhalt = GetSetting("DRANOVAN", Sektion, Element, "!*$")
 
@@ -334,6 +338,7 @@ ErrorHandler:
 			' read of "WinDRANOVAN" finds it.
 			PrivIniSchreiben(Element, Inhalt, "")
 		End If
+		End SyncLock
 		PrivIniLesen = Inhalt
 	End Function
 #End Region
@@ -404,7 +409,9 @@ ErrorHandler:
 
 		' SaveSetting stores under the application name "DRANOVAN" in the current user's registry, not
 		' in a file.
+		SyncLock IniSperre
 		SaveSetting("DRANOVAN", Sektion, Element, Inhalt)
+		End SyncLock
 
 		Exit Sub
 

@@ -286,9 +286,9 @@ Error_Renamed:
 		Trigger = txtTrigger.Text
 		Select Case Trigger
 			Case "N"
-				cmdNeu.PerformClick()
+				cmdNeu_Click(cmdNeu, New System.EventArgs())
 			Case "S"
-				cmdSpeichern.PerformClick()
+				cmdSpeichern_Click(cmdSpeichern, New System.EventArgs())
 			Case Else
 				X = Utilities.DoMsg(31032, "frmAbkuerzung/" & txtTrigger.Text, Nothing)
 		End Select

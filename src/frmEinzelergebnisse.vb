@@ -337,16 +337,21 @@ Err_Renamed:
             lblMeldungen01.Refresh()
             ' The fields are filled between setting txtTrigger to "N" and to "S". Keep that order
             ' here and in the Klub and person blocks.
+            frmAbkuerzung.Show()
+            frmAbkuerzung.Hide()
             frmAbkuerzung.txtTrigger.Text = "N"
             frmAbkuerzung.txtAbk.Text = ""
             frmAbkuerzung.txtText.Text = cboBundesland.Text
             frmAbkuerzung.txtArt.Text = "BL"
             frmAbkuerzung.txtTrigger.Text = "S"
+            ' closed again, so the next code list opened from the menu loads its own kind
+            frmAbkuerzung.Close()
             ' The typed text is kept before DbTableToCombo refills the list, so it can be searched
             ' for in the new list.
             FindText = cboBundesland.Text
+            tblAbkuerzung.Requery()
             Call DbTableToCombo(tblAbkuerzung, cboBundesland, "Text", "Nr", "[kein]", "Art=BL")
-            gefunden = cboBundesland.FindStringExact(FindText)
+            cboBundesland.SelectedIndex = cboBundesland.FindStringExact(FindText)
             lblMeldungen01.Text = "Daten neues Bundesland sind gespeichert"
             lblMeldungen01.Refresh()
             ngBundesland = 0
@@ -357,10 +362,11 @@ Err_Renamed:
             frmKlubs.txtTrigger.Text = "N"
             frmKlubs.txtName.Text = cboKlub.Text
             frmKlubs.txtTrigger.Text = "S"
+            rsKlubs.Requery()
             Call DbTableToCombo(rsKlubs, frmPersonen.cboKlub, "Zuname", "Nr", "[kein]", "")
             FindText = cboKlub.Text
             Call DbTableToCombo(rsKlubs, cboKlub, "Zuname", "Nr", "[kein]", "")
-            gefunden = cboKlub.FindStringExact(FindText)
+            cboKlub.SelectedIndex = cboKlub.FindStringExact(FindText)
             lblMeldungen01.Text = "Daten neuer Klub sind gespeichert"
             lblMeldungen01.Refresh()
             ngKlub = 0
@@ -375,13 +381,14 @@ Err_Renamed:
             frmPersonen.txtTrigger.Text = "N"
             frmPersonen.txtVorname.Text = Herr
             frmPersonen.txtZuname.Text = hZuname
-            gefunden = frmPersonen.cboKlub.FindStringExact(cboKlub.Text)
-            gefunden = frmPersonen.cboBundesland.FindStringExact(cboBundesland.Text)
+            frmPersonen.cboKlub.SelectedIndex = frmPersonen.cboKlub.FindStringExact(cboKlub.Text)
+            frmPersonen.cboBundesland.SelectedIndex = frmPersonen.cboBundesland.FindStringExact(cboBundesland.Text)
             frmPersonen.txtGeschlecht.Text = "M"
             frmPersonen.txtTrigger.Text = "S"
             FindText = cboHerr.Text
+            tblEinzelpersonen.Requery()
             Call DbTableToCombo(tblEinzelpersonen, cboHerr, "Zuname;Vorname", "Nr", "[kein]", "Geschlecht=M")
-            gefunden = cboHerr.FindStringExact(FindText)
+            cboHerr.SelectedIndex = cboHerr.FindStringExact(FindText)
             lblMeldungen01.Text = "Daten neuer Herr sind gespeichert"
             lblMeldungen01.Refresh()
             ngHerr = 0
@@ -394,13 +401,14 @@ Err_Renamed:
             frmPersonen.txtTrigger.Text = "N"
             frmPersonen.txtVorname.Text = Herr
             frmPersonen.txtZuname.Text = hZuname
-            gefunden = frmPersonen.cboKlub.FindStringExact(cboKlub.Text)
-            gefunden = frmPersonen.cboBundesland.FindStringExact(cboBundesland.Text)
+            frmPersonen.cboKlub.SelectedIndex = frmPersonen.cboKlub.FindStringExact(cboKlub.Text)
+            frmPersonen.cboBundesland.SelectedIndex = frmPersonen.cboBundesland.FindStringExact(cboBundesland.Text)
             frmPersonen.txtGeschlecht.Text = "W"
             frmPersonen.txtTrigger.Text = "S"
             FindText = cboDame.Text
+            tblEinzelpersonen.Requery()
             Call DbTableToCombo(tblEinzelpersonen, cboDame, "Zuname;Vorname", "Nr", "[kein]", "Geschlecht=W")
-            gefunden = cboDame.FindStringExact(FindText)
+            cboDame.SelectedIndex = cboDame.FindStringExact(FindText)
             lblMeldungen01.Text = "Daten neue Dame sind gespeichert"
             lblMeldungen01.Refresh()
             ngDame = 0
@@ -410,6 +418,7 @@ Err_Renamed:
         If NeuerSatz = 0 Then tblTurnierteilnehmer.Edit()
         Call VarTotblTurnierteilnehmer()
         Call DbXUpdate(tblTurnierteilnehmer)
+        If NeuerSatz Then tblTurnierteilnehmer.Move(0, tblTurnierteilnehmer.LastModified)
         lblMeldungen01.Text = ""
         lblMeldungen01.Refresh()
         NeuerSatz = 0
@@ -427,12 +436,15 @@ Err_Renamed:
         ngDame = 0
         ngKlub = 0
         ngBundesland = 0
-        Dim frmPers As New frmPersonen
-        Dim frmKlub As New frmKlubs
+        ' Speichern stores a dancer or club typed new through these forms' own code: they are loaded
+        ' (Show raises Load) and kept out of sight.
+        frmPersonen.Show()
+        frmPersonen.Hide()
+        frmKlubs.Show()
+        frmKlubs.Hide()
         ' The neighbour checks in cmdNext_Click and cmdPrev_Click expect the rows of one Nr/Zeile
         ' to be adjacent in this index's order.
         tblTurnierteilnehmer = DbXOpenRecordset(dbDRANOVAN, "Turnier_Teilnehmer", DAO.RecordsetTypeEnum.dbOpenTable, Me, "Turnier_Teilnehmer_Index", 0, Nothing)
-        tblEinzelpersonen = DbXOpenRecordset(dbDRANOVAN, "Einzelperson", DAO.RecordsetTypeEnum.dbOpenDynaset, Me, Nothing, 0, Nothing)
         rsKlubs = DbXOpenRecordset(dbDRANOVAN, "qKlubs", DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0, Nothing)
         tblAbkuerzung = DbXOpenRecordset(dbDRANOVAN, "Abkuerzung", DAO.RecordsetTypeEnum.dbOpenTable, Me, "", 0, Nothing)
         tblTurnierklassen = DbXOpenRecordset(dbDRANOVAN, "Turnier_Klassen", DAO.RecordsetTypeEnum.dbOpenTable, Me, "", 0, Nothing)
@@ -445,12 +457,15 @@ Err_Renamed:
         tblEinzelpersonen = DbXOpenRecordset(dbDRANOVAN, SQLStmt, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, Nothing, 0, Nothing)
         Call DbTableToCombo(tblEinzelpersonen, cboDame, "Zuname;Vorname", "Nr", "[kein]", "")
         Call DbXCloseRecordset(tblEinzelpersonen)
+        ' the whole table stays open for cboHerr_Leave and Speichern
+        tblEinzelpersonen = DbXOpenRecordset(dbDRANOVAN, "Einzelperson", DAO.RecordsetTypeEnum.dbOpenDynaset, Me, Nothing, 0, Nothing)
         Call DbTableToCombo(rsKlubs, cboKlub, "Zuname", "Nr", "[kein]", "")
         Call DbTableToCombo(tblAbkuerzung, cboBundesland, "Text", "Nr", "[kein]", "Art=BL")
         Call RecordsLaden()
     End Sub
     Private Sub frmEinzelergebnisse_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         tblTurnierteilnehmer.Close()
+        Call DbXCloseRecordset(tblEinzelpersonen)
         Call FensterPosSchreiben(Me, Nothing)
     End Sub
     ''' <summary>

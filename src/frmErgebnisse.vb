@@ -121,6 +121,7 @@ Partial Friend Class frmErgebnisse
 		End If
 		VarToTblErgebnisse()
 		DbXUpdate(tblErgebnisse)
+		If NeuerSatz Then tblErgebnisse.Move(0, tblErgebnisse.LastModified)
 		NeuerSatz = 0
 	End Sub
 	

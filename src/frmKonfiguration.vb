@@ -56,7 +56,7 @@ Public Class frmKonfiguration
         txtReportDir.Text = PrivIniLesen("ReportDir", "", "")
 
         ' --- Ablauf ------------------------------
-        txtAutoAblaufSekunden.Text = PrivIniLesen("AutoAblaufSekunden", "", "")
+        txtAutoAblaufSekunden.Text = PrivIniLesen("AutoAblaufSekunden", "10", "")
         ' Items are added in Load, which runs once per form instance, so the lists do not fill up
         ' twice. Each item starts with its stored key, followed by " - " and a label.
         cboAutoAblauf.Items.Add("0 - nein")
