@@ -466,6 +466,9 @@ Err_Renamed:
     Private Sub frmEinzelergebnisse_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         tblTurnierteilnehmer.Close()
         Call DbXCloseRecordset(tblEinzelpersonen)
+        ' the forms loaded for Speichern are closed with it, so the menu opens them afresh
+        frmPersonen.Close()
+        frmKlubs.Close()
         Call FensterPosSchreiben(Me, Nothing)
     End Sub
     ''' <summary>

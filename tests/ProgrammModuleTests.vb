@@ -13,4 +13,34 @@ Public Class ProgrammModuleTests
         Assert.Equal("dflt", WinIniLesen("keine", "sektion", "dflt"))
     End Sub
 
+    ''' <summary>
+    ''' Issue 37: two threads at once reading settings through PrivIniLesen (which writes a missing key's default)
+    ''' and writing them through PrivIniSchreiben keep a key stored before and every key written, and raise nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub EinstellungenAusZweiThreads()
+        PrivIniSchreiben("T37Fest", "bleibt", "")
+        Dim fehler As New Concurrent.ConcurrentQueue(Of Exception)
+        Dim laeufe = {1, 2}.Select(Function(t) New Threading.Thread(
+            Sub()
+                Try
+                    For i = 1 To 100
+                        PrivIniLesen("T37_" & t & "_" & i, "x", "")
+                        PrivIniSchreiben("T37_" & t, CStr(i), "")
+                    Next
+                Catch ex As Exception
+                    fehler.Enqueue(ex)
+                End Try
+            End Sub)).ToList()
+        laeufe.ForEach(Sub(l) l.Start())
+        laeufe.ForEach(Sub(l) l.Join())
+        Dim alle = GetAllSettings("DRANOVAN", "WinDRANOVAN")
+        Dim namen = Enumerable.Range(0, alle.GetLength(0)).Select(Function(i) alle(i, 0)).Where(Function(k) k.StartsWith("T37")).ToList()
+        namen.ForEach(Sub(k) DeleteSetting("DRANOVAN", "WinDRANOVAN", k))
+        Assert.Empty(fehler)
+        ' the key stored before, the 2 x 100 defaults and the two keys written
+        Assert.Equal(203, namen.Count)
+        Assert.Contains("T37Fest", namen)
+    End Sub
+
 End Class

@@ -396,6 +396,11 @@ Public Class TurnierTests
         Assert.Equal("15:15:00", CStr(Sql("SELECT CAST(uhrzeit AS CHAR) FROM turnier_abfolge WHERE nr = ? AND runde = 3", Nr)))
     End Sub
 
+    ''' <summary>
+    ''' Turnier > Ablaufplan after Tools > Einstellungen was opened and cancelled on a settings home without
+    ''' AutoAblaufSekunden (issue 36): the window shows the stream's row, its timer tick (called here, so the test
+    ''' does not race the first one) fills the status and sets the 10 s interval, and Abbrechen closes it.
+    ''' </summary>
     <Fact>
     Public Sub TurnierabfolgeZeigtDenStream()
         Dim haupt = Programm.Starten()
@@ -406,6 +411,10 @@ Public Class TurnierTests
             Code("AK", "T16", 31252), Code("K", "T16", 31253), Code("D", "T16", 31250), Code("A", "T16", 31254), Nr)
         Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
         PrivIniSchreiben("Stream", "1", "") : PrivIniSchreiben("AutoAblauf", "0", "")
+        PrivIniSchreiben("AutoAblaufSekunden", "10", "") : DeleteSetting("DRANOVAN", "WinDRANOVAN", "AutoAblaufSekunden")
+        Meldungen.Beantworten(Sub() ImDialog(Of frmKonfiguration)(
+            Sub() Klick(haupt, "mnuKonfiguration_Click_2"),
+            Sub(f) f.cmdAbbrechen.PerformClick()))
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierabfolge)(
             Sub() haupt.mnuAblauf_Click(Nothing, Nothing),
             Sub(f)
@@ -413,6 +422,14 @@ Public Class TurnierTests
                 f.grdAbfolge.Row = 1 : f.grdAbfolge.Col = 0
                 Assert.Equal(CStr(Nr), f.grdAbfolge.Text)
                 Assert.Equal("Start", f.cmdStopSofort.Text)
+                Klick(f, "Timer1_Tick")
+                Assert.Equal(10000, f.Timer1.Interval)
+                f.grdAbfolge.Row = 1 : f.grdAbfolge.Col = 15
+                Assert.Equal("L", f.grdAbfolge.Text)
+                Dim zu = False
+                AddHandler f.FormClosed, Sub() zu = True
+                f.cmdAbbrechen.PerformClick()
+                Assert.True(zu)
             End Sub))
         Assert.True(texte.Count = 0, String.Join(" || ", texte))
     End Sub

@@ -744,30 +744,49 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
-    ''' Turnier > Einzelergebnisse (frmEinzelergebnisse): "Neu", couple 7 of tournament 31462 class 1
-    ''' with its persons, place 2 and 5 points, "Speichern" writes the turnier_teilnehmer row.
+    ''' Turnier > Einzelergebnisse (frmEinzelergebnisse), on couple 1 of tournament 31462: "Neu" couple 7,
+    ''' the listed gentleman brings his partner (Leave), "Speichern" twice writes couple 7 and leaves couple 1
+    ''' as it was; "Neu" couple 8 with a gentleman typed new makes him a person and enters his number.
     ''' </summary>
     <Fact>
     Public Sub EinzelergebnisSpeichern()
         Const nr As Integer = 31462
         Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", nr)
+        Sql("DELETE FROM einzelperson WHERE zuname = 'Neu31462'")
         Personen()
+        Sql("UPDATE einzelperson SET tanzt_mit = 31481 WHERE nr = 31480")
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, platz) VALUES (?, 1, 1, -1, -1, 1)", nr)
         Dim haupt = Programm.Starten()
+        Dim verlassen = Sub(f As frmEinzelergebnisse, name As String) GetType(frmEinzelergebnisse).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+        ' "No" to any box, so a repeated question ends at once
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmEinzelergebnisse)(
             Sub() haupt.mnuEinzelergebnisse.PerformClick(),
             Sub(f)
+                f.txtNr.Text = CStr(nr)
+                verlassen(f, "txtNr_Leave")
                 f.cmdNeu.PerformClick()
                 f.txtNr.Text = CStr(nr)
                 f.txtZeile.Text = "1"
                 f.txtPaar.Text = "7"
                 Waehlen(f.cboHerr, 31480)
-                Waehlen(f.cboDame, 31481)
+                verlassen(f, "cboHerr_Leave")
+                Assert.Equal(31481, Microsoft.VisualBasic.Compatibility.VB6.GetItemData(f.cboDame, f.cboDame.SelectedIndex))
                 f.txtPlatz.Text = "2"
-                f.txtPunkte.Text = "5"
                 f.cmdSpeichern.PerformClick()
-            End Sub))
+                f.cmdSpeichern.PerformClick()
+                f.cmdNeu.PerformClick()
+                f.txtNr.Text = CStr(nr)
+                f.txtZeile.Text = "1"
+                f.txtPaar.Text = "8"
+                f.cboHerr.Text = "Neu31462 Norbert"
+                verlassen(f, "cboHerr_Leave")
+                Waehlen(f.cboDame, 31481)
+                f.txtPlatz.Text = "3"
+                f.cmdSpeichern.PerformClick()
+            End Sub), DialogResult.No)
         Assert.True(texte.Count = 0, String.Join(" | ", texte))
-        Assert.Equal("7/31480/31481/2/5", CStr(Sql("SELECT CONCAT(paar, '/', herr, '/', dame, '/', platz, '/', punkte) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", nr)))
+        Dim neu = CInt(Sql("SELECT nr FROM einzelperson WHERE zuname = 'Neu31462' AND vorname = 'Norbert' AND geschlecht = 'M'"))
+        Assert.Equal("1/-1/-1/1,7/31480/31481/2,8/" & neu & "/31481/3", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, '/', herr, '/', dame, '/', platz) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", nr)))
     End Sub
 
     ''' <summary>frmEinzelergebnisse: "Laden" of an existing couple, a changed point count, "Speichern" rewrites that row.</summary>
@@ -799,7 +818,8 @@ Public Class WertungTests
 
     ''' <summary>
     ''' Turnier > Ergebnisse (frmErgebnisse): "Neu", tournament 31463 with the couple, place 3 of 8
-    ''' and 5 points, "Speichern" (cmdSpeichern_Click) adds the ergebnisse row.
+    ''' and 5 points, "Speichern" (cmdSpeichern_Click) adds the ergebnisse row; ">>" then saves that new
+    ''' row again, not the row shown before "Neu".
     ''' </summary>
     <Fact>
     Public Sub ErgebnisseSpeichern()
@@ -807,6 +827,8 @@ Public Class WertungTests
         Sql("DELETE FROM ergebnisse WHERE turnier = ?", nr)
         Sql("DELETE FROM turnier_stammdaten WHERE nr = ?", nr)
         Sql("INSERT INTO turnier_stammdaten (nr, ort) VALUES (?, 'Testort')", nr)
+        Sql("DELETE FROM turnier_klassen WHERE nr = ?", nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, klasse) VALUES (?, 1, 31463)", nr)
         Personen()
         Dim haupt = Programm.Starten()
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmErgebnisse)(
@@ -814,15 +836,18 @@ Public Class WertungTests
             Sub(f)
                 f.cmdNeu.PerformClick()
                 Waehlen(f.cboTurnier, nr)
+                GetType(frmErgebnisse).GetMethod("cboKlasse_Enter", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+                Waehlen(f.cboKlasse, 31463)
                 Waehlen(f.cboHerr, 31480)
                 Waehlen(f.cboDame, 31481)
                 f.txtPlatz.Text = "3"
                 f.txtGesPaare.Text = "8"
                 f.txtPunkte.Text = "5"
                 f.cmdSpeichern.PerformClick()
+                f.cmdLast.PerformClick()
             End Sub))
         Assert.True(texte.Count = 0, String.Join(" | ", texte))
-        Assert.Equal("31480/31481/3/8/5", CStr(Sql("SELECT CONCAT(herr, '/', dame, '/', platz, '/', paare_ges, '/', punkte) FROM ergebnisse WHERE turnier = ?", nr)))
+        Assert.Equal("31463/31480/31481/3/8/5", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(klasse, '/', herr, '/', dame, '/', platz, '/', paare_ges, '/', punkte)) FROM ergebnisse WHERE turnier = ?", nr)))
     End Sub
 
 End Class
