@@ -737,6 +737,11 @@ Public Class WertungTests
         Assert.Equal("101:,102:A", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, ':', IFNULL(sonderzustand, '')) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", nr)))
     End Sub
 
+    ''' <summary>Raises a form's Private event handler (Leave, Enter) by name.</summary>
+    Private Shared Sub Ereignis(ByVal f As Form, ByVal handler As String)
+        f.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
     ''' <summary>Persons 31480 (M) and 31481 (W) for the results forms.</summary>
     Private Shared Sub Personen()
         Sql("DELETE FROM einzelperson WHERE nr IN (31480, 31481)")
@@ -757,19 +762,18 @@ Public Class WertungTests
         Sql("UPDATE einzelperson SET tanzt_mit = 31481 WHERE nr = 31480")
         Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, platz) VALUES (?, 1, 1, -1, -1, 1)", nr)
         Dim haupt = Programm.Starten()
-        Dim verlassen = Sub(f As frmEinzelergebnisse, name As String) GetType(frmEinzelergebnisse).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
         ' "No" to any box, so a repeated question ends at once
         Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmEinzelergebnisse)(
             Sub() haupt.mnuEinzelergebnisse.PerformClick(),
             Sub(f)
                 f.txtNr.Text = CStr(nr)
-                verlassen(f, "txtNr_Leave")
+                Ereignis(f, "txtNr_Leave")
                 f.cmdNeu.PerformClick()
                 f.txtNr.Text = CStr(nr)
                 f.txtZeile.Text = "1"
                 f.txtPaar.Text = "7"
                 Waehlen(f.cboHerr, 31480)
-                verlassen(f, "cboHerr_Leave")
+                Ereignis(f, "cboHerr_Leave")
                 Assert.Equal(31481, Microsoft.VisualBasic.Compatibility.VB6.GetItemData(f.cboDame, f.cboDame.SelectedIndex))
                 f.txtPlatz.Text = "2"
                 f.cmdSpeichern.PerformClick()
@@ -779,7 +783,7 @@ Public Class WertungTests
                 f.txtZeile.Text = "1"
                 f.txtPaar.Text = "8"
                 f.cboHerr.Text = "Neu31462 Norbert"
-                verlassen(f, "cboHerr_Leave")
+                Ereignis(f, "cboHerr_Leave")
                 Waehlen(f.cboDame, 31481)
                 f.txtPlatz.Text = "3"
                 f.cmdSpeichern.PerformClick()
@@ -836,7 +840,7 @@ Public Class WertungTests
             Sub(f)
                 f.cmdNeu.PerformClick()
                 Waehlen(f.cboTurnier, nr)
-                GetType(frmErgebnisse).GetMethod("cboKlasse_Enter", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+                Ereignis(f, "cboKlasse_Enter")
                 Waehlen(f.cboKlasse, 31463)
                 Waehlen(f.cboHerr, 31480)
                 Waehlen(f.cboDame, 31481)
