@@ -325,9 +325,9 @@ Err_Renamed:
         Call RecordsLaden()
     End Sub
     ''' <summary>
-    ''' Saves any typed-in Bundesland, Klub, Herr and Dame before the participant row. Klub comes
-    ''' before Herr and Dame because their person record looks the club up in frmPersonen.cboKlub,
-    ''' which is refilled at 784.
+    ''' Saves any typed-in Bundesland, Klub, Herr and Dame before the participant row. Bundesland and
+    ''' Klub come before Herr and Dame because their person record looks them up in
+    ''' frmPersonen.cboBundesland and frmPersonen.cboKlub, which are refilled here.
     ''' </summary>
     Private Sub cmdSpeichern_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSpeichern.Click
         Dim Herr As Object
@@ -350,6 +350,7 @@ Err_Renamed:
             ' for in the new list.
             FindText = cboBundesland.Text
             tblAbkuerzung.Requery()
+            Call DbTableToCombo(tblAbkuerzung, frmPersonen.cboBundesland, "Text", "Nr", "[kein]", "Art=BL")
             Call DbTableToCombo(tblAbkuerzung, cboBundesland, "Text", "Nr", "[kein]", "Art=BL")
             cboBundesland.SelectedIndex = cboBundesland.FindStringExact(FindText)
             lblMeldungen01.Text = "Daten neues Bundesland sind gespeichert"

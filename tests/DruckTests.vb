@@ -63,8 +63,14 @@ Public Class DruckTests
         glbDruckenZeile = 1
         glbDruckenRunde = 0
         Using f As New frmWertungDrucken
+            Dim getan As Boolean = False
             Dim uhr As New Timer With {.Interval = 300}
             AddHandler uhr.Tick, Sub()
+                                     ' the close is tried again until the window has closed: Mono drops a Close() while a box is up in it
+                                     If getan Then
+                                         If f.Visible Then f.Close()
+                                         Return
+                                     End If
                                      uhr.Stop()
                                      Aktivieren(f)
                                      f.txtRunde.Text = runde
@@ -80,7 +86,9 @@ Public Class DruckTests
                                          Next
                                          Threading.Thread.Sleep(100)
                                      Loop
+                                     getan = True
                                      If f.Visible Then f.Close()
+                                     uhr.Start()
                                  End Sub
             Meldungen.Beantworten(Sub()
                                       uhr.Start()

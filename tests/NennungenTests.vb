@@ -35,6 +35,11 @@ Public Class NennungenTests
         Dim gesehen As Form = Nothing
         Dim uhr As New Timer With {.Interval = 200}
         AddHandler uhr.Tick, Sub()
+                                 ' the close is tried again until the dialog has closed: Mono drops a Close() while a box is up in it
+                                 If gesehen IsNot Nothing Then
+                                     If gesehen.Visible Then gesehen.Close()
+                                     Return
+                                 End If
                                  For Each f As Form In New ArrayList(Application.OpenForms)
                                      If TypeOf f Is T AndAlso f.Modal AndAlso gesehen Is Nothing Then
                                          gesehen = f
@@ -43,6 +48,7 @@ Public Class NennungenTests
                                              pruefen(DirectCast(f, T))
                                          Finally
                                              f.Close()
+                                             uhr.Start()
                                          End Try
                                      End If
                                  Next

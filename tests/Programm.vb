@@ -51,8 +51,14 @@ Friend Module Programm
         Dim fehler As Exception = Nothing
         Dim ruhig As Integer = 0
         Dim f As T = Nothing
+        Dim getan As Boolean = False
         Dim uhr As New Timer With {.Interval = 150}
         AddHandler uhr.Tick, Sub()
+                                 ' the close is tried again until the window has closed: Mono drops a Close() while a box is up in it
+                                 If getan Then
+                                     If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                     Return
+                                 End If
                                  f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
                                  Dim meldung = Application.OpenForms.Cast(Of Form)().Any(Function(m) m.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic) IsNot Nothing)
                                  If f Is Nothing OrElse Not f.Visible OrElse Not f.Enabled OrElse meldung Then ruhig = 0 : Return
@@ -64,12 +70,14 @@ Friend Module Programm
                                  Catch ex As Exception
                                      fehler = ex
                                  End Try
+                                 getan = True
                                  Try
                                      f.Close()
                                  Catch ex As Exception
                                      If fehler Is Nothing Then fehler = ex
                                      f.Dispose()
                                  End Try
+                                 uhr.Start()
                              End Sub
         uhr.Start()
         Try

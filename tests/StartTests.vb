@@ -130,11 +130,13 @@ Public Class StartTests
         Dim gesehen As New List(Of String)
         ' forms other tests left open are not the menu's
         Dim vorher = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim zu As New List(Of Form)
         Dim uhr As New Timer With {.Interval = 150}
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In New ArrayList(Application.OpenForms)
                                      If vorher.Contains(f) OrElse Not f.Visible OrElse Not f.Name.StartsWith("frm") Then Continue For
-                                     gesehen.Add(If(TypeOf f Is frmAbkuerzung, f.Text, f.Name))
+                                     ' a form still open is closed again, not counted again: Mono drops a Close() while a box is up in it
+                                     If Not zu.Contains(f) Then zu.Add(f) : gesehen.Add(If(TypeOf f Is frmAbkuerzung, f.Text, f.Name))
                                      f.Close()
                                  Next
                              End Sub

@@ -124,11 +124,14 @@ Public Class ToolsTests
         AddHandler uhr.Tick, Sub()
                                  For Each f As Form In New ArrayList(Application.OpenForms)
                                      If TypeOf f Is frmWertungLoeschen Then
-                                         uhr.Stop()
                                          Dim w = DirectCast(f, frmWertungLoeschen)
+                                         ' once deleted, Abbrechen is clicked again until the window has closed: Mono drops a Close() while a box is up in it
+                                         If meldung IsNot Nothing Then w.cmdAbbrechen.PerformClick() : Continue For
+                                         uhr.Stop()
                                          w.cmdLoeschen.PerformClick()
                                          meldung = w.lblMeldung.Text
                                          w.cmdAbbrechen.PerformClick()
+                                         uhr.Start()
                                      End If
                                  Next
                              End Sub

@@ -28,6 +28,12 @@ Public Class TurnierTests
             nr, Code("WA", "A", 31611), Code("AA", "S", 31612), Code("RA", "F", 31610))
     End Sub
 
+    ''' <summary>The class's age group, class, discipline and kind, as a real tournament has them (the status pass looks them up).</summary>
+    Private Shared Sub KlassenCodes(ByVal nr As Integer)
+        Sql("UPDATE turnier_klassen SET `alter` = ?, klasse = ?, disziplin = ?, turnierart = ? WHERE nr = ?",
+            Code("AK", "T16", 31252), Code("K", "T16", 31253), Code("D", "T16", 31250), Code("A", "T16", 31254), nr)
+    End Sub
+
     ' ---- classes of a tournament (job 19, issue 9) ----
 
     <Fact>
@@ -407,8 +413,7 @@ Public Class TurnierTests
         Const Nr As Integer = 31209
         TurnierMitKlasse(Nr)
         Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, status) VALUES (?, 1, 1, 1, 1, 'L')", Nr)
-        Sql("UPDATE turnier_klassen SET `alter` = ?, klasse = ?, disziplin = ?, turnierart = ? WHERE nr = ?",
-            Code("AK", "T16", 31252), Code("K", "T16", 31253), Code("D", "T16", 31250), Code("A", "T16", 31254), Nr)
+        KlassenCodes(Nr)
         Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
         PrivIniSchreiben("Stream", "1", "") : PrivIniSchreiben("AutoAblauf", "0", "")
         PrivIniSchreiben("AutoAblaufSekunden", "10", "") : DeleteSetting("DRANOVAN", "WinDRANOVAN", "AutoAblaufSekunden")
@@ -439,6 +444,7 @@ Public Class TurnierTests
         Dim haupt = Programm.Starten()
         Const Nr As Integer = 31230
         TurnierMitKlasse(Nr)
+        KlassenCodes(Nr)
         For r = 1 To 8
             Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge) VALUES (?, 1, ?, 1, ?)", Nr, r, r)
         Next
@@ -450,9 +456,9 @@ Public Class TurnierTests
         Dim geschlossen As Boolean = False
         Dim bis = Now.AddSeconds(30)
         Dim uhr As New Timer With {.Interval = 5}
+        ' tried again on each tick until the window has closed: Mono drops a Close() while a box is up in it
         AddHandler uhr.Tick, Sub()
                                  If Not f.Visible OrElse Not (CBool(imLauf.GetValue(f)) OrElse Now > bis) Then Return
-                                 uhr.Stop()
                                  geschlossen = CBool(imLauf.GetValue(f))
                                  f.Close()
                              End Sub

@@ -751,13 +751,15 @@ Public Class WertungTests
     ''' <summary>
     ''' Turnier > Einzelergebnisse (frmEinzelergebnisse), on couple 1 of tournament 31462: "Neu" couple 7,
     ''' the listed gentleman brings his partner (Leave), "Speichern" twice writes couple 7 and leaves couple 1
-    ''' as it was; "Neu" couple 8 with a gentleman typed new makes him a person and enters his number.
+    ''' as it was; "Neu" couple 8 with a gentleman and a state typed new makes him a person of that state
+    ''' and enters his number.
     ''' </summary>
     <Fact>
     Public Sub EinzelergebnisSpeichern()
         Const nr As Integer = 31462
         Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", nr)
         Sql("DELETE FROM einzelperson WHERE zuname = 'Neu31462'")
+        Sql("DELETE FROM abkuerzung WHERE art = 'BL' AND text = 'Land31462'")
         Personen()
         Sql("UPDATE einzelperson SET tanzt_mit = 31481 WHERE nr = 31480")
         Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, platz) VALUES (?, 1, 1, -1, -1, 1)", nr)
@@ -784,12 +786,15 @@ Public Class WertungTests
                 f.txtPaar.Text = "8"
                 f.cboHerr.Text = "Neu31462 Norbert"
                 Ereignis(f, "cboHerr_Leave")
+                f.cboBundesland.Text = "Land31462"
+                Ereignis(f, "cboBundesland_Leave")
                 Waehlen(f.cboDame, 31481)
                 f.txtPlatz.Text = "3"
                 f.cmdSpeichern.PerformClick()
             End Sub), DialogResult.No)
         Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Dim neu = CInt(Sql("SELECT nr FROM einzelperson WHERE zuname = 'Neu31462' AND vorname = 'Norbert' AND geschlecht = 'M'"))
+        Assert.Equal(CStr(Sql("SELECT nr FROM abkuerzung WHERE art = 'BL' AND text = 'Land31462'")), CStr(Sql("SELECT bundesland FROM einzelperson WHERE nr = ?", neu)))
         Assert.Equal("1/-1/-1/1,7/31480/31481/2,8/" & neu & "/31481/3", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, '/', herr, '/', dame, '/', platz) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", nr)))
     End Sub
 
