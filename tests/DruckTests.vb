@@ -63,38 +63,24 @@ Public Class DruckTests
         glbDruckenZeile = 1
         glbDruckenRunde = 0
         Using f As New frmWertungDrucken
-            Dim getan As Boolean = False
-            Dim uhr As New Timer With {.Interval = 300}
-            AddHandler uhr.Tick, Sub()
-                                     ' the close is tried again until the window has closed: Mono drops a Close() while a box is up in it
-                                     If getan Then
-                                         If f.Visible Then f.Close()
-                                         Return
-                                     End If
-                                     uhr.Stop()
-                                     Aktivieren(f)
-                                     f.txtRunde.Text = runde
-                                     f.cboListen.SelectedIndex = liste
-                                     ' the user leaves the list box for the start button
-                                     GetType(Control).GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.cboListen, {EventArgs.Empty})
-                                     f.cmdStart_Click(Nothing, Nothing)
-                                     Dim bis = Now.AddSeconds(warten)
-                                     Do While gefunden.Count < berichte AndAlso Now < bis
-                                         Application.DoEvents()
-                                         For Each v In New ArrayList(Application.OpenForms).OfType(Of frmCRViewer)()
-                                             gefunden.Add(Bericht(v))
-                                         Next
-                                         Threading.Thread.Sleep(100)
-                                     Loop
-                                     getan = True
-                                     If f.Visible Then f.Close()
-                                     uhr.Start()
-                                 End Sub
-            Meldungen.Beantworten(Sub()
-                                      uhr.Start()
-                                      f.ShowDialog()
-                                  End Sub)
-            uhr.Dispose()
+            Meldungen.Beantworten(Sub() ImDialog(Of frmWertungDrucken)(
+                Sub() f.ShowDialog(),
+                Sub(w)
+                    Aktivieren(w)
+                    w.txtRunde.Text = runde
+                    w.cboListen.SelectedIndex = liste
+                    ' the user leaves the list box for the start button
+                    GetType(Control).GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(w.cboListen, {EventArgs.Empty})
+                    w.cmdStart_Click(Nothing, Nothing)
+                    Dim bis = Now.AddSeconds(warten)
+                    Do While gefunden.Count < berichte AndAlso Now < bis
+                        Application.DoEvents()
+                        For Each v In New ArrayList(Application.OpenForms).OfType(Of frmCRViewer)()
+                            gefunden.Add(Bericht(v))
+                        Next
+                        Threading.Thread.Sleep(100)
+                    Loop
+                End Sub))
         End Using
         Return gefunden
     End Function

@@ -120,24 +120,12 @@ Public Class ToolsTests
         Dim alt = Global_Renamed.Aktuell
         Global_Renamed.Aktuell.Nr = Nr : Global_Renamed.Aktuell.Zeile = 1 : Global_Renamed.Aktuell.Runde = 2
         Dim meldung As String = Nothing
-        Dim uhr As New Timer With {.Interval = 200}
-        AddHandler uhr.Tick, Sub()
-                                 For Each f As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf f Is frmWertungLoeschen Then
-                                         Dim w = DirectCast(f, frmWertungLoeschen)
-                                         ' once deleted, Abbrechen is clicked again until the window has closed: Mono drops a Close() while a box is up in it
-                                         If meldung IsNot Nothing Then w.cmdAbbrechen.PerformClick() : Continue For
-                                         uhr.Stop()
-                                         w.cmdLoeschen.PerformClick()
-                                         meldung = w.lblMeldung.Text
-                                         w.cmdAbbrechen.PerformClick()
-                                         uhr.Start()
-                                     End If
-                                 Next
-                             End Sub
         Try
-            uhr.Start()
-            haupt.mnuTestdatenLoeschen_Click(Nothing, Nothing)
+            ImDialog(Of frmWertungLoeschen)(Sub() haupt.mnuTestdatenLoeschen_Click(Nothing, Nothing),
+                                            Sub(w)
+                                                w.cmdLoeschen.PerformClick()
+                                                meldung = w.lblMeldung.Text
+                                            End Sub)
             Assert.Contains("31802", meldung)
             For Each t In {"wertung", "turnier_ergebnisprotanz", "turnier_ergebnisr10r11"}
                 Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM " & t & " WHERE nr = ? AND runde = 2", Nr)))
@@ -146,7 +134,6 @@ Public Class ToolsTests
             Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM stichrunde_teilnehmer WHERE nr = ? AND stichrunde = 2", Nr)))
             Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM stichrunde_teilnehmer WHERE nr = ? AND stichrunde = 1", Nr)))
         Finally
-            uhr.Dispose()
             Global_Renamed.Aktuell = alt
             For Each t In {"wertung", "turnier_ergebnisprotanz", "turnier_ergebnisr10r11", "stichrunde_teilnehmer"}
                 Sql("DELETE FROM " & t & " WHERE nr = ?", Nr)
