@@ -151,8 +151,11 @@ Partial Friend Class frmToolDatenKopieren
             rsTemp = DbXOpenRecordset(dbDRANOVAN, SQLStmt, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
             ' Str puts a leading space before positive numbers and Trim removes it. For example,
             ' "12" becomes "Nr=12".
-            DbTableToCombo(rsTemp, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNrAlt.Text))))
-            DbXCloseRecordset(rsTemp)
+            Try
+                DbTableToCombo(rsTemp, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNrAlt.Text))))
+            Finally
+                DbXCloseRecordset(rsTemp)
+            End Try
 
         End If
     End Sub
