@@ -52,6 +52,10 @@ Module Allgemeines
                 ' Worked example: an entry in Zeile 3 is stored again in Zeile 9003.
                 TT.Zeile = TT.Zeile + 9000
                 TT.Save()
+                If TT.Proc_Status <> 0 Then
+                    MsgBox("Speichern ist schiefgegangen")
+                    GoTo WeiterLoop
+                End If
 
                 'Und nun den alten Eintrag löschen
                 TT.Zeile = xZeile
@@ -116,7 +120,7 @@ Err_TeilnehmerStreichen:
         objTAStamm.SeekNr()
 
         'Die für die Turnierauswertung erforderliche Abfolge holen
-        SQLString = "SELECT * FROM Turnier_Abfolge WHERE Nr = " & Aktuell.Nr & "  AND Stream > 0 AND Reihenfolge > 0;"
+        SQLString = "SELECT * FROM Turnier_Abfolge WHERE Nr = " & Aktuell.Nr & "  AND Stream > 0 AND Reihenfolge > 0 ORDER BY Nr, Stream, Reihenfolge;"
 
         dbZeitplan = dbXOpenRecordset(dbDRANOVAN, SQLString, RecordsetTypeEnum.dbOpenTable, DBNull.Value, "", 0)
 
@@ -221,6 +225,8 @@ Err_TeilnehmerStreichen:
         ' A missing Nr/Zeile row also returns Nothing after the message.
         If dbTurnierklassen.RecordCount = 0 Then
             HWS.X = DoMsg(31010, "Turnierklassen", Nothing) 'Fehler: Zeile nicht gefunden
+            dbXCloseRecordset(dbTurnierklassen)
+            dbXCloseRecordset(dbAbkuerzung)
             Exit Function
         End If
 
@@ -326,6 +332,7 @@ Err_TeilnehmerStreichen:
             ' Pass-through sends the statement unchanged to the MySQL server, so the backtick
             ' names are MySQL syntax.
             xErgeb = dbXExecute(dbSys, xSql, 2048, 0)  ' 2048 = dbSQLPassThrough
+            dbSys.Close()
         End If
 
         'Die Tabelle, die kopiert werden soll ist immer die aktuelle Datenbank
@@ -356,6 +363,7 @@ Err_TeilnehmerStreichen:
             End If
             i += 1
         Next
+        dbXCloseRecordset(dbRecord)
 
         xFelder = Left(xFelder, Len(xFelder) - 2)
         ' es wird nur das Feld Nr aus xFelderQuellnr herausgenommen
@@ -615,7 +623,7 @@ Err_Zeile_origkopiere:
 
             ' With a previous round, its Paare_weiter becomes PaareWeiterLR; otherwise
             ' PaareWeiterLR equals the value of the current round.
-            If Runde > 1 Then 'aber nur wenn irgendeine Startrunde
+            If xRunde > 1 Then 'aber nur wenn irgendeine Startrunde
                 SQLString = "SELECT * FROM Turnier_Runden " _
                   & "WHERE Nr = " & xNr & "  AND Zeile = " & xZeile & "  AND Runde = " & xRunde - 1 & ";"
 
@@ -904,6 +912,7 @@ Err_AktuelleRundeInHeadline:
 
         If dbRS.RecordCount = 0 Then
             Punkte = 0  ' falls Punktetabelle nicht gefüllt
+            dbRS.Close()
         Else
 
             dbTblToKon(dbRS, xMaxPunkte, "MaxPunkte")
@@ -925,8 +934,12 @@ Err_AktuelleRundeInHeadline:
                                 ' Worked example: Letzter 2, MaxPunkte 20, 11 couples, Platz 3
                                 ' gives (8/10)^2 = 0.64, times 18 is 11.52, plus 2 is 13.52,
                                 ' rounded to 14.
-                                Punkte = Math.Round(xLetzter + ((xMaxPunkte - xLetzter) * ((AnzPaareKlasse - Platz) / (AnzPaareKlasse - 1)) ^ 2), _
-                                                    0, MidpointRounding.AwayFromZero)
+                                If AnzPaareKlasse > 1 Then
+                                    Punkte = Math.Round(xLetzter + ((xMaxPunkte - xLetzter) * ((AnzPaareKlasse - Platz) / (AnzPaareKlasse - 1)) ^ 2), _
+                                                        0, MidpointRounding.AwayFromZero)
+                                Else
+                                    Punkte = xLetzter
+                                End If
                             Case Else
                                 ' Worked example: Letzter 1, PunkteProPaar 2, 10 couples, Platz 4
                                 ' gives 1 + 6 * 2 = 13.
@@ -945,6 +958,7 @@ Err_AktuelleRundeInHeadline:
                         MsgBox("unbekannte Gleichheitsregel / 0 Punkte")
                         Punkte = 0
                         Aufstieg = "N"
+                        dbRS.Close()
                         Exit Sub
                 End Select
 
@@ -1136,7 +1150,7 @@ Stringgefunden:
             Case "A"
                 xAktHrErgeb = GebDatumBereich(xAktHGebJahr, xHGebJahrVon, xHGebJahrBis)
                 xAktDmErgeb = GebDatumBereich(xAktDGebJahr, xDGebJahrVon, xDGebJahrBis)
-                ' Only the sum is compared, so one partner at 1 and the other at -1 also gives 0.
+                ' Both results must be 0; one partner at 1 and the other at -1 also sum to 0.
                 xTotalErgeb = xAktHrErgeb + xAktDmErgeb
 
                 'Beim "A" müssen bei richtiger Geburt beide 0 sein.
@@ -1145,7 +1159,7 @@ Stringgefunden:
                 'keinen gültigen Jahrgang mehr.
                 'Mit Option "A" gibt es auch keine abweichenden Werte.
                 'Daher gilt nur: beide OK (0) oder es muss noch geändert werden.
-                If xTotalErgeb = 0 And xModus < 2 Then xRueckgabe = -1 Else xRueckgabe = 0
+                If xAktHrErgeb = 0 And xAktDmErgeb = 0 And xModus < 2 Then xRueckgabe = -1 Else xRueckgabe = 0
 
             Case "B"
                 xAktHrErgeb = GebDatumBereich(xAktHGebJahr, xHGebJahrVon, xHGebJahrBis)
