@@ -48,7 +48,6 @@ Partial Friend Class frmTurnierklassen
 			If wMarker = True Then
 				' Participants are copied before the merged class is cleared, so a refused second
 				' question leaves both classes untouched.
-				t1 = TabelleKopieren("Turnier_Teilnehmer", xNr, xZeileWirdZusammengelegt, xNr, xZeileBleibt, False, "", "")
 				TurnierKlasse.Nr = xNr
 				TurnierKlasse.Zeile = xZeileWirdZusammengelegt
 				TurnierKlasse.SeekNr()
@@ -57,6 +56,7 @@ Partial Friend Class frmTurnierklassen
 				If TurnierKlasse.Proc_Status = 1 Then
 					dummy = DoMsg(31050, "Nr: " & xNr & "/Zeile: " & xZeileWirdZusammengelegt, Nothing)
 				Else
+					t1 = TabelleKopieren("Turnier_Teilnehmer", xNr, xZeileWirdZusammengelegt, xNr, xZeileBleibt, False, "", "")
 					' Zero floor, stream and panel take the merged class out of the schedule
 					' without deleting it.
 					TurnierKlasse.Flaeche = 0
@@ -77,8 +77,8 @@ Partial Friend Class frmTurnierklassen
             Exit Sub
         End If
         Exit Sub
-' Every error resumes with the next statement, so a failing step does not stop the later steps of
-' the merge; only errors other than 400 and 402 are shown.
+' Errors 400 and 402 resume with the next statement; any other error is shown and ends the merge,
+' so a failing step does not run the later steps.
 Errorhandler:  ' Error-handler
         Select Case Err.Number()
             Case 400
@@ -87,7 +87,7 @@ Errorhandler:  ' Error-handler
                 Resume Next
             Case Else
                 MsgBox(VB.ErrorToString())
-                Resume Next
+                Exit Sub
         End Select
     End Sub
 
