@@ -58,10 +58,10 @@ Module Logging
 			Datum = LeadingZeros(Datum, 2)
 			Monate = LeadingZeros(Monate, 2)
 			Jahre = LeadingZeros(Jahre, 4)
-			Zeile = "-------- " & Jahre & "-" & Monate & "-" & Datum & " WinDRANOVAN " & Str(CDbl("11.15"))
+			Zeile = "-------- " & Jahre & "-" & Monate & "-" & Datum & " WinDRANOVAN " & Str(Val("11.15"))
 			PrintLine(LogDatei, Zeile)
 			Zeile = "Log-Datei erstellt"
-			WriteLogDatei(Zeile)
+			PrintLine(LogDatei, Now.ToString("HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & " " & Zeile)
 		End If
 		Exit Sub
 		
@@ -137,13 +137,14 @@ DateiFehlerHandler:
 			Try
 				OpenLogDatei()
 				PrintLine(LogDatei, LogZeile)
-				CloseLogDatei()
 			Catch excpt As System.IO.IOException
 				LogZeile = "abc"
+			Finally
+				CloseLogDatei()
 			End Try
+			' The lock is reset to 0 here only by the call that set it.
+			LogDateiLock = 0
 		End If
-		' The lock is reset to 0 here whether or not this call set it.
-		LogDateiLock = 0
 	End Sub
 	
 	Public Sub WriteToTblLogDatei(ByRef Zeile As String)
