@@ -240,9 +240,9 @@ Partial Module PDA
                     sSDKarteExternesKommando = PrivIniLesen("SDExternesKommando", "", "")
 
                     If sSDKarteExternesKommando <> "" Then
-                        ' Shell's timeout is in milliseconds, so with Wait set it blocks for at
-                        ' most 20 ms and then continues while the command may still be running.
-                        Call Shell(sSDKarteExternesKommando, AppWinStyle.NormalNoFocus, True, 20)
+                        ' With Wait set and no timeout, Shell blocks until the command has
+                        ' finished.
+                        Call Shell(sSDKarteExternesKommando, AppWinStyle.NormalNoFocus, True, -1)
                     End If
 
                     ' Stream is read again here, so the file search uses the setting current after
@@ -439,9 +439,11 @@ Partial Module PDA
                                             If lError = vbYes Then
                                                 lError = DoMsg(31064)
                                                 If lError <> vbYes Then
+                                                    Call DbXCloseRecordset(rstAktion)
                                                     Exit Do
                                                 End If
                                             Else
+                                                Call DbXCloseRecordset(rstAktion)
                                                 Exit Do
                                             End If
                                         End If
