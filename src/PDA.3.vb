@@ -148,6 +148,7 @@ Partial Module PDA
                         ' judge.
                         If AnzVersuche > 5 Then
                             DbXCloseRecordset(rsAbfolge)
+                            rsAbfolge = Nothing
                         Else
                             aktion = 99
                             Sleep(5000)
@@ -155,9 +156,12 @@ Partial Module PDA
                     End If
 
                     'issue #30 Context on einfärben der Muss-Linie
-                    WertungDb2SDKarte(Nr1, Zeile1, Runde1, WRNum, "", AktStream)
+                    If aktion <> 99 Then
+                        WertungDb2SDKarte(Nr1, Zeile1, Runde1, WRNum, "", AktStream)
+                    End If
 
                 End If
+                If rsAbfolge IsNot Nothing Then DbXCloseRecordset(rsAbfolge)
             Next
 
             ' This is the pause after each full pass over all judges.
@@ -206,10 +210,10 @@ Partial Module PDA
 
         Dim sqlStmt As String
         Do While True
-            ' Only the first file matching the mask is handled on each pass.
+            ' Every file matching the mask is handled on each pass.
             NetShareFile = Dir(NetShareMask)
 
-            If NetShareFile <> "" Then
+            Do While NetShareFile <> ""
                 LastFileSize = 0
                 NewFileSize = -1
                 ' The file is read again until two reads in a row give the same length, one second
@@ -219,7 +223,7 @@ Partial Module PDA
                 Do While LastFileSize <> NewFileSize
                     ' Inhalt einlesen
                     NewFileSize = LastFileSize
-                    Dim FS As FileStream = New FileStream(NetSharePath & NetShareFile, FileMode.Open, FileAccess.Read)
+                    Dim FS As FileStream = New FileStream(NetSharePath & NetShareFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                     Dim BR As BinaryReader = New BinaryReader(FS)
                     ' At most 9,999,999 characters are read. UBound gives length minus one, and -1
                     ' for an empty file.
@@ -248,7 +252,8 @@ Partial Module PDA
                                & "  AND aktion = 2;")
                 End If
 
-            End If
+                NetShareFile = Dir()
+            Loop
 
             Sleep(ScanNormalPause)
 
