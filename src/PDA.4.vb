@@ -165,18 +165,21 @@ Partial Module PDA
                                 tmpDateiLaenge2 = tmpDateiLaenge
                                 ' FileShare.ReadWrite lets the device keep the file open for
                                 ' writing while it is read here.
-                                Dim objStream As New System.IO.FileStream(tmpNetShareLaufwerk & tmpCheck, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-                                Dim objReader As New System.IO.BinaryReader(objStream)
-                                tmpWertungsdatei = objReader.ReadChars(9999999)
-                                objReader.Close()
-                                objStream.Close()
+                                Using objStream As New System.IO.FileStream(tmpNetShareLaufwerk & tmpCheck, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                                    Using objReader As New System.IO.BinaryReader(objStream)
+                                        tmpWertungsdatei = objReader.ReadChars(9999999)
+                                        objReader.Close()
+                                        objStream.Close()
+                                    End Using
+                                End Using
                                 tmpDateiLaenge = UBound(tmpWertungsdatei)
                                 Call HWS.Sleep(1000)
                             Catch
-                                ' Any read error sets the pair back to 0 and -1, so the loop keeps
-                                ' trying until a read succeeds twice with the same length.
+                                ' Any read error sets the pair back to 0 and -1 and ends the loop,
+                                ' so a removed or unreadable file cannot hold the pass.
                                 tmpDateiLaenge2 = -1
                                 tmpDateiLaenge = 0
+                                Exit Do
                             Finally
                             End Try
                         Loop
@@ -270,14 +273,14 @@ Partial Module PDA
 
                         ' Older DRANOVAN_WertungDB_neu files in the device's folder are renamed with a
                         ' time prefix so they are not picked up again. A failed Move is ignored.
-                        If System.IO.File.Exists(tmpDatei) = True Then : tmpZielTxt = PocketPCRootBackup & tmpHWKennung & "\" & Now.ToString("MMddyyyy_hhmmss") & "_DRANOVAN_WertungDB_neu.txt"
+                        If System.IO.File.Exists(tmpDatei) = True Then : tmpZielTxt = PocketPCRootBackup & tmpHWKennung & "\" & Now.ToString("MMddyyyy_HHmmss") & "_DRANOVAN_WertungDB_neu.txt"
                             Call LogfileSchreiben("NSS", "Datei gefunden und renamed: " & tmpZielTxt, tmpLWJ.ToString, "", Aktuell.Nr, Aktuell.Zeile, Aktuell.Runde, tmpTanzAbgeschlossen)
                             Try
                                 System.IO.File.Move(tmpDatei, tmpZielTxt)
                             Catch
                             End Try
                         End If
-                        If System.IO.File.Exists(tmpDateiNeuLock) = True Then : tmpZielLock = PocketPCRootBackup & tmpHWKennung & "\" & Now.ToString("MMddyyyy_hhmmss") & "_DRANOVAN_WertungDB_neu.lock"
+                        If System.IO.File.Exists(tmpDateiNeuLock) = True Then : tmpZielLock = PocketPCRootBackup & tmpHWKennung & "\" & Now.ToString("MMddyyyy_HHmmss") & "_DRANOVAN_WertungDB_neu.lock"
                             Call LogfileSchreiben("NSS", "Datei gefunden und renamed: " & tmpZielLock, tmpLWJ.ToString, "", Aktuell.Nr, Aktuell.Zeile, Aktuell.Runde, tmpTanzAbgeschlossen)
                             Try
                                 System.IO.File.Move(tmpDateiNeuLock, tmpZielLock)
