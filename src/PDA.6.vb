@@ -376,7 +376,7 @@ WertungDbLesen002:
         intZaehler = 0
 
         ' Only rows flagged in column 0 are processed, so gaps in start numbers are skipped.
-        For intStartnummer = 1 To intMaxStartnummer + 1
+        For intStartnummer = 1 To intMaxStartnummer
 
             If Wertung(intStartnummer, 0) = 1 Then
 
@@ -533,9 +533,11 @@ WertungDbLesen002:
                         'Unterschied: hier gibt es nur so viel Wertungen je Paar, wie auch Tänze getanzt werden
                         'also mit der Wertungszahl in der Schleife gehen!
 
-                        For intTanz = 1 To lngAnzahlTaenze
+                        For intTanz = 1 + lngTanzOffset To lngAnzahlTaenze + lngTanzOffset
 
-                            strSQL = strSQL & Wertung(intStartnummer, intTanz) & ", "
+                            If Wertung(intStartnummer, intTanz) <> 0 Then
+                                strSQL = strSQL & Wertung(intStartnummer, intTanz) & ", "
+                            End If
 
                         Next intTanz
 
@@ -609,10 +611,12 @@ DateienSchliessen:
         If xArt = 2 Then
 
             Call SeqFileClose(myFileNr1)
+            myFileNr1 = 0
 
         End If
 
         Call SeqFileClose(myFileNr)
+        myFileNr = 0
 
         ' *****************************************************
         ' *  Die ursprüngliche Datei umsortieren:             *
@@ -684,6 +688,10 @@ DateienSchliessen:
         ' *  Kennzeichnen der bearbeiteten Wertungen in Turnier_WR_Aktion            *
         ' *                                                                          *
         ' ****************************************************************************
+
+        xIPAdresse = Replace(xIPAdresse, "\", "\\")
+        xAkkuStatus = Replace(xAkkuStatus, "\", "\\")
+        xMemory = Replace(xMemory, "\", "\\")
 
         If lngAnzahlTaenze <= xTanzAbgeschlossen Then
 
@@ -793,6 +801,8 @@ Datei_nicht_gefunden:
             End If
 
             Call DoMsg(31079, "Einlesen der Wertungen aus Klartext-Datei / gesamte Einleseroutine")
+            If myFileNr1 <> 0 Then Call SeqFileClose(myFileNr1)
+            If myFileNr <> 0 Then Call SeqFileClose(myFileNr)
 
             Resume FileEnde
         End If
@@ -802,10 +812,12 @@ Datei_nicht_gefunden:
 
         If Not lngErgebnis = DialogResult.Yes Then
             Call DoMsg(31079, "Einlesen der Wertungen für aktuelle Karte")
+            If myFileNr1 <> 0 Then Call SeqFileClose(myFileNr1)
+            If myFileNr <> 0 Then Call SeqFileClose(myFileNr)
             Resume FileEnde
         End If
 
-        If System.IO.File.Exists(System.IO.Path.GetPathRoot(myDateiname2)) Then
+        If myDateiname2 <> "" AndAlso System.IO.File.Exists(myWDatei) AndAlso Not System.IO.File.Exists(myDateiname2) Then
             System.IO.File.Move(myWDatei, myDateiname2)
         End If
 
@@ -833,6 +845,8 @@ Datei_nicht_gefunden:
         Else
 
             lngErgebnis = DoMsg(31087, myWDatei)
+            If myFileNr1 <> 0 Then Call SeqFileClose(myFileNr1)
+            If myFileNr <> 0 Then Call SeqFileClose(myFileNr)
 
             Resume FileEnde
 
