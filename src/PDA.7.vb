@@ -218,6 +218,7 @@ Partial Module PDA
         ' must stay within that range.
         ReDim Preserve TaenzeTemp(10)
 
+        If xTanzVon < 1 Then xTanzVon = 1
         xAnzTaenze = CShort(myTurnierrunden.AnzTaenze)
         xHeatAnz = CInt(xAnzHeats)
         ' With 18 or more couples, heats come from Turnier_Rundeneinteilung and #heatanzorig is 0.
@@ -366,7 +367,6 @@ Partial Module PDA
         End If
 
         'Tanzabschnitte lesen
-        If xTanzVon < 1 Then xTanzVon = 0
         If xTanzBis > myTurnierrunden.AnzTaenze Then xTanzBis = myTurnierrunden.AnzTaenze
 
         For xTanz = xTanzVon To xTanzBis
