@@ -77,8 +77,8 @@ Partial Module PDA
 
 ERR_WertungDbSchreiben:
 
-        ' Error 1 leaves the function with "". Any other error is shown, then execution resumes at
-        ' the next statement.
+        ' Error 1 leaves the function with "". Any other error is shown, then the function is left
+        ' with "".
         Select Case Err.Number
             Case 1
 
@@ -88,7 +88,9 @@ ERR_WertungDbSchreiben:
 
                 MsgBox(Err.Number & " - " & Err.Description)
 
-                Resume Next
+                If Not fs Is Nothing Then fs.Close()
+                WertungDbSchreiben = ""
+                Exit Function
         End Select
 
     End Function
@@ -339,6 +341,8 @@ ERR_WertungDbSchreiben:
             rsWR.MoveNext()
 
         End While
+
+        DbXCloseRecordset(rsWR)
 
     End Sub
 
