@@ -293,7 +293,7 @@ WEITER:
 					Case 2
 						WertSD = "Platz_" & Format(xCurrTanz, "00")
 						
-						SQLWert = "INSERT INTO Wertung ( Nr, Zeile, Runde, WRichter, Startnummer, " & WertSD & ", Tanz_str ) " & "VALUES (" & xTurnNr & ", " & xTurnZeile & ", " & xTurnRunde & ", " & xWRNr & ", " & xStartNr & ", " & currWertung_Soll & ", " & xAktTaenze & ");"
+						SQLWert = "INSERT INTO Wertung ( Nr, Zeile, Runde, WRichter, Startnummer, " & WertSD & ", Tanz_str ) " & "VALUES (" & xTurnNr & ", " & xTurnZeile & ", " & xTurnRunde & ", " & xWRNr & ", " & xStartNr & ", " & currWertung_Soll & ", '" & Replace(xAktTaenze, "'", "''") & "');"
 						
                         SeqFileWrite(n, SQLWert)
                         xPalmNr = xTurnNr
@@ -323,6 +323,7 @@ WEITER:
 WEITERVERARBEITUNG: 
 		If xArt = 2 Then
 			SeqFileClose(n)
+			n = 0
 		End If
 		
 		' File.Copy does not overwrite, so an existing copy is deleted first.
@@ -402,6 +403,7 @@ WEITERVERARBEITUNG:
 		LogfileSchreiben("WP", "Wertung einlesen PDA Art = " & Trim(CStr(xArt)), Str(xWRNr), Str(GesamtWertSD), Aktuell.Nr, Aktuell.Zeile, Aktuell.Runde, 0)
 		
 EXITPROC: 
+		If n <> 0 Then SeqFileClose(n)
 		Exit Sub
 ERRORHANDLER: 
 		Errornum = Err.Number
@@ -428,6 +430,9 @@ FEHLERPRUEFUNG:
 		End If
         ' The unreadable file is kept under the Defekt_ name. From here Pfad names the BackupWDb
         ' file, so the copies and the delete after WEITERVERARBEITUNG act on that file.
+        If System.IO.File.Exists(z2BackupSD) Then
+            System.IO.File.Delete(z2BackupSD)
+        End If
         System.IO.File.Move(Pfad, z2BackupSD)
         xKey = "PDASDKarteLaufwerk"
         xDefault = "***NICHTDEFINIERT***"
