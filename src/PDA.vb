@@ -113,8 +113,8 @@ SDKartePruefen_2:
     End Sub
 
     '- lesen welche Daten auf eine SD-Karte zurückgeschrieben werden sollen
-    Public Sub SDKarteWRDatenErmitteln(ByVal xStream As Long, ByVal xWRNr As Long, _
-                                       ByVal xWRZusatz As String)
+    Public Sub SDKarteWRDatenErmitteln(ByRef xStream As Long, ByRef xWRNr As Long, _
+                                       ByRef xWRZusatz As String)
 
         Dim xStrtext As String
         Dim xPfadName As String
