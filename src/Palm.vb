@@ -41,16 +41,16 @@ Module Palm
 		hDbName = hDbName & Chr(0) & Chr(8)
 		hDbName = hDbName & Chr(0) & Chr(0)
 		
-		' CDate parses this literal with the current culture, so the reference date follows the
-		' system's date order. Each time field is the number of seconds since that date.
-		hZeit = DateDiff(Microsoft.VisualBasic.DateInterval.Second, CDate("4.1.1904"), xErstellungsdatum)
+		' The reference date is 4 January 1904, independent of the system's date order. Each
+		' time field is the number of seconds since that date.
+		hZeit = DateDiff(Microsoft.VisualBasic.DateInterval.Second, DateSerial(1904, 1, 4), xErstellungsdatum)
 		hDbName = hDbName & Utilities.ConvertDecimalToHex(hZeit, 4)
-		hZeit = DateDiff(Microsoft.VisualBasic.DateInterval.Second, CDate("4.1.1904"), xAenderungsdatum)
+		hZeit = DateDiff(Microsoft.VisualBasic.DateInterval.Second, DateSerial(1904, 1, 4), xAenderungsdatum)
 		hDbName = hDbName & Utilities.ConvertDecimalToHex(hZeit, 4)
 		
 		' CInt(Now.ToOADate) from the caller rounds to the nearest whole day. This time therefore
 		' always lands on a midnight, and after noon it lands on the next day.
-		hZeit = DateDiff(Microsoft.VisualBasic.DateInterval.Second, CDate("4.1.1904"), Date.FromOADate(xModifikation))
+		hZeit = DateDiff(Microsoft.VisualBasic.DateInterval.Second, DateSerial(1904, 1, 4), Date.FromOADate(xModifikation))
 		hDbName = hDbName & Utilities.ConvertDecimalToHex(hZeit, 4)
 		
 		hDbName = hDbName & Chr(0) & Chr(0) & Chr(0) & "H"
@@ -237,6 +237,7 @@ Module Palm
 			End If
 
 			If hAnzahlWr = xWR Then hPDABodyDaten1 = ""
+			hHeatOld = 0
 
 			' MoveFirst on a round with no rows raises a DAO error, so the round needs at least
 			' one row.
@@ -252,6 +253,7 @@ Module Palm
 				End If
 
 				If hHeatOld <> hTanz Then
+					hHeatOld = hTanz
 					hFolge = 1
 				End If
 
@@ -344,6 +346,7 @@ Module Palm
 				hFolge = hFolge + 1
 
 			Loop
+			Utilities.DbXCloseRecordset(rsTu)
 
 			' Judge 1 is "A", 2 is "B", and so on. The field is the letter, a NUL and one space, 3
 			' bytes in all.
@@ -386,7 +389,7 @@ Module Palm
 
 			FilePut(FNr, hStrString1)
 
-			hPDAHeaderDaten = hPDAHeaderDaten & hString
+			hPDAHeaderDaten = hPDAHeaderDaten & hString & hStrString1
 
 			FilePut(FNr, Utilities.ConvertDecimalToHex(CInt(AnzTaenze), 4))
 			hPDAHeaderDaten = hPDAHeaderDaten & Utilities.ConvertDecimalToHex(CInt(AnzTaenze), 4)
@@ -444,6 +447,7 @@ Module Palm
 			End If
 
 			Utilities.BinaryFileClose(FNr)
+			FNr = 0
 
 			' For 99, every judge is marked; otherwise only the chosen one. The round row gets
 			' aktion 1 and each dance 1..AnzTaenze gets aktion 2. An insert runs only when the
@@ -492,7 +496,8 @@ Err_DatenAbrufen:
 			Case 1
 			Case Else
 				MsgBox(Err.Description)
-				Resume
+				If FNr <> 0 Then Utilities.BinaryFileClose(FNr)
+				Exit Function
 		End Select
 		Exit Function
 
