@@ -146,6 +146,7 @@ Module RegistryHandling
     ' Constants for type of key to access
     ' received by RegOpenKeyEx function
     Public Const KEY_ALL_ACCESS As Short = &H3F
+    Private Const KEY_READ As Integer = &H20019
     ' Options for RegCreateKeyEx function
     Public Const REG_OPTION_NON_VOLATILE As Short = 0
     ' Constants for the value type
@@ -184,7 +185,8 @@ Module RegistryHandling
         Dim hKey As Integer
         'handle of open key
 
-        'open the specified key
+        'create the key if missing, then open it
+        CreateNewKey(sKeyName, HKEY_CURRENT_USER)
         lRetVal = RegOpenKeyEx(HKEY_CURRENT_USER, sKeyName, 0, KEY_ALL_ACCESS, hKey)
 
         lRetVal = SetValueEx(hKey, sValueName, lValueType, vValueSetting)
@@ -203,7 +205,7 @@ Module RegistryHandling
         'handle of open key
 
         'open the specified key
-        lRetVal = RegOpenKeyEx(HKEY_LOCAL_MACHINE, sKeyName, 0, KEY_ALL_ACCESS, hKey)
+        lRetVal = RegOpenKeyEx(HKEY_LOCAL_MACHINE, sKeyName, 0, KEY_READ, hKey)
 
         lRetVal = QueryValueEx(hKey, sValueName, RegistryQueryValue)
         RegCloseKey(hKey)
@@ -266,7 +268,7 @@ Module RegistryHandling
                 ' number of bytes actually written.
                 lrc = RegQueryValueExString(lhKey, szValueName, 0, lType, sValue, cch)
                 If lrc = ERROR_NONE Then
-                    vValue = Left(sValue, cch)
+                    vValue = Left(sValue, cch).TrimEnd(Chr(0))
                 Else
                     vValue = Nothing
                 End If
