@@ -15,7 +15,7 @@ Module Sort
         Dim i, j, index As Object
         Dim temp As Short
 
-        For index = 1 To UBound(a) - 1
+        For index = 0 To UBound(a) - 1
             i = index
             For j = (index + 1) To UBound(a)
                 ' Each smaller element is swapped into position index at once, so after the inner
