@@ -37,7 +37,7 @@ Module String_Utilities
             Loop
             Do While (Mid(mit_tabs, abs_position, 1) = vbTab) And (abs_position < end_pos)
                 ' 1 Tab = 8 Spaces
-                shift_position = CShort((Int((abs_position + tab_position) / 8) + 1) * 8)
+                shift_position = CShort((Int((abs_position + tab_position - 1) / 8) + 1) * 8)
                 Dim I As Object
                 For I = abs_position + tab_position To shift_position
                     ohne_tabs = ohne_tabs & " "
