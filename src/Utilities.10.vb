@@ -262,13 +262,13 @@ DBOpenRecordset_Err:
         ' 2 returns Nothing and 3 ends the program.
         Action = DatenbankFehler(Err.Number, myRst, xDb, xName, xType, xFenster, xIndex)
         ' Wdh counts every failure. After more than 10 of them a No answer (7) can turn a retry
-        ' (Action 0) into an exit, with a database check started first. A second No ends the
-        ' program.
+        ' (Action 0) into an exit, with a database check started first. Yes to the question
+        ' "Programm beenden?" then ends the program.
         If Wdh > 10 Then
             If DoMsg(31051, "Mehr als 10 Versuche in [DbXOpenRecordset] " & Fenster, "") = 7 And Action = 0 Then
                 Action = 2
                 frmDRANOVAN.mnuDbPruefen.PerformClick()
-                If DoMsg(31090, "", "") = 7 And Action = 0 Then Action = 3
+                If DoMsg(31090, "", "") = 6 Then Action = 3
             End If
         End If
         Select Case Action
