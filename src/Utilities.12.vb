@@ -64,7 +64,7 @@ hell:
         Loop
         ' A dot counts only within the last five characters, so the extension is at most three
         ' letters. "C:\x\brief.txt" gives "brief".
-        punkt = InStr(Len(Dateiname) - 4, Dateiname, ".")
+        punkt = InStr(Math.Max(1, Len(Dateiname) - 4), Dateiname, ".")
         If punkt = 0 Then
             punkt = Len(Dateiname) + 1
         End If
@@ -129,7 +129,7 @@ hell:
             Dim Anz As Object
             Anz = 0
             For i = 1 To Len(Vollzeile)
-                If Mid(Vollzeile, i, 1) = TZ Then
+                If Mid(Vollzeile, i, Len(TZ)) = TZ Then
                     Anz = Anz + 1
                 ElseIf Mid(Vollzeile, i, 1) = TZ2 Then
                     Anz = Anz + 1
@@ -142,7 +142,7 @@ hell:
         End If
         ' "\\\" is the result for "field not found" here and in ExtractZeile; callers compare
         ' against it.
-        If AnzTZ = 0 Then
+        If AnzTZ <= 0 Then
             ExtractFldFromStr = "\\\"
             Exit Function
 
@@ -243,7 +243,7 @@ hell:
         Loop
         If Zeile < gewZeile Then
             If Zeile = gewZeile - 1 And Len(MemoFeld) - ende > 0 Then
-                ExtractZeile = Right(MemoFeld, Len(MemoFeld) - ende - 1)
+                If ende = 0 Then ExtractZeile = MemoFeld Else ExtractZeile = Right(MemoFeld, Len(MemoFeld) - ende - 1)
             Else
                 ExtractZeile = "\\\"
             End If
@@ -274,7 +274,6 @@ hell:
 
         For i = My.Application.OpenForms.Count - 1 To 0 Step -1
             If My.Application.OpenForms.Item(i).Name = xName And My.Application.OpenForms.Item(i).Focused = True Then
-                MessageBox.Show(xName & " ist enabled.", "DRANOVAN")
                 FensterFocused = True
                 Exit For
             End If
