@@ -82,7 +82,6 @@ Partial Module Utilities
                     xCtl.Font = VB6.FontChangeBold(xCtl.Font, FontCommand.bold)
                     xCtl.Font = VB6.FontChangeItalic(xCtl.Font, FontCommand.italic)
                     xCtl.Width = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(xCtl.Width) * FontCommand.FontFaktor)
-                    xCtl.Width = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(xCtl.Width) * FontCommand.FontFaktor)
 
                 Case "TextBox"
                     xCtl.Font = VB6.FontChangeName(xCtl.Font, FontCommand.name)
