@@ -44,7 +44,7 @@ Partial Module Utilities
                 i = i + 1
             End If
         Loop
-        Return CDbl(xneu)
+        Return Val(xneu)
 
     End Function
 
@@ -122,7 +122,7 @@ Partial Module Utilities
         'Übergabewerte = sh. Parameterliste,
         'xZeile:  Originalzeichenfolge
 
-        Dim i As Short, y As Integer
+        Dim i As Short, y As Integer, p As Integer
         Dim yzeile As String
 
         'fehlende Anzahl wird durch 1 oder 9999 ersetzt
@@ -134,14 +134,16 @@ Partial Module Utilities
         yzeile = xZeile
 
         i = 1
+        p = 1
         Do While i <= xAnz
-            ' Each pass searches from the start of the already changed string, not after the last
-            ' replacement.
-            y = InStr(yzeile, xAlt)
+            ' Each pass searches from the start of the already changed string, or after the last
+            ' inserted text when that text itself contains xAlt.
+            y = InStr(p, yzeile, xAlt)
             If y > 0 Then
                 ' Keeps the part after the match. For "a,b" with "," replaced, y = 2 and Right
                 ' takes 3 - 2 - 1 + 1 = 1 character, "b".
                 yzeile = VB.Left(yzeile, y - 1) & xNeu & VB.Right(yzeile, Len(yzeile) - y - Len(xAlt) + 1)
+                If InStr(xNeu, xAlt) > 0 Then p = y + Len(xNeu)
             Else
                 'Cautel gegen Endlosschleife
                 xAnz = 0
@@ -355,16 +357,18 @@ Partial Module Utilities
             Exit Sub
         End If
 
-        ' Each piece ends after the last space or comma at or before position RRand, and that
+        ' Each piece ends after the last space or comma at or before position RRand (or at RRand
+        ' when there is none), and that
         ' break character stays at the end of the written line. Text is ByRef, so the caller's
         ' string is shortened here.
         Do While Len(Text) > RRand
             X = RRand
 
             'Returnwerte suchen
-            Do While Not Mid(Text, X, 1) = " " And Not Mid(Text, X, 1) = ","
+            Do While X > 0 AndAlso Not Mid(Text, X, 1) = " " AndAlso Not Mid(Text, X, 1) = ","
                 X = X - 1
             Loop
+            If X = 0 Then X = RRand
             'Text bis zum Backspace-Zeichen schreiben
             SeqFileWrite(FH, Left(Text, X))
 
@@ -391,12 +395,23 @@ Partial Module Utilities
         ' 3.10.
         tmp = VB6.Format(V And 255, "") + "." & VB6.Format(V \ 256, "00") & CR
 
-        If ((Flags And WF_CPU286) <> 0) Then tmp = tmp & "286er" & CR
-        If ((Flags And WF_CPU386) <> 0) Then tmp = tmp & "386er" & CR
-        If ((Flags And WF_CPU486) <> 0) Then tmp = tmp & "486er" & CR
+        If ((Flags And WF_CPU286) <> 0) Then
+            tmp = tmp & "286er" & CR
+        ElseIf ((Flags And WF_CPU386) <> 0) Then
+            tmp = tmp & "386er" & CR
+        ElseIf ((Flags And WF_CPU486) <> 0) Then
+            tmp = tmp & "486er" & CR
+        Else
+            tmp = tmp & CR
+        End If
 
-        If ((Flags And WF_STANDARD) <> 0) Then tmp = tmp & " Standard Modus" & CR
-        If ((Flags And WF_ENHANCED) <> 0) Then tmp = tmp & " Enhanced Modus" & CR
+        If ((Flags And WF_STANDARD) <> 0) Then
+            tmp = tmp & " Standard Modus" & CR
+        ElseIf ((Flags And WF_ENHANCED) <> 0) Then
+            tmp = tmp & " Enhanced Modus" & CR
+        Else
+            tmp = tmp & CR
+        End If
         If ((Flags And WF_80x87) <> 0) Then
             tmp = tmp & "vorhanden" & CR
         Else
@@ -412,14 +427,17 @@ Partial Module Utilities
             If SystemHeapInfo(Sysinfo) <> 0 Then
                 tmp = tmp & VB6.Format(Sysinfo.wUserFreePercent, "") & "%" & CR
                 tmp = tmp & VB6.Format(Sysinfo.wGDIFreePercent, "") & "%" & CR
+            Else
+                tmp = tmp & CR & CR
             End If
+        Else
+            tmp = tmp & CR & CR
         End If
 
         tmp = tmp & VB6.Format(DiskSpaceFree() \ 1024, "###,###,###") & "K"
 
-        ' Each line written to r must stay in step with the label lines built for l below. The CPU
-        ' and heap lines are conditional, so a value line can be missing or doubled and shift the
-        ' values against the labels.
+        ' Each line written to r must stay in step with the label lines built for l below. The CPU,
+        ' mode and heap blocks always write one line per label, empty when no value applies.
         r.Text = tmp
 
         tmp = "MS-Windows Version:" & CR
@@ -475,10 +493,12 @@ Partial Module Utilities
                     pName = xZuname
                 End If
             Case 4
-                If xTitel <> "" And xVorname <> "" Then
+                If xAkadTitel <> "" And xVorname <> "" Then
                     pName = xAkadTitel & " " & xVorname & " " & xZuname
                 ElseIf xVorname = "" Then
                     pName = xAkadTitel & " " & xZuname
+                Else
+                    pName = xVorname & " " & xZuname
                 End If
             Case Else
                 MsgBox("Ungültige Namensauswahl")
