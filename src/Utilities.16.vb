@@ -153,7 +153,12 @@ Partial Module Utilities
 		Dim xmlDRANOVAN As System.Xml.XmlDocument
 		
 		xmlDRANOVAN = New System.Xml.XmlDocument()
-		xmlDRANOVAN.LoadXml(jsonRespText)
+		If Not jsonRespText Is Nothing Then
+			Try
+				xmlDRANOVAN.LoadXml(jsonRespText)
+			Catch ex As System.Xml.XmlException
+			End Try
+		End If
 		
 	End Function
 	Public Function AddSlashes(ByVal sString As String) As String
