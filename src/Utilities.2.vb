@@ -146,6 +146,7 @@ DBXADDNEW_ERR:
     SQL = "SELECT MAX(" & xFeld & ") AS maxID FROM " & xRecordset & ";"  '28.01.03
     rs = DbXOpenRecordset(dbDRANOVAN, SQL, DAO.RecordsetTypeEnum.dbOpenDynaset, System.DBNull.Value, "", 0, Nothing)
     DbTblToCtl(rs, nextID, "maxID")
+    DbXCloseRecordset(rs)
     nextID = nextID + 1
 
     DbXGetNextID = nextID
@@ -240,7 +241,7 @@ DbXRepairDatabase_Err:
         Exit Sub
 
 DbXRepairDatabase_Ren:    'backup klappt nicht
-        Kill(backup)
+        Kill(dateiNameNeu)
         Exit Sub
 
 DbXRepairDatabase_Ren1:
@@ -281,7 +282,7 @@ DbXRepairDatabase_Kill:
     If tblAbk.NoMatch Then
 
       ' When there is no match and Nr is -1, an empty result is returned without a message.
-      If Nr = -1 Then
+      If IsNumeric(Nr) AndAlso Nr = -1 Then
         ergebnis = ""
       Else
         HWS.X = DoMsg(+31010, "[Abk ermitteln] " & Art & "=" & Nr)
