@@ -145,8 +145,8 @@ Partial Module Utilities
         ' zählt die Vorkommen eines Teilstrings in der übergebenen Zeile
 
         anzahl = 0
-        start = 0
         LenGesucht = Len(Gesucht)
+        start = IIf(LenGesucht > 0, 1 - LenGesucht, 0)
         Do While InStr(start + LenGesucht, Zeile, Gesucht) > 0
             ' Each new search starts LenGesucht characters after the previous match, so
             ' overlapping occurrences are counted once.
@@ -308,7 +308,7 @@ Err_Handler:
 				lngMonat = Val(Mid(CStr(DatNative), 5, 2))
 				lngJahr = Val(Mid(CStr(DatNative), 3, 2))
 				intTag = Val(Mid(CStr(DatNative), 1, 2))
-				Loesung = VB6.Format(DateSerial(intTag, lngJahr, lngMonat), "Short Date")
+				Loesung = VB6.Format(CDate(DatNative), "Short Date")
 
 		End Select
 
