@@ -68,7 +68,6 @@ Partial Module Utilities
 		Loop
 
 		xGrid.Row = 0
-		xTab.Index = xTab.Name & "_Index"
 
 		' Zeile always starts at 1; in mode 2 it maps to grid row Zeile - 1.
 		For i_tableverz = 1 To xGrid.Rows - i_tablegrid
@@ -110,6 +109,7 @@ Partial Module Utilities
 					If xDs.RecordCount > 0 Then
 						DbDsToKon(xDs, xNetto, "Nr")
 					End If
+					xDs.Close()
 					DbKonToTbl(xTab, xNetto, Var(j_tablefld))
 				Else
 					DbKonToTbl(xTab, xGrid.Text, Var(j_tablefld))
@@ -146,10 +146,20 @@ DbGridToTab_err:
 				Resume Next
 			Case 3021
 				Exit Sub
-			' Any other error is reported and the failing statement is retried.
+			' Any other error is reported and handled as chosen in the dialog.
 			Case Else
 				HWS.Action = DatenbankFehler(Err.Number, xTab, xDb, "", 97, System.DBNull.Value, "")
-				Resume
+				Select Case HWS.Action
+					Case 0
+						Resume
+					Case 1
+						Resume Next
+					Case 2
+						Exit Sub
+					Case Else
+						Err.Raise(Err.Number)
+						Exit Sub
+				End Select
 		End Select
 
 	End Sub
@@ -182,9 +192,9 @@ DbGridToTab_err:
 					xDs.Fields(xVar).Value = DateSerial(Val(Left(CStr(xKonstante), 4)), Val(Mid(CStr(xKonstante), 5, 2)), Val(Microsoft.VisualBasic.Right(CStr(xKonstante), 2)))
 				End If
 				If Len(Trim(CStr(xKonstante))) = 6 Then
-					xDs.Fields(xVar).Value = DateSerial(Val(Left(CStr(xKonstante), 2)), Val(Mid(CStr(xKonstante), 5, 2)), Val(Microsoft.VisualBasic.Right(CStr(xKonstante), 2)))
+					xDs.Fields(xVar).Value = DateSerial(Val(Left(CStr(xKonstante), 2)), Val(Mid(CStr(xKonstante), 3, 2)), Val(Microsoft.VisualBasic.Right(CStr(xKonstante), 2)))
 				End If
-				xDs.Fields(xVar).Value = Trim(CStr(xKonstante))
+				If Len(Trim(CStr(xKonstante))) <> 8 And Len(Trim(CStr(xKonstante))) <> 6 Then xDs.Fields(xVar).Value = Trim(CStr(xKonstante))
 			Case Else
 				xDs.Fields(xVar).Value = Trim(CStr(xKonstante))
 		End Select
