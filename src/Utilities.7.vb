@@ -212,6 +212,7 @@ AddFieldFehler:
                         rc = CLng(DbXExecute(db, xSQL, 64, 0, Nothing))
                     End If
                 End If
+                X = DbXCloseDatabase(db)
             Case Else
                 If Dir(DbName) = "" Then
                     db = UpgradeSupport.DAODBEngine_definst.CreateDatabase(DbName, ";LANGID=0x0409;CP=1252;COUNTRY=0")
@@ -374,9 +375,8 @@ DummyError:
                     End If
                 Next zCount
                 ' Anything outside A–Z lands in row 27. For example, "Ärger" starts with code 196,
-                ' and "1A" starts with 49. An empty string makes Asc raise an error, which goes to
-                ' the handler.
-                If Asc(Left(UCase(ZeilenPos), 1)) < 65 Or Asc(Left(UCase(ZeilenPos), 1)) > 90 Then
+                ' and "1A" starts with 49. An empty string also goes to row 27.
+                If ZeilenPos = "" OrElse Asc(Left(UCase(ZeilenPos), 1)) < 65 Or Asc(Left(UCase(ZeilenPos), 1)) > 90 Then
                     SpaltenPos = 27
                 Else
                     ' "Meier Hans" starts with M, code 77, so it goes to row 77 - 64 = 13.
