@@ -71,7 +71,7 @@ Partial Module Utilities
                     End If
                 Else
                     For i = 1 To 8
-                        If xTab.Fields("Code_" & Trim(Str(i))).Value = Trim(BedCharContent) Then
+                        If Not IsDBNull(xTab.Fields("Code_" & Trim(Str(i))).Value) AndAlso xTab.Fields("Code_" & Trim(Str(i))).Value = Trim(BedCharContent) Then
                             Gef = True
                         End If
                     Next i
@@ -319,12 +319,20 @@ ErrorHandler:
 
 
                 Next i
+            Else
+                Select Case GridVersion - 1
+                    Case 0, 1
+                        xGrid.Rows = xGrid.Rows - 1
+                        If xGrid.Rows > 0 Then xGrid.Row = xGrid.Rows - 1
+                    Case 2
+                        xGrid.RowCount = xGrid.RowCount - 1
+                End Select
             End If
             xTab.MoveNext()
             If Not xTab.EOF Then DbTblToKon(xTab, NrVal, "Nr")
             If xNr = 0 Then NrVal = xNr
         Loop
-        ' If no record passed the filter, the last appended row is removed again. A grid with one
+        ' Rows of records that fail the filter are already removed inside the loop. A grid with one
         ' row or fewer is left as it is.
         If Not Reset Then
 
