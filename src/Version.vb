@@ -81,7 +81,9 @@ Err_ReportsKopieren:
 				ReDim Preserve Reports(i + 10)
 				Resume
 			Case Else
-				Resume Next
+				Cursor.Current = System.Windows.Forms.Cursors.Default
+				MsgBox("Fehler in ReportsKopieren (" & Str(Err.Number) & ")")
+				Resume Exit_ReportsKopieren
 		End Select
 		
 		
@@ -92,6 +94,7 @@ Err_ReportsKopieren:
 		
 		Dim xSQL As String
 		Dim Version As Double
+		Dim VersionAngelegt As Boolean
 		
 		On Error GoTo ERR_TURVERSION
 		
@@ -136,9 +139,14 @@ Exit_TURVERSION: Exit Sub
 ERR_TURVERSION:
 		Select Case Err.Number
 			' Error 3011: the version table is missing, so it is created, the database is reopened
-			' and the failed statement is run again.
+			' and the failed statement is run again, once.
 			Case 3011
 				X = DbXCloseDatabase(DB)
+				If VersionAngelegt Then
+					MsgBox("Fehler in VersionCheck (" & Str(Err.Number) & ")")
+					Resume Exit_TURVERSION
+				End If
+				VersionAngelegt = True
 				Call NeueDatenbankErstellenVersion(DbName)
 				DB = DbXOpenDatabase(DbName, Nothing, "DRANOVAN", "")
 				Resume
@@ -150,8 +158,10 @@ ERR_TURVERSION:
 				DbXUpdate(tblVersion)
 				Resume
 			Case Else
-				' Any other error is skipped, and execution continues with the next statement.
-				Resume Next
+				' Any other error is reported, and the check ends.
+				MsgBox("Fehler in VersionCheck (" & Str(Err.Number) & ")")
+				If Not IsNothing(DB) Then X = DbXCloseDatabase(DB)
+				Resume Exit_TURVERSION
 		End Select
 		
 	End Sub
