@@ -202,7 +202,7 @@ Module WDSFREST
             xXML += "<division>General</division>"
             xXML += "<status>ACTIVE</status>"
             xXML += "<man>" & xMINHerr & "</man>"
-            xXML += "<customWomanName>" & xNameDame & "</customWomanName>"
+            xXML += "<customWomanName>" & System.Security.SecurityElement.Escape(xNameDame) & "</customWomanName>"
             xXML += "</couple>"
         End If
 
@@ -212,7 +212,7 @@ Module WDSFREST
             xXML += "<age>ADULT</age>"
             xXML += "<division>General</division>"
             xXML += "<status>ACTIVE</status>"
-            xXML += "<customManName>" & xNameHerr & "</customManName>"
+            xXML += "<customManName>" & System.Security.SecurityElement.Escape(xNameHerr) & "</customManName>"
             xXML += "<woman>" & xMINDame & "</woman>"
             xXML += "</couple>"
         End If
@@ -223,8 +223,8 @@ Module WDSFREST
             xXML += "<age>ADULT</age>"
             xXML += "<division>General</division>"
             xXML += "<status>ACTIVE</status>"
-            xXML += "<customManName>" & xNameHerr & "</customManName>"
-            xXML += "<customWomanName>" & xNameDame & "</customWomanName>"
+            xXML += "<customManName>" & System.Security.SecurityElement.Escape(xNameHerr) & "</customManName>"
+            xXML += "<customWomanName>" & System.Security.SecurityElement.Escape(xNameDame) & "</customWomanName>"
             xXML += "</couple>"
         End If
         xreturn = WDSFwrite(xString, xContentType, "POST", xXML, xNr, xZeile, xFNr)
@@ -341,13 +341,21 @@ Module WDSFREST
 
             ' The server's error body is read here, so the function returns that error XML rather
             ' than an empty string, and a non-empty result alone does not mean success.
-            reader = New StreamReader(ex.Response.GetResponseStream)
-            xreturn = reader.ReadToEnd
-            xXMLDoc.LoadXml(xreturn)
-            ' Only the first "code" and "message" elements of the error document are logged.
-            xcode = xXMLDoc.GetElementsByTagName("code").Item(0).InnerXml
-            xDescription = xXMLDoc.GetElementsByTagName("message").Item(0).InnerXml
-            xerror = "WDSFwrite: " & xcode & " - " & xDescription
+            If ex.Response Is Nothing Then
+                xerror = "WDSFwrite: " & ex.Message
+            Else
+                reader = New StreamReader(ex.Response.GetResponseStream)
+                xreturn = reader.ReadToEnd
+                xerror = "WDSFwrite: " & xreturn
+                Try
+                    xXMLDoc.LoadXml(xreturn)
+                    ' Only the first "code" and "message" elements of the error document are logged.
+                    xcode = xXMLDoc.GetElementsByTagName("code").Item(0).InnerXml
+                    xDescription = xXMLDoc.GetElementsByTagName("message").Item(0).InnerXml
+                    xerror = "WDSFwrite: " & xcode & " - " & xDescription
+                Catch exParse As Exception When TypeOf exParse Is XmlException OrElse TypeOf exParse Is NullReferenceException
+                End Try
+            End If
             ' The entry is logged under "WDSF-IF"/"IF-Status" with xNr and xZeile, which ties it
             ' to the caller's record.
             Call LogfileSchreiben("WDSF-IF", "IF-Status", xerror, "", xNr, xZeile, 0, 0)
