@@ -80,14 +80,17 @@ Partial Module Wertung
 		If abkAktuell <> "F" Then
 			'ArtRunde der tatsächlichen Abschlussrunde(nicht turnier_abfolge!) bestimmen
 			tblTurnierrunden.FindFirst("Nr = " & Aktuell.Nr & " AND Zeile = " & Aktuell.Zeile & " AND Runde = " & Aktuell.Runde + 1)
-			' A missing next round only produces a message. The code then goes on and reads
-			' Art_Runde from wherever the recordset stands.
+			' A missing next round produces a message and leaves the next-round abbreviation empty,
+			' as for the final round.
 			If tblTurnierrunden.NoMatch Then
 				X = DoMsg(31010, "Runde: " & Str(Aktuell.Nr) & "/" & Str(aktuell.Zeile) & "/" & Str(Aktuell.Runde), Nothing)
+				artRundeA = 0
+				abk = ""
+			Else
+				Call DbTblToKon(tblTurnierrunden, artRundeA, "Art_Runde")
+				'Abkürzung + wett bereitstellen
+				abk = AbkErmitteln(tblAbkuerzung, artRundeA, "ABK", "", "")
 			End If
-			Call DbTblToKon(tblTurnierrunden, artRundeA, "Art_Runde")
-			'Abkürzung + wett bereitstellen
-			abk = AbkErmitteln(tblAbkuerzung, artRundeA, "ABK", "", "")
 		Else
 			' The final round has no following round, so the next-round abbreviation stays empty.
 			artRundeA = 0
