@@ -29,9 +29,9 @@ Partial Module Wertung
         Do While tabMarkWertung(xVon).AnzMarks = tabMarkWertung(xMitte).AnzMarks And xVon < UBound(tabMarkWertung)
           xVon = xVon + 1
         Loop
-        ' If the walk stops at the upper bound and the last two entries are equal, the last entry
-        ' belongs to the group and is kept.
-        If xVon = UBound(tabMarkWertung) And tabMarkWertung(UBound(tabMarkWertung)).AnzMarks = tabMarkWertung(UBound(tabMarkWertung) - 1).AnzMarks Then
+        ' If the walk stops at the upper bound and the last entry equals the couple at xMitte, the
+        ' last entry belongs to the group and is kept.
+        If xVon = UBound(tabMarkWertung) And tabMarkWertung(UBound(tabMarkWertung)).AnzMarks = tabMarkWertung(xMitte).AnzMarks Then
           'kein weiterer Paar mehr vorhanden...
         Else
           xVon = xVon - 1
@@ -207,7 +207,7 @@ Partial Module Wertung
     dsTurnierteilnehmer = dbDRANOVAN.CreateDynaset(strTemp)
     ' A DAO dynaset counts only the records already visited, so MoveLast is needed before
     ' RecordCount.
-    dsTurnierteilnehmer.MoveLast()
+    If dsTurnierteilnehmer.RecordCount > 0 Then dsTurnierteilnehmer.MoveLast()
 
     ' Anzahl Paare feststellen
     AnzFinalPaare = dsTurnierteilnehmer.RecordCount()
@@ -226,7 +226,7 @@ Partial Module Wertung
     ReDim tabMarkWertung(0)
 
     ' Das ganze Dataset durchsuchen nach Paaren
-    dsTurnierteilnehmer.MoveFirst()
+    If dsTurnierteilnehmer.RecordCount > 0 Then dsTurnierteilnehmer.MoveFirst()
     xPaar = 1
     Do Until dsTurnierteilnehmer.EOF ' While not EOF
       ' Ends at the number of rows read. Index 0 of each per-couple array stays unused.
