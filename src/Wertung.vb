@@ -92,6 +92,7 @@ Partial Module Wertung
         ReDim SummestringR10(AnzFinalPaare)
         ReDim SummestringR11(AnzFinalPaare)
         ReDim PlatzGes(AnzFinalPaare)
+        ReDim FertigGes(AnzFinalPaare)
         ReDim PlatzanzahlGes(AnzFinalPaare, AnzFinalPaare)
         ReDim PaareFuerRegel11(AnzFinalPaare)
 
