@@ -134,6 +134,7 @@ Partial Friend Class frmWertungDrucken
 
         ' A judge that is not found gets an empty name and a message, and the loop goes on.
         ' WR_Name has indexes 0 to 19, so judge numbers above 19 do not fit.
+        Flaeche = Turnierklassen.Flaeche
         For WR = WertungsrichterReihenfolge To WertungsrichterAnzahl
             TurnierWertungsrichter.Nr = CInt(txtNr.Text)
             TurnierWertungsrichter.Zeile = VB6.GetItemData(cboZeile, cboZeile.SelectedIndex)
@@ -189,6 +190,8 @@ Partial Friend Class frmWertungDrucken
         ' No area set for the class: restore the wait cursor set above and leave without a
         ' message.
         If Flaeche = 0 Then
+            DbXCloseRecordset(rs_Abkuerzung)
+            DbXCloseRecordset(rsStichrunde_Teilnehmer)
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             Exit Sub
         End If
@@ -409,8 +412,9 @@ GruppenAnzahlTabelle:
                                 " AND Stichrunde = " & xRunde & _
                                 " ORDER BY Nr, Zeile, Startnummer;"
                             rsTurnier_Teilnehmer = DbXOpenRecordset(dbDRANOVAN, SQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0)
-                            rsTurnier_Teilnehmer_2 = DbXOpenRecordset(dbDRANOVAN, "Turnier_Teilnehmer", _
-                                DAO.RecordsetTypeEnum.dbOpenTable, Me, "Turnier_Teilnehmer_Index", 0)
+                            rsTurnier_Teilnehmer_2 = DbXOpenRecordset(dbDRANOVAN, "SELECT *, Paar AS Startnummer FROM Turnier_Teilnehmer WHERE Nr = " & txtNr.Text & _
+                                " AND Zeile = " & VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) & ";", _
+                                DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0)
                         End If
                     Case "GESAMT"
                         ' Paar is aliased as Startnummer so this recordset offers the same field
@@ -491,6 +495,7 @@ GruppenAnzahlTabelle:
                             ' kann variable Vorrundengröße leisten
                             DbTblToKon(rsTurnier_Teilnehmer, PlatzRunde, "Runde")
                             DbTblToKon(rsTurnier_Teilnehmer, PlatzTabelle, "Platz")
+                            DbTblToKon(rsTurnier_Teilnehmer, StichrundenTeilnehmer, "Paar")
                             DbTblToKon(rsTurnier_Teilnehmer, GesetztFuerRunde, "gesetzt_fuer_runde")
                         End If
                         ' And binds tighter than Or here. A couple counts if it reached at least
@@ -522,7 +527,7 @@ GruppenAnzahlTabelle:
                             ' set opened above.
                             rsStichrunde_Teilnehmer.FindFirst("Nr = " & txtNr.Text & _
                                 " AND Zeile = " & VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) & _
-                                " AND Startnummer = " & Startnr(Zeile))
+                                " AND Startnummer = " & StichrundenTeilnehmer)
                             If Not rsStichrunde_Teilnehmer.NoMatch Then
                                 DbTblToKon(rsStichrunde_Teilnehmer, Stichrunde, "Stichrunde")
                             Else
@@ -702,6 +707,9 @@ GruppenAnzahlTabelle:
         DbXCloseRecordset(rsStichrunde_Teilnehmer)
 
 GESAMT_Mitte:
+        If Not rs_TurnierErgebnisDruck Is Nothing Then DbXCloseRecordset(rs_TurnierErgebnisDruck)
+        If Not rsTurnier_Teilnehmer Is Nothing Then DbXCloseRecordset(rsTurnier_Teilnehmer)
+        If Not rsTurnier_Teilnehmer_2 Is Nothing Then DbXCloseRecordset(rsTurnier_Teilnehmer_2)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Exit Sub
 DB_MODUL_Err:
