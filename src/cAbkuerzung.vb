@@ -117,6 +117,7 @@ Public Class cAbkuerzung
         DbTblToKon(rsAbk, Text, "Text")
         DbTblToKon(rsAbk, Art, "Art")
         DbTblToKon(rsAbk, Text_EN, "TextEN")
+        Proc_Status = 0
         '
       End If
       '
@@ -159,6 +160,7 @@ Public Class cAbkuerzung
         DbTblToKon(rsAbk, Text, "Text")
         DbTblToKon(rsAbk, Art, "Art")
         DbTblToKon(rsAbk, Text_EN, "TextEN")
+        Proc_Status = 0
         '
       End If
       '
@@ -199,7 +201,7 @@ Public Class cAbkuerzung
       DbTblToKon(rsAbk, Text, "Text")
       DbTblToKon(rsAbk, Art, "Art")
       DbTblToKon(rsAbk, Text_EN, "TextEN")
-      ' Of the three lookups, only SeekNr sets Proc_Status to 0 when a row is found.
+      ' All three lookups set Proc_Status to 0 when a row is found.
       Proc_Status = 0
       '
     End If
