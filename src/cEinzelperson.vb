@@ -358,8 +358,7 @@ Friend Class cEinzelperson
     Public Sub SeekNr()
         Dim KlubVorname, KlubZuname As String
 
-        ' Proc_Status is not preset here. If an error other than 13 occurs before it is set, it
-        ' keeps the value from the previous call.
+        ' Proc_Status is not preset here. Any error other than 13 sets it to -9999, as in Save.
         On Error GoTo ErrHandler
 
         SQLStmt = "SELECT * FROM Einzelperson WHERE Nr = " & Nr & ";"
@@ -449,11 +448,12 @@ ExitSub:
 ErrHandler:
         ' Error 13 (type mismatch) resumes at the next statement, so a field that cannot be
         ' converted is skipped and its member keeps its previous value. Any other error leaves the
-        ' method without reporting.
+        ' method with Proc_Status set to -9999.
         Select Case Err.Number
             Case 13
                 Resume Next
         End Select
+        Proc_Status = -9999
         Resume ExitSub
 
     End Sub
