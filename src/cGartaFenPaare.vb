@@ -44,6 +44,7 @@ Class cGartaFenPaare
         ' The file is read from the data folder (DataDir) the download writes it to.
         xDateiname = DRANOVANDbName & "gartafen_paare.csv"
         hDateiNr = SeqFileOpen(xDateiname, "INPUT", "READ")
+        OePEOF = False
         ' Reads the first record right away, so the fields hold record 1 after opening. For an
         ' empty file, OePEOF is already True.
         MoveNext()
