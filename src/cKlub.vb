@@ -62,6 +62,7 @@ Friend Class cKlub
             DbTblToKon(rs, Nr, "Nr")
             DbTblToKon(rs, Vorname, "Vorname")
             DbTblToKon(rs, Zuname, "Zuname")
+            Proc_Status = 0
         End If
         DbXCloseRecordset(rs)
     End Sub
@@ -75,6 +76,7 @@ Friend Class cKlub
         Else
             DbTblToKon(rsKlub, Vorname, "Vorname")
             DbTblToKon(rsKlub, Zuname, "Zuname")
+            Proc_Status = 0
         End If
     End Sub
 
