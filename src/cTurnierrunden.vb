@@ -88,10 +88,12 @@ Friend Class cTurnierrunden
 
         If rsTurnierrunden.RecordCount = 0 Then
             Proc_Status = 1
+            DbXCloseRecordset(rsTurnierrunden)
             Exit Sub
         End If
 
         DbTblToKon(rsTurnierrunden, RundenartNr, "Art_Runde")
+        DbXCloseRecordset(rsTurnierrunden)
         rsAbkuerzung = DbXOpenRecordset(dbDRANOVAN, "Abkuerzung", DAO.RecordsetTypeEnum.dbOpenDynaset, "TRU-PalmStatusErmitteln", "")
         Rundenart = AbkErmitteln(rsAbkuerzung, RundenartNr, "ABK", TSD.SpracheAbk)
         DbXCloseRecordset(rsAbkuerzung)
@@ -137,6 +139,11 @@ Friend Class cTurnierrunden
             DbTblToKon(rsTemp, lngWR, "AnzWR")
         Else
             WertungenAnzVorhanden = 0
+            DbXCloseRecordset(rsTemp)
+            rsTemp = DbXOpenRecordset(dbDRANOVAN, "SELECT Anz_WRichter AS AnzWR FROM Turnier_Klassen WHERE Nr=" & Nr & " AND Zeile=" & Zeile & ";", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            If rsTemp.RecordCount > 0 Then
+                DbTblToKon(rsTemp, lngWR, "AnzWR")
+            End If
         End If
         DbXCloseRecordset(rsTemp)
         ' Complete means one row with Platz_01 set for every couple and judge, e.g. 12 couples × 5
@@ -247,6 +254,7 @@ Friend Class cTurnierrunden
         If rsTurnierrunden.RecordCount = 0 Then
             ' Proc_Status is 0 when the row was found.
             Proc_Status = 1 'satz nicht gefunden
+            DbXCloseRecordset(rsTurnierrunden)
             Exit Sub
         End If
 
@@ -315,6 +323,8 @@ Friend Class cTurnierrunden
         rsTurnierrunden = DbXOpenRecordset(dbDRANOVAN, SQLStmt, DAO.RecordsetTypeEnum.dbOpenDynaset)
         If rsTurnierrunden.RecordCount = 0 Then
             Proc_Status = 1
+            DbXCloseRecordset(rsTurnierrunden)
+            DbXCloseRecordset(rsAbkuerzung)
             Exit Sub
         End If
 
@@ -377,6 +387,7 @@ Friend Class cTurnierrunden
         objTurnierklasse.SeekNr()
         If objTurnierklasse.Proc_Status = 1 Then
             Proc_Status = 1
+            DbXCloseRecordset(rsAbkuerzung)
             Exit Sub
         End If
         MaxPaareProHeat = objTurnierklasse.AnzPaareHeatMax
@@ -468,6 +479,8 @@ Friend Class cTurnierrunden
         rsTemp = DbXOpenRecordset(dbDRANOVAN, SQLStmt, DAO.RecordsetTypeEnum.dbOpenSnapshot)
         If rsTemp.RecordCount > 0 Then
             DbTblToKon(rsTemp, WertungenAnzVorhanden, "AnzWertungen")
+        Else
+            WertungenAnzVorhanden = 0
         End If
         DbXCloseRecordset(rsTemp)
 
