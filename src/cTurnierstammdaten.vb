@@ -85,10 +85,10 @@ Friend Class cTurnierstammdaten
         rsTurnierstammdaten = DbXOpenRecordset(dbDRANOVAN, SQLStmt, DAO.RecordsetTypeEnum.dbOpenSnapshot)
         If rsTurnierstammdaten.RecordCount > 0 Then
             DbTblToKon(rsTurnierstammdaten, rctemp, "NrNeu")
-            ' If the value read is 0, numbering starts at 1.
-            If rctemp = 0 Then rctemp = 1
+            ' If the value read is 0, numbering starts at the range start.
+            If rctemp = 0 Then rctemp = MinSatzNr
         Else
-            rctemp = 1
+            rctemp = MinSatzNr
         End If
         DbXCloseRecordset(rsTurnierstammdaten)
 
@@ -185,6 +185,8 @@ Friend Class cTurnierstammdaten
 
         End If
 
+        DbXCloseRecordset(rsTurnierstammdaten)
+
     End Sub
 
     Sub SeekNr()
@@ -244,12 +246,14 @@ Friend Class cTurnierstammdaten
 
         DbXCloseRecordset(rsAbkuerzung)
 
-        ' Grouped by Nr, this returns no row for a tournament without classes, so MaxZeile then
-        ' keeps its previous value.
+        ' Grouped by Nr, this returns no row for a tournament without classes, so MaxZeile is
+        ' then set to 0.
         SQLStmt = "SELECT Nr, Max(Zeile) AS Max_von_Zeile From Turnier_Klassen GROUP BY Nr HAVING Nr=" & CStr(Nr) & ";"
         rsTurnierklassen = DbXOpenRecordset(dbDRANOVAN, SQLStmt, DAO.RecordsetTypeEnum.dbOpenSnapshot)
         If rsTurnierklassen.RecordCount > 0 Then
             DbTblToKon(rsTurnierklassen, MaxZeile, "Max_von_Zeile")
+        Else
+            MaxZeile = 0
         End If
         DbXCloseRecordset(rsTurnierklassen)
 
