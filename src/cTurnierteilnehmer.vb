@@ -103,6 +103,8 @@ Friend Class cTurnierteilnehmer
     ''' </summary>
     Public Sub Save()
 
+        Dim hFehler As Boolean
+
         On Error GoTo L0
 
         Proc_Status = -9999
@@ -170,7 +172,7 @@ Friend Class cTurnierteilnehmer
 
         DbXUpdate(rsTurnierteilnehmer)
 
-        Proc_Status = 0
+        If Not hFehler Then Proc_Status = 0
 
         DbXCloseRecordset(rsTurnierteilnehmer)
         Exit Sub
@@ -180,6 +182,7 @@ L0:
 
             Case Else
                 MessageBox.Show("[cTurnierteilnehmer_Save]: " & Err.Number & ": " & Err.Description)
+                hFehler = True
                 Resume Next
         End Select
 
@@ -265,6 +268,7 @@ L0:
             DbTblToKon(rsTurnierteilnehmer_Runde, Paar, "Paar")
         Else
             Status = 99
+            DbXCloseRecordset(rsTurnierteilnehmer_Runde)
             Exit Sub
         End If
 
@@ -343,6 +347,7 @@ L0:
             DbTblToKon(rsTurnierteilnehmer_Runde, Paar, "Paar")
         Else
             Status = 99
+            DbXCloseRecordset(rsTurnierteilnehmer_Runde)
             Exit Sub
         End If
 
@@ -358,6 +363,8 @@ L0:
     ''' up equal to Status.
     ''' </summary>
     Public Sub SeekNrDirekt()
+
+        Dim hFehlerNr As Integer
 
         On Error GoTo L0
 
@@ -430,10 +437,12 @@ L0:
 
 
         DbXCloseRecordset(rsTurnierteilnehmer)
+        If hFehlerNr <> 0 Then Status = hFehlerNr
         Proc_Status = Status
         Exit Sub
 L0:
         MessageBox.Show("[Turnierteilnhmer.SeekNrDirekt]: " & Err.Number & ": " & Err.Description)
+        hFehlerNr = Err.Number
         Resume Next
     End Sub
 
