@@ -7,7 +7,9 @@ Friend Class frmAblaufErstellen
         Dim hTCl As New cTurnierklassen
         hNr = Aktuell.Nr
         With Me.grdKlassen
-            .ColWidth(0) = grdKlassen.Width - 100
+            Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                .ColWidth(0) = CInt(grdKlassen.Width * 1440 / g.DpiX) - 100
+            End Using
             Dim SQL As String = "SELECT Zeile FROM Turnier_Klassen WHERE Nr = " & Aktuell.Nr & " ORDER BY Zeile;"
             RsTCL = Utilities.DbXOpenRecordset(dbDRANOVAN, SQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, Nothing, 0, Nothing)
             ' On an empty result EOF is already True, so the loop is skipped.
@@ -29,6 +31,7 @@ Friend Class frmAblaufErstellen
                 .CtlText = Allgemeines.TurnierklasseBezeichnung(hNr, hZeile, "B")
                 RsTCL.MoveNext()
             Loop
+            RsTCL.Close()
         End With
 
     End Sub
