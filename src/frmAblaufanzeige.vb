@@ -14,8 +14,9 @@ Friend Class frmAblaufanzeige
 		objTTeilnehmer.Zeile = Aktuell.Zeile
 		objTTeilnehmer.Runde = Aktuell.Runde
 		objTTeilnehmer.FindFirst()
-		' Status 99 means no record was found, so for a round with no couples the label keeps its
-		' previous text.
+		Me.lblAnzeige.Text = ""
+		' Status 99 means no record was found, so for a round with no couples the label stays
+		' empty.
 		If objTTeilnehmer.Status <> 99 Then
 			Me.lblAnzeige.Text = CStr(objTTeilnehmer.Paar) & " - " & objTTeilnehmer.NamePaar
 			Do While objTTeilnehmer.Status <> 99
