@@ -378,6 +378,8 @@ Err_Execute:
         rsTurnierklassen = DbXOpenRecordset(dbDRANOVAN, sqlAutoablauf, DAO.RecordsetTypeEnum.dbOpenDynaset, Me)
         If rsTurnierklassen.RecordCount = 0 Then
             HWS.X = DoMsg(cnsFehlerNr31010, "Turnierklassen")
+            DbXCloseRecordset(rsTurnierklassen)
+            DbXCloseRecordset(rsAbkuerzung)
         Else
             DbTblToKon(rsTurnierklassen, Alter, "Alter")
             DbTblToKon(rsTurnierklassen, Klasse, "Klasse")
@@ -398,6 +400,8 @@ Err_Execute:
             rsTurnierrunden = DbXOpenRecordset(dbDRANOVAN, sqlAutoablauf, DAO.RecordsetTypeEnum.dbOpenDynaset, Me)
             If rsTurnierrunden.RecordCount = 0 Then
                 HWS.X = DoMsg(cnsFehlerNr31010, "Turnierrunden")
+                DbXCloseRecordset(rsTurnierrunden)
+                DbXCloseRecordset(rsAbkuerzung)
             Else
                 DbTblToKon(rsTurnierrunden, RArtNr, "Art_Runde")
                 DbXCloseRecordset(rsTurnierrunden)
