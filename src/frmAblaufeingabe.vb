@@ -62,6 +62,7 @@ Friend Class frmAblaufeingabe
                 DS = New DataSet
                 Me.DA.Fill(DS)
             Case Else
+                Connection = New OleDb.OleDbConnection(Me.strConnection)
                 DA_OleDb = New OleDb.OleDbDataAdapter(strSQL, Connection)
                 DS = New DataSet
                 DA_OleDb.Fill(DS)
