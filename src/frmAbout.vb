@@ -10,7 +10,11 @@ Friend Class frmAbout
         ' Runs whatever path the registry holds for the system information tool, minimized with
         ' focus.
         Ret = RegistryHandling.RegistryQueryValue("Software\Microsoft\shared tools\MSINFO", "Path")
-		Shell(Ret, AppWinStyle.MinimizedFocus)
+		If String.IsNullOrEmpty(Ret) Then
+			MsgBox("Systeminformationen sind nicht verfügbar.", MsgBoxStyle.Exclamation)
+		Else
+			Shell(Ret, AppWinStyle.MinimizedFocus)
+		End If
 	End Sub
 	
 	Private Sub frmAbout_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
