@@ -71,9 +71,10 @@ Public Class frmAnzeigetafel
                             Exit Do
                     End Select
                 Loop
-                Call SeqFileClose(hDateiHandle)
             Catch
+                Exit Sub
             Finally
+                Call SeqFileClose(hDateiHandle)
             End Try
 
             ' The fixed board 003 is made topmost before the selected board, so the selected
