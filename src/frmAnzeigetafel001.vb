@@ -274,15 +274,15 @@ Public Class frmAnzeigetafel001
         '------------------------- Start-Zeile
         gridAnzeige2.CurrentCell = gridAnzeige2.Item(GridSpalten, 0)
 
-        ' If this setting gives an empty string, GetFileInfo throws here. This line and the open
-        ' are outside the Try, so the error leaves Load.
+        ' If this setting gives an empty string, GetFileInfo throws. It sits inside the Try, so
+        ' the Catch below shows the error and Load goes on.
         hRemoteAnzeigeDateiname = PrivIniLesen("RemoteAnzeigeDateinameLokal", "", "")
-        hRADnDatumZuletzt = My.Computer.FileSystem.GetFileInfo(hRemoteAnzeigeDateiname).LastWriteTime
         hDateiHandle = SeqFileOpen(hRemoteAnzeigeDateiname, "INPUT", "READ")
 
 
         ' --- Datei lesen
         Try
+            hRADnDatumZuletzt = My.Computer.FileSystem.GetFileInfo(hRemoteAnzeigeDateiname).LastWriteTime
             Do While Not (EOF(hDateiHandle))
                 ' The inner For loops also use i, so i must be reloaded from the handle for every
                 ' record. Whatever i holds after the call becomes the handle.
@@ -386,6 +386,7 @@ Public Class frmAnzeigetafel001
                     ' the file locked while the image is in use.
                     Case "GRAFIK01"
                         If My.Computer.FileSystem.FileExists(hInhalt) Then
+                            If pbGrafik1.Image IsNot Nothing Then pbGrafik1.Image.Dispose()
                             pbGrafik1.Image = System.Drawing.Image.FromFile(hInhalt)
                             pbGrafik1.Height = pbGrafik1.Image.Height
                             pbGrafik1.Width = pbGrafik1.Image.Width
@@ -394,11 +395,12 @@ Public Class frmAnzeigetafel001
                 End Select
 
             Loop
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        Finally
             i = hDateiHandle
             SeqFileClose(i)
             hDateiHandle = i
-        Catch
-        Finally
         End Try
         '==============================================================================================
         lblTitel1.Left = lblTime1.Left + lblTime1.Width + 10
@@ -440,5 +442,9 @@ Public Class frmAnzeigetafel001
 
     End Sub
 
+    Private Sub frmAnzeigetafel001_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        ' The board is switched by Dispose, not Close, so the picture is released here.
+        If pbGrafik1.Image IsNot Nothing Then pbGrafik1.Image.Dispose()
+    End Sub
 
 End Class
