@@ -99,6 +99,7 @@ Public Class frmAnzeigetafel002
         Next
         '
         Me.hDateiHandle = SeqFileOpen(hRemoteAnzeigeDateiname, "INPUT", "READ")
+        Try
         ' Unknown keys and FORM are ignored; a repeated key overwrites the earlier value.
         While Not EOF(hDateiHandle)
             htext = SeqFileNextRecord(hDateiHandle, "")
@@ -138,6 +139,7 @@ Public Class frmAnzeigetafel002
                     ' A missing picture file is skipped; the box takes the image's pixel size, and
                     ' Image.FromFile keeps the file locked while the image is in use.
                     If My.Computer.FileSystem.FileExists(hInhalt) Then
+                        If Me.pbGrafik1.Image IsNot Nothing Then Me.pbGrafik1.Image.Dispose()
                         Me.pbGrafik1.Image = System.Drawing.Image.FromFile(Me.hInhalt)
                         Me.pbGrafik1.Height = Me.pbGrafik1.Image.Height
                         Me.pbGrafik1.Width = Me.pbGrafik1.Image.Width
@@ -146,10 +148,17 @@ Public Class frmAnzeigetafel002
                 Case Else
             End Select
         End While
-        SeqFileClose(hDateiHandle)
+        Finally
+            SeqFileClose(hDateiHandle)
+        End Try
         ' Auf Spalte 2 positionieren:
         Me.gridAnzeige1.CurrentCell = Me.gridAnzeige1.Item(1, 0)
         '
         Me.ResumeLayout()   'um Flackern zu minimieren
+    End Sub
+
+    Private Sub frmAnzeigetafel002_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        ' The board is switched by Dispose, not Close, so the picture is released here.
+        If Me.pbGrafik1.Image IsNot Nothing Then Me.pbGrafik1.Image.Dispose()
     End Sub
 End Class
