@@ -433,13 +433,15 @@ Public Class frmAnzeigetafel004
         ' Display-Text Lesen
         '
         hRemoteAnzeigeDateiname = Utilities.PrivIniLesen("RemoteAnzeigeDateinameLokal", "", "")
-        ' These two calls sit outside the Try, so a failure to find or open the file is not caught
-        ' by the Catch below.
-        hRADnDatumZuletzt = My.Computer.FileSystem.GetFileInfo(hRemoteAnzeigeDateiname).LastWriteTime
-        hDateiHandle = Utilities.SeqFileOpen(hRemoteAnzeigeDateiname, "INPUT", "READ")
+        Dim bDateiOffen As Boolean = False
         ' An exception in any entry stops reading at that entry and is swallowed. Values set so
         ' far stay, and the positioning below still runs.
         Try
+            ' These two calls sit inside the Try, so a failure to find or open the file is caught
+            ' by the Catch below.
+            hRADnDatumZuletzt = My.Computer.FileSystem.GetFileInfo(hRemoteAnzeigeDateiname).LastWriteTime
+            hDateiHandle = Utilities.SeqFileOpen(hRemoteAnzeigeDateiname, "INPUT", "READ")
+            bDateiOffen = True
             Do While Not EOF(hDateiHandle)
                 Dim hZeile As String = Utilities.SeqFileNextRecord(hDateiHandle, "")
                 hKey = Utilities.ExtractFldFromStr(hZeile, 1, "E")    ' unbedingt "E" (Escaping) !!!
@@ -467,9 +469,9 @@ Public Class frmAnzeigetafel004
                     Case "CT1_2"
                         gridAnzeige1("CT1", 1).Value = hInhalt
                     Case "CT1_3"
-                        gridAnzeige1("CT1", 2).Value = hInhalt
+                        If gridAnzeige1.RowCount > 2 Then gridAnzeige1("CT1", 2).Value = hInhalt
                     Case "CT1_4"
-                        gridAnzeige1("CT1", 3).Value = hInhalt
+                        If gridAnzeige1.RowCount > 3 Then gridAnzeige1("CT1", 3).Value = hInhalt
                     ' The digit after the underscore picks the row, so "C1_3" gives Mid = "3" and
                     ' row index 2. A value without ";" always goes into C01 of row 0, whatever the
                     ' digit. It also widens C01 to 200 and sets columns 2 to 14 to width 0 for
@@ -488,7 +490,7 @@ Public Class frmAnzeigetafel004
                             For lY = 1 To sGridWidthOfCell
                                 Dim Wert As String
                                 Wert = Utilities.ExtractFldFromStr(hInhalt, lY, ";")
-                                If Wert = "\\\" Then
+                                If Wert = "\\\" OrElse lGridNO > gridAnzeige1.RowCount Then
                                 Else
                                     gridAnzeige1(lY, lGridNO - 1).Style.Alignment = DataGridViewContentAlignment.MiddleRight
                                     gridAnzeige1(lY, lGridNO - 1).Value = Wert
@@ -500,9 +502,9 @@ Public Class frmAnzeigetafel004
                     Case "CT2_2"
                         gridAnzeige2("CT1", 1).Value = hInhalt
                     Case "CT2_3"
-                        gridAnzeige2("CT1", 2).Value = hInhalt
+                        If gridAnzeige2.RowCount > 2 Then gridAnzeige2("CT1", 2).Value = hInhalt
                     Case "CT2_4"
-                        gridAnzeige2("CT1", 3).Value = hInhalt
+                        If gridAnzeige2.RowCount > 3 Then gridAnzeige2("CT1", 3).Value = hInhalt
                     Case "C2_1", "C2_2", "C2_3", "C2_4"
                         lGridNO = Val(Mid(hKey, 4, 1))
                         If InStr(hInhalt, ";") = 0 Then
@@ -515,7 +517,7 @@ Public Class frmAnzeigetafel004
                             For lY = 1 To sGridWidthOfCell
                                 Dim Wert As String
                                 Wert = Utilities.ExtractFldFromStr(hInhalt, lY, ";")
-                                If Wert = "\\\" Then
+                                If Wert = "\\\" OrElse lGridNO > gridAnzeige2.RowCount Then
                                 Else
                                     gridAnzeige2(lY, lGridNO - 1).Style.Alignment = DataGridViewContentAlignment.MiddleRight
                                     gridAnzeige2(lY, lGridNO - 1).Value = Wert
@@ -556,6 +558,7 @@ Public Class frmAnzeigetafel004
                     ' Image.FromFile keeps the file open while the image is in use.
                     Case "GRAFIK01"
                         If My.Computer.FileSystem.FileExists(hInhalt) Then
+                            If pbGrafik1.Image IsNot Nothing Then pbGrafik1.Image.Dispose()
                             pbGrafik1.Image = Image.FromFile(hInhalt)
                             pbGrafik1.Height = pbGrafik1.Image.Height
                             pbGrafik1.Width = pbGrafik1.Image.Width
@@ -563,10 +566,10 @@ Public Class frmAnzeigetafel004
                     Case Else
                 End Select
             Loop
-            Utilities.SeqFileClose(hDateiHandle)
         Catch
             ' Nichts tun
         Finally
+            If bDateiOffen Then Utilities.SeqFileClose(hDateiHandle)
         End Try
         '
         '
@@ -603,5 +606,10 @@ Public Class frmAnzeigetafel004
         '
         Me.ResumeLayout()
         '
+    End Sub
+
+    Private Sub frmAnzeigetafel004_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        ' The board is switched by Dispose, not Close, so the picture is released here.
+        If pbGrafik1.Image IsNot Nothing Then pbGrafik1.Image.Dispose()
     End Sub
 End Class
