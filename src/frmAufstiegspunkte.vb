@@ -46,20 +46,25 @@ Friend Class frmAufstiegspunkte
 			tblAufstiegspunkte.MoveNext()
 			' Deleting the last record leaves the cursor past the end, so step back until a
 			' current record exists again.
-			Do While tblAufstiegspunkte.EOF
+			Do While tblAufstiegspunkte.EOF And Not tblAufstiegspunkte.BOF
 				tblAufstiegspunkte.MovePrevious()
 			Loop 
+			If tblAufstiegspunkte.BOF And tblAufstiegspunkte.EOF Then
+				cmdNeu_Click(cmdNeu, New System.EventArgs())
+				Exit Sub
+			End If
 		Else
 			X = DoMsg(31009)
 		End If
 		TblAufstiegspunkteToVar()
 		Exit Sub
 L0: 
-		' Only error 3200 shows a message; any other error ends the delete silently.
+		' Error 3200 shows its own message; any other error shows the error description.
 		If Err.Number = 3200 Then
 			X = DoMsg(31025)
 			Exit Sub
 		End If
+		MsgBox(Err.Description)
 	End Sub
 	
 	Private Sub cmdNeu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNeu.Click
@@ -74,13 +79,13 @@ L0:
 		cboAlter.Focus()
 		Exit Sub
 L0: 
-		' Error 5 skips the failing statement; any other error retries the statement that raised
-		' it.
+		' Error 5 skips the failing statement; any other error shows the error description and
+		' ends the procedure.
 		Select Case Err.Number
 			Case 5
 				Resume Next
 		End Select
-		Resume 
+		MsgBox(Err.Description)
 	End Sub
 	
 	Private Sub cmdNext_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNext.Click
