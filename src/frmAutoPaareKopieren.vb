@@ -103,6 +103,7 @@ Friend Class frmAutoPaareKopieren
 							Me.grdPaare.Text = "Fehler"
 						End If
 					Next 
+					Continue For
 				End If
 				' Column 5 has width 0 and holds each couple's source Zeile. Rows from several
 				' source rows can be mixed in one grid.
@@ -217,6 +218,8 @@ Friend Class frmAutoPaareKopieren
 					' copied.
 					rcProc = DbXUpdate(rs)
 					If Not rcProc Then
+						Call DbXCloseRecordset(rsTmp)
+						Call DbXCloseRecordset(rs)
 						Exit Sub
 					End If
 				End If
@@ -277,7 +280,7 @@ Friend Class frmAutoPaareKopieren
 			.Rows = 1
 		End With
 		With rsTmp
-			.MoveFirst()
+			If Not .EOF Then .MoveFirst()
 			Do While Not .EOF
 				Me.grdPaare.Rows = Me.grdPaare.Rows + 1
 				Me.grdPaare.Row = Me.grdPaare.Rows - 1
@@ -307,6 +310,8 @@ Friend Class frmAutoPaareKopieren
 				End If
 			Loop 
 		End With
+		
+		Call DbXCloseRecordset(rsTmp)
 		
 		' The loading loop overwrites hNr from each record, so it is read again from the ini
 		' value.
