@@ -27,6 +27,7 @@ Friend Class frmBrowseDaten
         Dim Nr As Integer
         ' Column 0 of the current row holds the record number.
         grdAuswahl.Col = 0
+        If Val(grdAuswahl.CtlText) = 0 Then Exit Sub
 
         Dim mySelektion As DAO.Recordset
         mySelektion = brDB.CreateDynaset("Selektion")
@@ -260,8 +261,9 @@ FormClose_Error:
                 Do While Not EOF(Nr) And VB.Left(Temp, 1) <> "-"
                     Temp = LineInput(Nr)
                 Loop
-                Temp = LineInput(Nr)
+                If Not EOF(Nr) Then Temp = LineInput(Nr)
             End If
+            FileClose(Nr)
         End If
 
         'sucht Text und Werte, die öfter sind
