@@ -198,6 +198,7 @@ Friend Class frmCheckIn
 
         Call GridHeaderSetup(grdPaare, spZeile, "Zeile", 0, 0, System.Drawing.Color.WhiteSmoke)
 
+        lAngeklettert = glbCheckInZeile
         Select Case lAngeklettert
             ' 3. Mal Klassen nicht mehr einzeln, sondern nur entweder alle, oder Setzreihenfolge
             Case 9999, 9998
@@ -483,7 +484,7 @@ Friend Class frmCheckIn
             grdPaare.Col = spCheckedIn
             grdPaare.CellAlignment = MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter
 
-            If TN.CheckedIn And Not hCheckInAnwesend Then
+            If TN.CheckedIn And hCheckInAnwesend = 0 Then
                 grdPaare.Text = "x"
                 If TN.GesetztFuerRunde > 1 Then
                     hAnzPaareCheckedInStern = hAnzPaareCheckedInStern + 1
@@ -1073,7 +1074,7 @@ Friend Class frmCheckIn
         If glbCheckInZeile = 9996 Then
             If e.KeyData = Keys.Return Then
                 'Lade neu von der DB mit dem eingegebenen suchbegriff
-                grdPaare.Rows = 0
+                grdPaare.Rows = 1
                 ' The reload adds to the counters, so they start from zero here too.
                 hAnzPaareCheckedInStern = 0
                 hAnzPaareCheckedIn = 0
@@ -1121,6 +1122,7 @@ Friend Class frmCheckIn
             grdPaare.Col = spID
             strBundesland = grdPaare.Text
             strSuche = UCase(txtSuche.Text)
+            grdPaare.Col = spPaar
 
 
             If InStr(strNachname1, strSuche) = 0 And InStr(strNachname2, strSuche) = 0 And InStr(strKlub, strSuche) = 0 And InStr(strBundesland, strSuche) = 0 And grdPaare.Text <> "=== Ende ===" And grdPaare.Text <> "Paar" Then
@@ -1156,7 +1158,7 @@ Friend Class frmCheckIn
 
     Private Sub cmdSuchen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSuchen.Click
 
-        grdPaare.Rows = 0
+        grdPaare.Rows = 1
         ' Same reset as the other reload paths, because the load only increments.
         hAnzPaareCheckedInStern = 0
         hAnzPaareCheckedIn = 0
