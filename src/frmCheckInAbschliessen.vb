@@ -108,7 +108,7 @@ Friend Class frmCheckInAbschliessen
 		
 		' Each entry shows Zeile with its abbreviations, while its ItemData holds the Zeile used
 		' by all queries.
-		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNr.Text))))
+		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(Val(txtNr.Text))))
 		
 		ZeileWert = PrivIniLesen("Zeile", "1")
 		
@@ -134,13 +134,12 @@ Friend Class frmCheckInAbschliessen
 		Dim sql As String
 		Dim ZeileWert As String
 		Dim i As Short
-		
-		txtNr.Text = PrivIniLesen("Nr")
+		Dim gefunden As Boolean
 		
 		sql = "SELECT DISTINCTROW Turnier_Klassen.Nr, Turnier_Klassen.Zeile, AbkAlter.Abk AS AbkAlterAbk, AbkKlasse.Text AS AbkKlasseText, AbkDisziplin.Abk AS AbkDisziplinAbk" & " FROM (((Turnier_Klassen LEFT JOIN Abkuerzung AS AbkAlter ON Turnier_Klassen.Alter = AbkAlter.Nr) LEFT JOIN Abkuerzung AS AbkKlasse ON Turnier_Klassen.Klasse = AbkKlasse.Nr) LEFT JOIN Abkuerzung AS AbkTurnierart ON Turnier_Klassen.Turnierart = AbkTurnierart.Nr) LEFT JOIN Abkuerzung AS AbkDisziplin ON Turnier_Klassen.Disziplin = AbkDisziplin.Nr WHERE Turnier_Klassen.Nr = " & Val(txtNr.Text) & ";"
 		tblTurnierklassen = DbXOpenRecordset(dbDRANOVAN, sql, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "")
 		
-		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNr.Text))))
+		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(Val(txtNr.Text))))
 		
 		'   Zeile aus Ini-Datei holen:
 		ZeileWert = PrivIniLesen("Zeile", "1")
@@ -150,13 +149,14 @@ Friend Class frmCheckInAbschliessen
 		Do While i < cboZeile.Items.Count
 			If VB6.GetItemData(cboZeile, i) = CDbl(ZeileWert) Then
 				cboZeile.SelectedIndex = i
+				gefunden = True
 			End If
 			i = i + 1
 		Loop
 		
-		' After the loop i equals the item count, so a saved Zeile beyond the list selects the
-		' last row. Example: 3 rows, saved Zeile 5, index 2 is selected.
-		If CDbl(ZeileWert) > i Then
+		' After the loop i equals the item count, so a saved Zeile that is not found and lies
+		' beyond the list selects the last row. Example: 3 rows, saved Zeile 5, index 2 is selected.
+		If Not gefunden And CDbl(ZeileWert) > i Then
 			cboZeile.SelectedIndex = i - 1
 		End If
 		
