@@ -13,7 +13,10 @@ Friend Class frmCheckInEntry
         pKla = PrivIniLesen("Nr", "", "")
         pKlaMax = pKla
         rs = DbXOpenRecordset(dbDRANOVAN, "Turnier_Klassen", DAO.RecordsetTypeEnum.dbOpenTable, Me, "Turnier_Klassen_Index", 0, Nothing)
-        rs.FindFirst("Nr = " & pKla & " AND Zeile > 0")
+        Do Until rs.EOF
+            If rs.Fields("Nr").Value = pKla And rs.Fields("Zeile").Value > 0 Then Exit Do
+            rs.MoveNext()
+        Loop
         ' Ends at table end or once a row's Nr differs from the starting class, so only rows of
         ' the current class get windows.
         Do Until rs.EOF Or pKla <> pKlaMax
@@ -33,6 +36,7 @@ Friend Class frmCheckInEntry
                 DbTblToKon(rs, pKla, "Nr")
             End If
         Loop
+        rs.Close()
         glbCheckInWinState = 9999
         ' 9999 here requests the general check-in window.
         glbCheckInZeile = 9999
