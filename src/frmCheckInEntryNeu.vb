@@ -131,6 +131,7 @@ Friend Class frmCheckInEntryNeu
 
             rData.MoveNext()
         End While
+        rData.Close()
         ' With no class buttons, none of the extra buttons are added and hKlassen stays
         ' unallocated. The bottom buttons then keep their designer positions.
         If ind = 0 Then
