@@ -49,6 +49,10 @@ Partial Public Class frmCRViewer
 	
 	Private Sub frmCRViewer_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 		Logging.LogPerformanceWrite("CRViewer_FormClosed - " & strReportName, 0)
+        Dim rptAnzeige As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(crvReport.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        If rptAnzeige IsNot Nothing Then
+            rptAnzeige.Dispose()
+        End If
 
 	End Sub
 
@@ -120,6 +124,8 @@ Partial Public Class frmCRViewer
             If Not System.IO.File.Exists(strReportFileName) Then
                 MsgBox("Auch nur die Datei nicht gefunden: " & Chr(13) & Chr(10) & strReportFileName)
                 Me.Finalize()
+                rpt_Dokument.Dispose()
+                Exit Sub
             Else
                 strReportName = strReportFileName
             End If
@@ -152,13 +158,13 @@ Partial Public Class frmCRViewer
         End Try
         Try
             FormulaField = FormulaFields.Item("xTurnierbezeichnung")
-            FormulaField.Text = "'" & infTurnierstammdaten.Bezeichnung & "'"
+            FormulaField.Text = "'" & Replace(infTurnierstammdaten.Bezeichnung, "'", "''") & "'"
         Catch
         Finally
         End Try
         Try
             FormulaField = FormulaFields.Item("xTurnierzeitraum")
-            FormulaField.Text = "'" & infTurnierstammdaten.Zeitraum & "'"
+            FormulaField.Text = "'" & Replace(infTurnierstammdaten.Zeitraum, "'", "''") & "'"
         Catch
         Finally
         End Try
@@ -280,6 +286,7 @@ Partial Public Class frmCRViewer
         If Val(ReportDestination) = "1" Then
             ' Prints one copy, collated, pages 1 to 999, then closes without showing the viewer.
             rpt_Dokument.PrintToPrinter(1, True, 1, 999)
+            rpt_Dokument.Dispose()
             Close()
         Else
             crvReport.ReportSource = rpt_Dokument
@@ -328,6 +335,7 @@ Partial Public Class frmCRViewer
             Utilities.DbTblToKon(rsUrkundendefinitionen, xFeldbreite, "feldbreite")
             Utilities.DbTblToKon(rsUrkundendefinitionen, xFontschnitt, "fontschnitt")
         End If
+        Utilities.DbXCloseRecordset(rsUrkundendefinitionen)
         ' The Font constructor rejects a size of 0, so it is raised to 1.
         If nSchriftgroesse = 0 Then
             nSchriftgroesse = 1
