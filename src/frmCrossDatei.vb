@@ -25,6 +25,7 @@ Partial Friend Class frmCrossDatei
             HWS.X = DoMsg(31011, "", Nothing)
 		End If
 		For Kon = 1 To maxAnzFelder
+			grdDetail.Col = Kon - 1
 			DbTblToKon(tblDetail, grdDetail.CtlText, Feldname(Kon))
 		Next 
 	End Sub
@@ -96,11 +97,14 @@ Partial Friend Class frmCrossDatei
 		Dim Kon
 		Dim Such
 		
+		Such = xrtblNameMain & "_Zeile = 1"
 		dsLink.FindFirst(Such)
 		Do While dsLink.NoMatch = False
 			tblDetail.FindFirst("Nr = " & dsLink.Fields(xrtblNameDetail & "_Nr").Value)
 			If tblDetail.NoMatch = True Then
 				HWS.X = DoMsg(31011, "", Nothing)
+				dsLink.FindNext(Such)
+				Continue Do
 			End If
 			For Kon = 1 To maxAnzFelder
 				If Kon = 1 Then
@@ -148,6 +152,7 @@ Partial Friend Class frmCrossDatei
 				dsDetail.FindFirst(Such)
 				If dsDetail.NoMatch Then
                     HWS.X = DoMsg(31011, "", Nothing)
+                    Continue For
 				End If
 				
 				If tblLink.NoMatch Then
