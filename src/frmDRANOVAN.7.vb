@@ -295,6 +295,7 @@ Partial Friend Class frmDRANOVAN
         Else
             MinPlatz = 0
         End If
+        DbXCloseRecordset(rs)
 
         ' Printing waits until the lowest placing in the round is above zero.
         If MinPlatz > 0 Then
