@@ -122,6 +122,7 @@ Partial Friend Class frmDRANOVAN
 					locs4 = "WIRKLICH??? Zeile " & Zeile & " / Runde " & intGang & " für Wertungsrichter " & Trim(intAnzWR) & " bis " & Trim(intWR)
 				Case Else
 					MsgBox("Durch unbekannte Routine aufgerufen: " & sender.ToString)
+					Exit Sub
 			End Select
 			
 			' A single judge gets the short wording and a range gets the "bis" wording.
