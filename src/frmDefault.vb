@@ -30,6 +30,10 @@ Friend Class frmDefault
         Dim intMsgBoxReturn As Short
         Dim tblTurnier_Klassen As DAO.Recordset
 
+        If cboZeile.SelectedIndex < 0 Then
+            Exit Sub
+        End If
+
         ' Val turns empty or non-numeric text into 0, so a blank tournament number or round
         ' queries for Nr = 0 or Runde = 0 instead of failing.
         strQuery = "SELECT * FROM Turnier_Abfolge WHERE Nr = " & Val(txtNr.Text) & " AND " & "Zeile = " & Val(CStr(VB6.GetItemData(cboZeile, cboZeile.SelectedIndex))) & "  AND Runde = " & Val(txtRunde.Text) & ";"
@@ -54,6 +58,7 @@ Friend Class frmDefault
                 End If
 
             End With
+            DbXCloseRecordset(tblTurnier_Klassen)
 
         Else
 
