@@ -16,7 +16,9 @@ Friend Class frmDiashow
     Private Sub cmdStart_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdStart.Click
         ' The text is in seconds and Interval is in milliseconds, so "2.5" gives 2500; Timer
         ' rejects values below 1.
-        Timer1.Interval = CDbl(txtIntervall.Text) * 1000
+        Dim dSek As Double
+        If Not Double.TryParse(txtIntervall.Text, dSek) OrElse Not (Math.Round(dSek * 1000) >= 1) Then Exit Sub
+        Timer1.Interval = dSek * 1000
         txtIntervall.Visible = False
         lblIntervall.Visible = False
         cmdStart.Visible = False
@@ -59,12 +61,12 @@ Friend Class frmDiashow
             s = CStr(Dateiname)
             imgLogos01(I).Image = Image.FromFile(s)
 
-            I = I + 1
             If I > 0 Then
                 imgLogos01(I).Visible = False
             Else
                 imgLogos01(I).Visible = True
             End If
+            I = I + 1
 YY1:
             rsGrafik.MoveNext()
         Loop
