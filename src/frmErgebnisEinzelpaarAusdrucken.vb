@@ -26,18 +26,21 @@ Public Class frmErgebnisEinzelpaarAusdrucken
         Select Case hCMD.Name
             Case "cmdDrucken1"
                 hKlasseNr = Val(txtNr1.Text)
+                If cboZeile1.SelectedIndex < 0 Then Exit Sub
                 hZeile = Val(CStr(VB6.GetItemData(cboZeile1, cboZeile1.SelectedIndex)))
                 hStartNr = Val(txtStartnummer1.Text)
                 TTN.Paar = Val(txtStartnummer1.Text)
                 TTN.Nr = Val(txtNr1.Text)
             Case "cmdDrucken2"
                 hKlasseNr = Val(txtNr2.Text)
+                If cboZeile2.SelectedIndex < 0 Then Exit Sub
                 hZeile = Val(CStr(VB6.GetItemData(cboZeile2, cboZeile2.SelectedIndex)))
                 hStartNr = Val(txtStartnummer2.Text)
                 TTN.Paar = Val(txtStartnummer2.Text)
                 TTN.Nr = Val(txtNr2.Text)
             Case "cmdDrucken3"
                 hKlasseNr = Val(txtNr3.Text)
+                If cboZeile3.SelectedIndex < 0 Then Exit Sub
                 hZeile = Val(CStr(VB6.GetItemData(cboZeile3, cboZeile3.SelectedIndex)))
                 hStartNr = Val(txtStartnummer3.Text)
                 TTN.Paar = Val(txtStartnummer3.Text)
