@@ -43,7 +43,7 @@ Friend Class frmErgebnisFestschreiben
         rsZwerg = Utilities.DbXOpenRecordset(dbDRANOVAN, "Ergebnisse", DAO.RecordsetTypeEnum.dbOpenDynaset, System.DBNull.Value, Nothing, 0, Nothing)
 
         ' Datensätze übertragen:
-        rs.MoveFirst()
+        If Not rs.EOF Then rs.MoveFirst()
         ' Only participants with a Dame record and a matching Turnier_Runden row reach this loop,
         ' because both of those joins are inner joins.
         Do While Not rs.EOF
@@ -112,10 +112,10 @@ Friend Class frmErgebnisFestschreiben
         txtNr.Text = Utilities.PrivIniLesen("Nr", "", "")
 
 
-        ' txtNr must hold a number here. CDbl throws on empty or non-numeric text, whereas the Val
-        ' call in cmdStarten_Click yields 0. Str(12) gives " 12", and Trim makes the filter
+        ' txtNr may be empty here. Val yields 0 for empty or non-numeric text, as in
+        ' cmdStarten_Click. Str(12) gives " 12", and Trim makes the filter
         ' "Nr=12".
-        Utilities.DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNr.Text))))
+        Utilities.DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(Val(txtNr.Text))))
 
 
         stZeileAktuell = Utilities.PrivIniLesen("Zeile", "1", "")
@@ -151,9 +151,9 @@ Friend Class frmErgebnisFestschreiben
         tblTurnierklassen = Utilities.DbXOpenRecordset(dbDRANOVAN, stSql, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
 
         'ComboBox füllen:
-        txtNr.Text = Utilities.PrivIniLesen("Nr", "", "")
+        If Trim(txtNr.Text) = "" Then txtNr.Text = Utilities.PrivIniLesen("Nr", "", "")
 
-        Utilities.DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNr.Text))))
+        Utilities.DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(Val(txtNr.Text))))
 
         stZeileAktuell = Utilities.PrivIniLesen("Zeile", "1", "")
         For intZeile = 0 To cboZeile.Items.Count - 1
