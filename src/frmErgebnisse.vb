@@ -50,6 +50,7 @@ Partial Friend Class frmErgebnisse
 	
 	Private Sub cmdLoeschen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLoeschen.Click
 		
+		If Not dsErgebnisse Is Nothing Then dsErgebnisse.Close()
 		dsErgebnisse = dbDRANOVAN.CreateDynaset("Ergebnisse")
 		
 		Antwort = DoMsg(31003, "", Nothing)
@@ -58,9 +59,13 @@ Partial Friend Class frmErgebnisse
 			' end, step back so a real record is shown.
 			tblErgebnisse.Delete()
 			tblErgebnisse.MoveNext()
-			Do Until tblErgebnisse.EOF = False
+			Do Until tblErgebnisse.EOF = False Or tblErgebnisse.BOF
 				tblErgebnisse.MovePrevious()
 			Loop 
+			If tblErgebnisse.BOF And tblErgebnisse.EOF Then
+				cmdNeu_Click(cmdNeu, New System.EventArgs())
+				Exit Sub
+			End If
 		Else
 			X = DoMsg(31009, "", Nothing)
 		End If
@@ -184,6 +189,7 @@ Partial Friend Class frmErgebnisse
 		rsKlubs.Close()
 		tblAbkuerzung.Close()
 		tblTurniere.Close()
+		tblKlassen.Close()
 		
 		Exit Sub
 L0: 
