@@ -95,6 +95,7 @@ Friend Class frmExport
         Dim strVerzeichnisFTP As String
         Dim FTP As FTPClient.FTPclient
         Dim strDebugKeinDatentransfer As Integer
+        Dim blnUploadFehler As Boolean
 
         ' The offset defaults to 0, so the folder number then equals Aktuell.Nr.
         lngOffset = CInt(PrivIniLesen("OffsetNennungsDb", "0", ""))
@@ -131,12 +132,17 @@ Friend Class frmExport
         ' Dir() without an argument continues the pattern search started above. Each file is moved
         ' out of the source folder after it is handled.
         Do While strDatei <> ""
+            blnUploadFehler = False
             If strDebugKeinDatentransfer <> 1 Then
                 FTP.Upload(strZielPfad & strDatei, strVerzeichnisFTP & "/" & strAktDatei)
-                stbMeldungen01.Panels(1)._ObjectDefault = "Datei " & strAktDatei & " erfolgreich übertragen!"
+                If Not blnUploadFehler Then
+                    stbMeldungen01.Panels(1)._ObjectDefault = "Datei " & strAktDatei & " erfolgreich übertragen!"
+                End If
             End If
 
-            IO.File.Move(strZielPfad & strDatei, strVerzeichnis & strDatei)
+            If Not blnUploadFehler Then
+                IO.File.Move(strZielPfad & strDatei, strVerzeichnis & strDatei)
+            End If
 
             strDatei = Dir()
             strAktDatei = strDatei
@@ -153,6 +159,7 @@ ErrorHandler:
             Case 35764
                 Resume
         End Select
+        blnUploadFehler = True
         MsgBox(ErrorToString)
         Resume Next
 
