@@ -77,6 +77,8 @@ Friend Class frmFreieStartnummern
             DbXCloseRecordset(rsMaxPaar)
         Next x
 
+        DbXCloseRecordset(rsTeilnehmer)
+
         ' Removes every row with Nr 17457, including all rows added in the loop above.
         strSql = "DELETE FROM Turnier_Teilnehmer WHERE Nr = 17457;"
         dbDRANOVAN.Execute(strSql)
