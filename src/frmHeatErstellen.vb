@@ -223,6 +223,9 @@ Friend Class frmHeatErstellen
             If AnzheatsForce > 0 Then
                 vbRC = MessageBox.Show("ACHTUNG!!! Es existiert bereits eine Rundeneinteilung! Soll diese wirklich gelöscht werden?", "DRANOVAN", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
                 If vbRC = DialogResult.No Then
+                    Call DbXCloseRecordset(rsHeats)
+                    DbXCloseRecordset(dsTurnier)
+                    System.Windows.Forms.Cursor.Current = Cursors.Default
                     Exit Sub
                 End If
                 ' With more than ten existing heat rows, a second confirmation is needed before
@@ -230,6 +233,9 @@ Friend Class frmHeatErstellen
                 If AnzheatsForce > 10 Then
                     vbRC = MessageBox.Show("ACHTUNG!!! Datum verändert sich die Reihenfolge der Paare auf der Rundeneinteilung!", "DRANOVAN", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
                     If vbRC = DialogResult.No Then
+                        Call DbXCloseRecordset(rsHeats)
+                        DbXCloseRecordset(dsTurnier)
+                        System.Windows.Forms.Cursor.Current = Cursors.Default
                         Exit Sub
                     End If
                 End If
@@ -249,7 +255,7 @@ Friend Class frmHeatErstellen
 
         ' Muster ermitteln
         dsHeatLogik = dbDRANOVAN.CreateDynaset("SELECT * FROM Heat_Logik WHERE Muster_Nr = " & CStr(Val(Me.txtMuster.Text)))
-        dsHeatLogik.MoveFirst()
+        If Not dsHeatLogik.EOF Then dsHeatLogik.MoveFirst()
         rng2 = 1
         Do While Not dsHeatLogik.EOF
             ' Row n of the pattern belongs to dance n, so the pattern needs at least as many rows
@@ -259,8 +265,10 @@ Friend Class frmHeatErstellen
             rng2 = rng2 + 1
             dsHeatLogik.MoveNext()
         Loop
-        If rng2 = 1 Then
+        DbXCloseRecordset(dsHeatLogik)
+        If rng2 = 1 Or rng2 - 1 < AnzTaenze Then
             msserr = DoMsg(31010, "Heat-Logik", Nothing)
+            DbXCloseRecordset(dsTurnier)
             Exit Sub
         End If
         rng = rng2 - 1
@@ -270,6 +278,7 @@ Friend Class frmHeatErstellen
 
         SQLStatement = "SELECT * FROM Turnier_Teilnehmer WHERE Nr = " & CStr(lngNr) & " AND Zeile = " & CStr(xHeateinteilungZeile) & " AND Runde = " & CStr(xHeateinteilungRunde) & " ORDER BY Paar"
         dsTurnierteilnehmer = dbDRANOVAN.CreateDynaset(SQLStatement)
+        If Not dsTurnierteilnehmer.EOF Then dsTurnierteilnehmer.MoveLast()
         ' The attempt limit must be at least 1.5 times the number of couples. For example, 120
         ' couples raise it to 180.
         If dsTurnierteilnehmer.RecordCount > MaxVersuche Then
@@ -289,6 +298,7 @@ Friend Class frmHeatErstellen
                 If PaareGes(rng2) = 0 Then
                     MessageBox.Show("ACHTUNG: Paar mit Startnummer '0' gefunden, Heaterstellung wird abgebrochen!")
                     DbXCloseRecordset(dsTurnierteilnehmer)
+                    DbXCloseRecordset(dsTurnier)
                     Exit Sub
                 End If
 
@@ -298,7 +308,10 @@ Friend Class frmHeatErstellen
                 dsTurnierteilnehmer.MoveNext()
             Loop
             anzhypo = rng2 - 1
+            DbXCloseRecordset(dsTurnierteilnehmer)
         Else
+            DbXCloseRecordset(dsTurnierteilnehmer)
+            DbXCloseRecordset(dsTurnier)
             msserr = DoMsg(31065, Nothing, Nothing)
             anzhypo = 0
             Me.stbMeldung.Text = ""
@@ -501,6 +514,7 @@ Friend Class frmHeatErstellen
             ' already deleted above.
             If Versuche > MaxVersuche Then
                 msserr = DoMsg(31033, "", Nothing)
+                DbXCloseRecordset(dsTurnier)
                 Exit Sub
             End If
 
@@ -646,7 +660,7 @@ Friend Class frmHeatErstellen
         SetDefault(Me.cmdDrucken, True)
         Exit Sub
 ' Only the first error of a click is retried with Resume. Aufruf is never reset, so every later
-' error shows a message and continues with the next statement.
+' error shows a message and ends the division.
 Fehler:
         Aufruf += 1
 
@@ -655,8 +669,9 @@ Fehler:
                 Resume
         End Select
 
+        System.Windows.Forms.Cursor.Current = Cursors.Default
         MessageBox.Show("[HeatEinteilung.cmdEinteilen_Click]: " & Err.Number & ": " & Err.Description)
-        Resume Next
+        Exit Sub
 
     End Sub
 
