@@ -25,7 +25,7 @@ Friend Class frmHeatanzeige
     ''' Indices 1 to 4 stand for the logo rows; 1 marks a row holding at least one logo.
     ''' </summary>
     Private hLogoGefundenInZeile(4) As Integer        'Logo in Zeile gefunden, 1 > gefunden
-    Private hFontfaktor As Double = 1                 'Fontgröße und Veränderungsfaktor bei angezeigten Logos
+    Private hFontfaktor As Double = 0                 'Fontgröße und Veränderungsfaktor bei angezeigten Logos
     Private hKlubart As String
     Private hKlubname As String
     Private hAbkKlasse As String
