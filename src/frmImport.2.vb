@@ -143,6 +143,7 @@ Exit_:
 
             rsZiel.MoveNext()
         Loop
+        DbXCloseRecordset(rsZiel)
     End Sub
 #End Region
 End Class
