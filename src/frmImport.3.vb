@@ -268,6 +268,7 @@ Partial Friend Class frmImport
 		
 		DbXCloseRecordset(rsNennung2)
 		DbXCloseRecordset(rsNennung1)
+		dbNennung.Close()
 		
 		
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -351,6 +352,8 @@ Partial Friend Class frmImport
 			rsAkt_Nennung4.MoveNext()
 		Loop 
 		
+		DbXCloseRecordset(rsAkt_Nennung4)
+		
 	End Sub
 	
 	''' <summary>
@@ -420,6 +423,8 @@ Partial Friend Class frmImport
 			
 			rsAkt_Nennung2.MoveNext()
 		Loop 
+		
+		DbXCloseRecordset(rsAkt_Nennung2)
 		
 	End Sub
 	
