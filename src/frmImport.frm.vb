@@ -178,7 +178,7 @@ Partial Friend Class frmImport
         Do While Not GartaFenPaareImport.OePEOF
             With grdZiel
                 strZeile = Trim(GartaFenPaareImport.HerrZuname) & ", " & Trim(GartaFenPaareImport.HerrVorname)
-                If strZeile <> "" Then
+                If strZeile <> ", " Then
                     intAnzahlRecsQ = intAnzahlRecsQ + 1
                     If intAnzahlRecsQ > .Rows Then
                         .Rows = .Rows + 1
@@ -193,7 +193,7 @@ Partial Friend Class frmImport
                 End If
 
                 strZeile = Trim(GartaFenPaareImport.DameZuname) & ", " & Trim(GartaFenPaareImport.DameVorname)
-                If strZeile <> "" Then
+                If strZeile <> ", " Then
                     intAnzahlRecsQ = intAnzahlRecsQ + 1
                     If intAnzahlRecsQ > .Rows Then
                         .Rows = .Rows + 1
