@@ -56,9 +56,10 @@ Friend Class frmKlassenstart
 		tblTurnierklassen = DbXOpenRecordset(dbDRANOVAN, strQuery, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
 		
 		txtNr.Text = PrivIniLesen("Nr", "", "")
-		' CDbl throws on an empty or non-numeric saved Nr. Str puts a leading space before
+		' The combo is filled only for a numeric saved Nr, as CDbl throws on an empty or
+		' non-numeric one. Str puts a leading space before
 		' positive numbers, which Trim removes, and always writes a period as the decimal point.
-		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNr.Text))))
+		If IsNumeric(txtNr.Text) Then DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNr.Text))))
 		strZeileSichern = PrivIniLesen("Zeile", "1", "")
 		For i = 0 To cboZeile.Items.Count - 1
 			' No Exit For, so if several items match, the last one wins; the list is sorted, so
@@ -77,6 +78,7 @@ Friend Class frmKlassenstart
 		Dim strQuery As String
 		Dim i As Short
 		Dim strZeileSichern As String
+		Dim gefunden As Boolean
 		
 		strQuery = "SELECT DISTINCTROW Turnier_Klassen.Nr, Turnier_Klassen.Zeile, "
 		strQuery = strQuery & "AbkAlter.Abk AS AbkAlterAbk, "
@@ -87,15 +89,18 @@ Friend Class frmKlassenstart
 		strQuery = strQuery & "LEFT JOIN Abkuerzung AS AbkTurnierart ON Turnier_Klassen.Turnierart = AbkTurnierart.Nr) "
 		strQuery = strQuery & "LEFT JOIN Abkuerzung AS AbkDisziplin ON Turnier_Klassen.Disziplin = AbkDisziplin.Nr;"
 		tblTurnierklassen = DbXOpenRecordset(dbDRANOVAN, strQuery, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
-		txtNr.Text = PrivIniLesen("Nr", "", "")
-		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNr.Text))))
+		If txtNr.Text = "" Then txtNr.Text = PrivIniLesen("Nr", "", "")
+		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(Val(txtNr.Text))))
 		strZeileSichern = PrivIniLesen("Zeile", "1", "")
 		For i = 0 To cboZeile.Items.Count - 1
-			If GetItemData(cboZeile, i) = CDbl(strZeileSichern) Then cboZeile.SelectedIndex = i
+			If GetItemData(cboZeile, i) = CDbl(strZeileSichern) Then
+				cboZeile.SelectedIndex = i
+				gefunden = True
+			End If
 		Next i
-		' The loop leaves i at Items.Count, so a saved row number above the item count selects the
-		' last item: 5 items and saved Zeile 7 give index 4. With no items, the index becomes -1,
-		' which clears the selection.
-		If CDbl(strZeileSichern) > i Then cboZeile.SelectedIndex = i - 1
+		' The loop leaves i at Items.Count, so a saved row number that is not found and lies above
+		' the item count selects the last item: 5 items and saved Zeile 7 give index 4. With no
+		' items, the index becomes -1, which clears the selection.
+		If Not gefunden And CDbl(strZeileSichern) > i Then cboZeile.SelectedIndex = i - 1
 	End Sub
 End Class
