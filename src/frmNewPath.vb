@@ -14,8 +14,11 @@ Friend Class frmNewPath
 		' npDatei must be set before ShowDialog, because Load builds the message and the default
 		' path from it.
 		npDatei = xDatei
+		npErgebnis = Ergebnis
 		Me.ShowDialog()
-		' Ergebnis is left as passed in unless npDatei no longer equals xDatei; then it becomes 2.
+		' Ergebnis receives the result of the button pressed (left as passed in when no button
+		' set one); it becomes 2 when npDatei no longer equals xDatei.
+		Ergebnis = npErgebnis
 		If npDatei <> xDatei Then
 			Ergebnis = 2
 		End If
@@ -46,12 +49,13 @@ Friend Class frmNewPath
 		
 PfadAnlegenErrorHandling: 
 		Select Case Err.Number
-			' Every error, including 75, resumes at the next statement, so a failed MkDir still
-			' sets 1 and closes.
+			' Error 75 resumes at the next statement, so an existing path sets 1 and closes; any
+			' other error is shown and the form stays open.
 			Case 75 'Pfad existiert bereits'
 				Resume Next
 			Case Else
-				Resume Next
+				MsgBox(Err.Description)
+				Exit Sub
 		End Select
 	End Sub
 	
