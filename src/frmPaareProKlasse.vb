@@ -16,12 +16,14 @@ Friend Class frmPaareProKlasse
 		rs = dbDRANOVAN.CreateDynaset(SQLstring)
 		On Error GoTo EmptyRecordset
 		' Dynaset RecordCount counts only visited rows. With no matches this raises an error,
-		' leaving the count unchanged.
+		' and the count shows zero.
 		rs.MoveLast()
 		txtAnzahlPaare.Text = rs.RecordCount
 		rs.Close()
 		Exit Sub
 EmptyRecordset: 
+		txtAnzahlPaare.Text = "0"
+		rs.Close()
 	End Sub
 	
 	

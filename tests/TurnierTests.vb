@@ -624,10 +624,10 @@ Public Class TurnierTests
                 f.txtNr.Text = CStr(Nr) : f.txtZeile.Text = "1" : f.txtRunde.Text = "1"
                 Klick(f, "cmdErmitteln_Click")
                 Assert.Equal("2", f.txtAnzahlPaare.Text)
-                ' no couple in the round: the count stays as it was
+                ' no couple in the round: the count shows zero
                 f.txtRunde.Text = "5"
                 Klick(f, "cmdErmitteln_Click")
-                Assert.Equal("2", f.txtAnzahlPaare.Text)
+                Assert.Equal("0", f.txtAnzahlPaare.Text)
             End Sub))
     End Sub
 
