@@ -53,14 +53,27 @@ Friend Class frmPunkteLogik
 		' Only a return of 6 deletes. Any other answer shows message 31009 and keeps the record.
 		If Antwort = 6 Then
 			
-			tblPunkte_Logik.Delete()
-			' Steps off the deleted record. If it was the last one, the loop walks back until the
-			' position is on a valid record again.
-			tblPunkte_Logik.MoveNext()
-			
-			While tblPunkte_Logik.EOF
-				tblPunkte_Logik.MovePrevious()
-			End While
+			If NeuerSatz Then
+				' A record started with AddNew is not stored yet; moving to another record discards it.
+				NeuerSatz = 0
+				If tblPunkte_Logik.RecordCount > 0 Then tblPunkte_Logik.MoveFirst()
+			Else
+				tblPunkte_Logik.Delete()
+				' Steps off the deleted record. If it was the last one, the loop walks back until the
+				' position is on a valid record again.
+				If tblPunkte_Logik.RecordCount > 0 Then
+					tblPunkte_Logik.MoveNext()
+					
+					While tblPunkte_Logik.EOF
+						tblPunkte_Logik.MovePrevious()
+					End While
+				End If
+			End If
+			' An empty table goes straight into a new record, as on load.
+			If tblPunkte_Logik.RecordCount = 0 Then
+				Call cmdNeu_Click(cmdNeu, New System.EventArgs())
+				Exit Sub
+			End If
 		Else
 			X = DoMsg(31009, "", Nothing)
 		End If
@@ -94,11 +107,11 @@ L0:
 		Exit Sub
 L0: 
 		Select Case Err.Number
-			' Error 5 skips the failing statement. Any other error runs the same statement again.
+			' Error 5 skips the failing statement. Any other error is shown and the sub is left.
 			Case 5
 				Resume Next
 		End Select
-		Resume 
+		MsgBox(Err.Description)
 	End Sub
 	
 	Private Sub cmdNext_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNext.Click
