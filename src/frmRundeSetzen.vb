@@ -40,6 +40,8 @@ Friend Class frmRundeSetzen
 		turnierKlasse = New cTurnierklassen
 		turnTeilnehmer = New cTurnierteilnehmer
 		
+		If Not IsNumeric(txtRunde.Text) Then Exit Sub
+		
 		'Maussymbol in Warteposition
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 		
@@ -121,7 +123,7 @@ Friend Class frmRundeSetzen
 		End If
 		
 		' The call below needs numbers in both text boxes: CInt and CShort throw where Val would
-		' give 0. By then the updates and deletes have already run.
+		' give 0. The round is checked before any change; txtNr is not.
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		'Aktuelle Runde in Turnier_Stammdaten_Zeile merken
 		Call AktuelleRundeSchreiben(CInt(txtNr.Text), Val(VB6.GetItemData(cboZeile, cboZeile.SelectedIndex)), CShort(txtRunde.Text), StichRundeText)
@@ -169,9 +171,8 @@ Friend Class frmRundeSetzen
         SQL = "SELECT Turnier_Klassen.Nr, Turnier_Klassen.Zeile, " & "AbkAlter.Abk AS AbkAlterAbk, AbkKlasse.Text AS AbkKlasseText, AbkDisziplin.Abk AS AbkDisziplinAbk " & "FROM (((Turnier_Klassen LEFT JOIN Abkuerzung AS AbkAlter ON Turnier_Klassen.Alter = AbkAlter.Nr) " & "LEFT JOIN Abkuerzung AS AbkKlasse ON Turnier_Klassen.Klasse = AbkKlasse.Nr) " & "LEFT JOIN Abkuerzung AS AbkTurnierart ON Turnier_Klassen.Turnierart = AbkTurnierart.Nr) " & "LEFT JOIN Abkuerzung AS AbkDisziplin ON Turnier_Klassen.Disziplin = AbkDisziplin.Nr WHERE Turnier_Klassen.Nr = " & Str(Val(txtNr.Text)) & ";"
         tblTurnierklassen = DbXOpenRecordset(dbDRANOVAN, SQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
 
-        ' Unlike Load, a filter on Nr is passed here. CDbl needs txtNr to hold a number, although
-        ' the query itself uses Val.
-        Call DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & VB.Trim(Str(CDbl(txtNr.Text))))
+        ' Unlike Load, a filter on Nr is passed here. Like the query itself, it uses Val.
+        Call DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & VB.Trim(Str(Val(txtNr.Text))))
 
         DefaultZeile = PrivIniLesen("Zeile", "1", "")
         For ItemIndex = 0 To cboZeile.Items.Count - 1
