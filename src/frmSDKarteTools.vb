@@ -45,11 +45,13 @@ Public Class frmSDKarteTools
             TKL.Nr = Aktuell.Nr
             TKL.Zeile = i
             TKL.SeekNr()
-            ' Rounds of every row go into one list, e.g. two rows with 3 rounds each give
-            ' 01,02,03,01,02,03.
-            For ii = 1 To TKL.MaxRunde
-                cboRunde.Items.Add(ii.ToString("00"))
-            Next ii
+            ' Only the rounds of the first row are listed here; selecting a row refills the list
+            ' with the rounds of that row.
+            If i = 1 Then
+                For ii = 1 To TKL.MaxRunde
+                    cboRunde.Items.Add(ii.ToString("00"))
+                Next ii
+            End If
         Next i
         ' This needs at least one row and one round, or setting index 0 throws.
         cboZeile.SelectedIndex = 0
@@ -66,6 +68,18 @@ Public Class frmSDKarteTools
         cboSet.SelectedIndex = 0
         ' The drive setting is concatenated directly, so it must end with a path separator.
         txtDateiname.Text = PrivIniLesen("PDASDKarteLaufwerk", "", "") & "DRANOVAN_WertungDB.txt"
+    End Sub
+
+    Private Sub cboZeile_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboZeile.SelectedIndexChanged
+        Dim ii As Integer
+        cboRunde.Items.Clear()
+        TKL.Nr = Aktuell.Nr
+        TKL.Zeile = cboZeile.SelectedIndex + 1
+        TKL.SeekNr()
+        For ii = 1 To TKL.MaxRunde
+            cboRunde.Items.Add(ii.ToString("00"))
+        Next ii
+        If cboRunde.Items.Count > 0 Then cboRunde.SelectedIndex = 0
     End Sub
 
     Private Sub cmdWertungImportieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWertungImportieren.Click
