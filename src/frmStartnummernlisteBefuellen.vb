@@ -17,6 +17,7 @@ Partial Public Class frmStartnummernlisteBefuellen
 	
 	Private Sub frmStartnummernlisteBefuellen_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 		FensterPosSchreiben(Me)
+		DbXCloseRecordset(tblTurnierklassen)
 	End Sub
 	
     Private Sub frmStartnummernlisteBefuellen_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -29,6 +30,7 @@ Partial Public Class frmStartnummernlisteBefuellen
 		tblTurnierklassen = DbXOpenRecordset(dbDRANOVAN, "Turnier_Klassen", DAO.RecordsetTypeEnum.dbOpenTable, Me, "", 0)
 		txtNr.Text = PrivIniLesen("Nr")
         sSQL = "SELECT " & "Turnier_Klassen.Nr, " & "Turnier_Klassen.Zeile, " & "AbkAlter.Abk AS AbkAlterAbk, " & "AbkKlasse.Text AS AbkKlasseText, " & "AbkDisziplin.Abk AS AbkDisziplinAbk " & "FROM (((Turnier_Klassen " & "LEFT JOIN Abkuerzung AS AbkAlter ON Turnier_Klassen.Alter = AbkAlter.Nr) " & "LEFT JOIN Abkuerzung AS AbkKlasse ON Turnier_Klassen.Klasse = AbkKlasse.Nr) " & "LEFT JOIN Abkuerzung AS AbkTurnierart ON Turnier_Klassen.Turnierart = AbkTurnierart.Nr) " & "LEFT JOIN Abkuerzung AS AbkDisziplin ON Turnier_Klassen.Disziplin = AbkDisziplin.Nr " & "WHERE Turnier_Klassen.Nr = " & Val(txtNr.Text) & ";"
+        DbXCloseRecordset(tblTurnierklassen)
         tblTurnierklassen = DbXOpenRecordset(dbDRANOVAN, sSQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0)
 		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "")
 		
@@ -116,7 +118,13 @@ Partial Public Class frmStartnummernlisteBefuellen
                         ' Str puts a leading space before positive numbers, so the stored text
                         ' starts with a space.
                         sZusatzinfo01 = Str(trunde.Ablaufreihenfolge)
+					Else
+						sZusatzinfo01 = ""
 					End If
+				Else
+					sBewerb = ""
+					sBewerbKurz = ""
+					sZusatzinfo01 = ""
 				End If
                 ' Doubled single quotes keep names with apostrophes valid inside the SQL literal.
                 Sql = "UPDATE startnummernbasis SET bewerb = '" & Replace(sBewerb, "'", "''") & "', " & "    bewerb_kurz = '" & Replace(sBewerbKurz, "'", "''") & "', " & "    zusatzinfo01 = '" & Replace(sZusatzinfo01, "'", "''") & "' WHERE startnummer = " & tmldg.Paar & ";"
