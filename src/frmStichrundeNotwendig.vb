@@ -96,6 +96,7 @@ Friend Class frmStichrundeNotwendig
             optAllePaare.Checked = True
         End If
 
+        gridPaare.Columns.Clear()
         Dim gridPaareColumnPlatz = New System.Windows.Forms.DataGridViewTextBoxColumn
         gridPaareColumnPlatz.Name = "Platz"
         gridPaare.Columns.Add(gridPaareColumnPlatz)
@@ -216,6 +217,7 @@ Friend Class frmStichrundeNotwendig
         Next i
 
         'Liste mit allen Runden auf allen Seiten -> gridUebersicht
+        gridUebersicht.Columns.Clear()
         Dim gridUebersichtColumnRunde = New System.Windows.Forms.DataGridViewTextBoxColumn
         gridUebersichtColumnRunde.Name = "Runde"
         gridUebersicht.Columns.Add(gridUebersichtColumnRunde)
