@@ -62,6 +62,7 @@ Friend Class frmTaenze
             Call DbXExecute(dbDRANOVAN, strSQL, 64, 0, Nothing)
             ' Clearing the recordset makes frmTaenze_Load open it anew instead of keeping the one
             ' it had.
+            Call DbXCloseRecordset(tblTaenze)
             tblTaenze = Nothing
             Call frmTaenze_Load(eventSender, eventArgs)
         End If
@@ -171,6 +172,7 @@ Friend Class frmTaenze
         Me.grdTaenze.Col = 0
         ' Val turns a header cell or empty cell into 0.
         VarSatz = Val(Me.grdTaenze._Text)
+        If VarSatz = 0 Then Exit Sub
         ' The current entry is saved before jumping. If a field is empty, the save only shows a
         ' message and the jump still happens.
         Call Me.cmdSpeichern.PerformClick()
@@ -179,6 +181,7 @@ Friend Class frmTaenze
         tblTaenze.FindFirst("Nr = " & VarSatz)
         If tblTaenze.NoMatch Then
             strSQL = "SELECT * FROM taenze WHERE nr = " & VarSatz & ";"
+            Call DbXCloseRecordset(tblTaenze)
             tblTaenze = DbXOpenRecordset(dbDRANOVAN, strSQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
             tblTaenze.FindFirst("Nr = " & VarSatz)
         End If
@@ -341,6 +344,7 @@ Friend Class frmTaenze
                             " ORDER BY Taenze.Disziplin, Abkuerzung.Text, Abkuerzung_1.Text, Abkuerzung_4.Text, Taenze.Zeile; "}
                 strSQL = Join(strSQL_Extra, "")
             End If
+            Call DbXCloseRecordset(rsTaenzeliste)
         End If
         rsTaenzeliste = DbXOpenRecordset(dbDRANOVAN, strSQL, TypeOfRecordset:=DAO.RecordsetTypeEnum.dbOpenSnapshot, LetzterParameter:=Me)
         While rsTaenzeliste.EOF = False
@@ -363,5 +367,6 @@ Friend Class frmTaenze
             Call DbTblToCtl(rsTaenzeliste, Me.grdTaenze._Text, "tanz")
             rsTaenzeliste.MoveNext()
         End While
+        Call DbXCloseRecordset(rsTaenzeliste)
     End Sub
 End Class
