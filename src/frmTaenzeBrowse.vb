@@ -35,6 +35,9 @@ Friend Class frmTaenzeBrowse
         If hFormWeiteAlt <> 0 Then
             WeiteDiff = CShort(hFormWeiteAlt - hGridWeiteAlt)
             HoeheDiff = CShort(hFormHoeheAlt - hGridHoeheAlt)
+            If Me.Width - WeiteDiff <= 0 OrElse Me.Height - HoeheDiff <= 0 Then
+                Exit Sub
+            End If
             ' The grid keeps the margins recorded at the last resize and takes the rest. Example:
             ' form 600 wide, grid 569, margin 31; widening the form to 700 gives 569 * 669 / 569 =
             ' 669.
