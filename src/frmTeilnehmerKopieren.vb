@@ -246,12 +246,13 @@ Friend Class frmTeilnehmerKopieren
 	Private Sub frmTeilnehmerKopieren_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 		
 		FensterPosSchreiben(Me, Nothing)
+		DbXCloseRecordset(tblTurnierklassen)
 	End Sub
 	
 	Private Sub txtNr_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNr.TextChanged
-		' Rebuilds the source class list for the typed tournament number; CDbl needs numeric text
+		' Rebuilds the source class list for the typed tournament number; empty text counts as 0
 		' here.
-		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNr.Text))))
+		DbTableToCombo(tblTurnierklassen, cboZeile, "Zeile", "Zeile", "", "Nr=" & Trim(Str(Val(txtNr.Text))))
 	End Sub
 	
 	Private Sub txtNr_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNr.Leave
@@ -261,7 +262,7 @@ Friend Class frmTeilnehmerKopieren
 	End Sub
 	
 	Private Sub txtNrNeu_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNrNeu.TextChanged
-		DbTableToCombo(tblTurnierklassen, cboZeileNeu, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNrNeu.Text))))
+		DbTableToCombo(tblTurnierklassen, cboZeileNeu, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(Val(txtNrNeu.Text))))
 	End Sub
 	
 	Private Sub txtPaar_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtPaar.Leave
