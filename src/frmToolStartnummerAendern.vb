@@ -15,6 +15,10 @@ Friend Class frmToolStartnummerAendern
 	Private Sub cmdDurchfuehren_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDurchfuehren.Click
 		Dim Treffer As Integer
 		Dim i As Short
+		If cboZeile.SelectedIndex < 0 Then Exit Sub
+		For i = 0 To 10 - 1
+			If txtStartnummerNeu(i).Text <> "" AndAlso Not IsNumeric(txtStartnummerNeu(i).Text) Then Exit Sub
+		Next
 		' Neue Startnummer setzen als Paar > 2000
 		For i = 0 To 10 - 1
 			' Rows with an empty new number are skipped, and their count label keeps its old text.
@@ -59,8 +63,8 @@ Friend Class frmToolStartnummerAendern
 		' Combobox für Zeilen aufbauen
 		SQLStmt = "SELECT DISTINCTROW Turnier_Klassen.Nr, Turnier_Klassen.Zeile, AbkAlter.Abk AS AbkAlterAbk, AbkKlasse.Text AS AbkKlasseText, AbkDisziplin.Abk AS AbkDisziplinAbk" & " FROM (((Turnier_Klassen LEFT JOIN Abkuerzung AS AbkAlter ON Turnier_Klassen.Alter = AbkAlter.Nr)" & " LEFT JOIN Abkuerzung AS AbkKlasse ON Turnier_Klassen.Klasse = AbkKlasse.Nr)" & " LEFT JOIN Abkuerzung AS AbkTurnierart ON Turnier_Klassen.Turnierart = AbkTurnierart.Nr)" & " LEFT JOIN Abkuerzung AS AbkDisziplin ON Turnier_Klassen.Disziplin = AbkDisziplin.Nr;"
 		rsTemp = DbXOpenRecordset(dbDRANOVAN, SQLStmt, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
-		' Only class rows of the entered tournament are listed, and txtNr must hold a number here.
-		DbTableToCombo(rsTemp, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(CDbl(txtNr.Text))))
+		' Only class rows of the entered tournament are listed.
+		DbTableToCombo(rsTemp, cboZeile, "Zeile;AbkAlterAbk;AbkKlasseText;AbkDisziplinAbk", "Zeile", "", "Nr=" & Trim(Str(Val(txtNr.Text))))
 		DbXCloseRecordset(rsTemp)
 	End Sub
 End Class
