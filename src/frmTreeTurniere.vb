@@ -385,6 +385,15 @@ TTLFehler:
 		End Try
 	End Sub
 	
+	Private Sub tvwTurnierliste_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tvwTurnierliste.MouseDown
+		If e.Button = MouseButtons.Right Then
+			Dim vNode As System.Windows.Forms.TreeNode = tvwTurnierliste.GetNodeAt(e.X, e.Y)
+			If Not IsNothing(vNode) Then
+				tvwTurnierliste.SelectedNode = vNode
+			End If
+		End If
+	End Sub
+	
 	Private Sub mnuDefaultRunde_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDefaultRunde.Click
 		Call AktuelleRundeSchreiben(Val(hTreeNr), Val(hTreeZeile), Val(hTreeRunde), 1)
 	End Sub
@@ -727,9 +736,9 @@ ERRHandler_mnuZeile_Opening:
 		'+++ENDE+++
 		
 		Dim vStringTurnierklasse As String
-		' Unlike the handler above, this one has no error handler, so a missing selection raises
-		' an exception here.
-		If Not IsNothing(tvwTurnierliste.SelectedNode.Tag) Then
+		' Unlike the handler above, this one has no error handler, so a missing selection is
+		' checked here.
+		If Not IsNothing(tvwTurnierliste.SelectedNode) AndAlso Not IsNothing(tvwTurnierliste.SelectedNode.Tag) Then
 			hTreeNr = ExtractFldFromStr(tvwTurnierliste.SelectedNode.Tag.ToString, 2, Chr(85))
 			hTreeZeile = ExtractFldFromStr(tvwTurnierliste.SelectedNode.Tag.ToString, 3, Chr(85))
 			hTreeRunde = ExtractFldFromStr(tvwTurnierliste.SelectedNode.Tag.ToString, 4, Chr(85))
