@@ -63,6 +63,10 @@ Partial Friend Class frmTurnierPreiseBasis
     If Antwort = MsgBoxResult.Yes Then
       tblTurnierPreisBasis.Delete()
       tblTurnierPreisBasis.MoveNext()
+      If tblTurnierPreisBasis.RecordCount = 0 Then
+        cmdNeu_Click(cmdNeu, New System.EventArgs())
+        Exit Sub
+      End If
       ' Deleting the last record leaves EOF after MoveNext, so the code steps back until a record
       ' is current.
       While tblTurnierPreisBasis.EOF
@@ -101,12 +105,12 @@ L0:
 
 L0:
     Select Case Err.Number
-      ' Error 5 skips the failing line; any other error runs the same statement again.
+      ' Error 5 skips the failing line; any other error leaves the sub.
       Case 5
         Resume Next
     End Select
 
-    Resume
+    Exit Sub
 
   End Sub
   Private Sub cmdNext_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNext.Click
