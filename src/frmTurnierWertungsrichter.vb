@@ -72,11 +72,13 @@ Friend Class frmTurnierWertungsrichter
 		Exit Sub
 		
 LocalErr: 
-        ' 3200 is raised when related records block the delete. Only this code gets a message.
+        ' 3200 is raised when related records block the delete. Only this code gets its own message.
         Select Case Err.Number
             Case 3200
                 X = DoMsg(31025)
                 Exit Sub
+            Case Else
+                MsgBox(ErrorToString())
         End Select
 	End Sub
 	
@@ -121,13 +123,13 @@ LocalErr:
 
 LocalErr:
 
-        ' Error 5 skips the failing line. Any other error retries the same line.
+        ' Error 5 skips the failing line. Any other error is reported and ends the action.
         Select Case Err.Number
 
             Case 5
                 Resume Next
         End Select
-        Resume
+        MsgBox(ErrorToString())
 
     End Sub
 	
@@ -250,6 +252,7 @@ CheckWV:
 		If NeuerSatz Then
 			' After saving a new record the cursor moves to the last row, but only when the
 			' recordset is not empty.
+			tblTurnierWertungsrichter.Requery()
 			If tblTurnierWertungsrichter.RecordCount > 0 Then tblTurnierWertungsrichter.MoveLast(0)
 		Else
 		End If
