@@ -47,6 +47,7 @@ Partial Friend Class frmTurnierabfolge
     Dim hGridFuellenAbbrechen As Boolean = False
 
     Dim hInTimer As Boolean = False
+    Dim hTimerGestoppt As Boolean = False
     Dim hInGridFuellenStatus As Boolean = False
 
     Dim strOrt As String
@@ -92,14 +93,18 @@ Partial Friend Class frmTurnierabfolge
                 hStreamOrig = 32000
                 kriterium = "SELECT * FROM Turnier_Abfolge WHERE Nr = " & Aktuell.Nr & " ORDER BY Nr, Uhrzeit, Stream;"
                 Me.rsTurnierabfolge = DbXOpenRecordset(dbDRANOVAN, kriterium, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0, Nothing)
-                rsTurnierabfolge.MoveFirst()
+                If rsTurnierabfolge.RecordCount > 0 Then
+                    rsTurnierabfolge.MoveFirst()
+                End If
 
             Case AlleAnzeigen = True
                 Me.hStream = PrivIniLesen("Stream", "", "")
                 hStreamOrig = hStream
                 kriterium = "SELECT * FROM Turnier_Abfolge WHERE Nr = " & Aktuell.Nr & "  AND Stream = " & hStream & " ORDER BY Nr, Stream, Reihenfolge;"
                 Me.rsTurnierabfolge = DbXOpenRecordset(dbDRANOVAN, kriterium, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0, Nothing)
-                rsTurnierabfolge.MoveFirst()
+                If rsTurnierabfolge.RecordCount > 0 Then
+                    rsTurnierabfolge.MoveFirst()
+                End If
 
             Case Else
                 MsgBox("[Alle Anzeigen] - was kann noch sein ...??")
@@ -301,14 +306,14 @@ Partial Friend Class frmTurnierabfolge
                 hStreamOrig = 32000
                 strKriterium = "SELECT * FROM Turnier_Abfolge WHERE Nr = " & Aktuell.Nr & " ORDER BY Nr, Uhrzeit, Stream;"
                 Me.rsTurnierabfolge = DbXOpenRecordset(dbDRANOVAN, strKriterium, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0, Nothing)
-                rsTurnierabfolge.MoveFirst()
+                If rsTurnierabfolge.RecordCount > 0 Then rsTurnierabfolge.MoveFirst()
 
             Case True
                 Me.hStream = PrivIniLesen("Stream", "", "")
                 hStreamOrig = hStream
                 strKriterium = "SELECT * FROM Turnier_Abfolge WHERE Nr = " & Aktuell.Nr & "  AND Stream = " & hStream & " ORDER BY Nr, Stream, Reihenfolge;"
                 Me.rsTurnierabfolge = DbXOpenRecordset(dbDRANOVAN, strKriterium, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0, Nothing)
-                rsTurnierabfolge.MoveFirst()
+                If rsTurnierabfolge.RecordCount > 0 Then rsTurnierabfolge.MoveFirst()
 
             Case Else
                 MsgBox("[Alle Anzeigen] - was kann noch sein ...??")
@@ -500,6 +505,7 @@ Partial Friend Class frmTurnierabfolge
                         ' another class.
                         If tempzeilenstatus = Str(-1) Or tempzeilenstatus = "0" Or tempzeilenstatus = "" Then
                             NaechsteRundeOK = True
+                            minPaare = 0
                         Else
                             ' minPaare is taken from this class before tcTurnierKlassen is moved
                             ' to the awaited line below.
@@ -676,6 +682,10 @@ Partial Friend Class frmTurnierabfolge
                 End If
                 DbXCloseRecordset(rsPalm)
 
+                tcTurnierKlassen.Nr = hNr
+                tcTurnierKlassen.Zeile = hZeile
+                tcTurnierKlassen.SeekNr()
+
                 grdAbfolge.Col = colPalmStatus
                 grdAbfolge.Text = ""
 
@@ -726,7 +736,7 @@ Partial Friend Class frmTurnierabfolge
 
         grdAbfolge.TopRow = altTop
 
-        Timer1.Enabled = True
+        Timer1.Enabled = Not hTimerGestoppt
 
         DbXCloseRecordset(rsTurnierabfolge)
 
@@ -740,6 +750,7 @@ FehlerTimer:
             Case 5
                 ' Dbxopenrecordset: im letzen fehlerhandler (30009) zugewiesen.
                 DbXCloseRecordset(rsTurnierabfolge)
+                Timer1.Enabled = Not hTimerGestoppt
 
 
                 hInGridFuellenStatus = False
@@ -817,6 +828,7 @@ FehlerTimer:
             PrivIniSchreiben("AutoAblauf", "0", "")
             cmdStopSofort.Text = "Start"
             Timer1.Enabled = False
+            hTimerGestoppt = True
             hGridFuellenAbbrechen = True
             lblGruen.Text = ""
             lblGruen.BackColor = System.Drawing.Color.Empty
@@ -827,6 +839,7 @@ FehlerTimer:
         Else
             PrivIniSchreiben("AutoAblauf", "1", "")
             cmdStopSofort.Text = "sofort Stop"
+            hTimerGestoppt = False
             Timer1.Enabled = True
             lblGruen.Text = "Gr"
             lblGruen.BackColor = System.Drawing.Color.LightGreen
@@ -943,6 +956,7 @@ FehlerTimer:
             rsTurnierabfolge.MoveFirst()
         End If
 
+        DbXCloseRecordset(rsTurnierabfolge)
         GridFuellen()
 
         Timer1.Interval = 1000
@@ -1096,6 +1110,7 @@ FehlerTimer:
                 hInTimer = False
             End If
         End If
+        hInTimer = False
     End Sub
 
 
