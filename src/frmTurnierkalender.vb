@@ -62,13 +62,18 @@ Friend Class frmTurnierkalender
             tblTurnierstammdaten.MoveNext()
             ' If the deleted record was the last one, MoveNext lands on EOF and this steps back to
             ' the new last record.
-            Do Until Not tblTurnierstammdaten.EOF
+            Do Until Not tblTurnierstammdaten.EOF Or tblTurnierstammdaten.BOF
                 tblTurnierstammdaten.MovePrevious()
             Loop
         Else
             X = DoMsg(31009, "", Nothing)
         End If
-		TblTurnierstammdatenToVar()
+		dsTurnierstammdaten.Close()
+		If tblTurnierstammdaten.RecordCount = 0 Then
+			cmdNeu_Click(cmdNeu, New System.EventArgs())
+		Else
+			TblTurnierstammdatenToVar()
+		End If
 	End Sub
 	
 	Private Sub cmdNeu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNeu.Click
