@@ -240,7 +240,8 @@ errHandler:
         'Fehlerroutine
         Select Case Err.Number
         End Select
-        Resume
+        MsgBox("frmTurnierklassen - [Form_Load]: " & Err.Description)
+        Exit Sub
     End Sub
 
     ''' <summary>
@@ -273,8 +274,8 @@ errHandler:
         Zeile = Grid1.CurrentCellAddress.Y
         ' Uses the same defaults as at load, taken from the last round row.
         If txtStichrundeWtg.Text = "" And Grid1.RowCount > 0 Then
-            txtStichrundeWtg.Text = Grid1.Item(1, Grid1.RowCount - 1).Value.ToString  ' zuletzt durchgeführte Wettbewerbsaufgabe vorbelegen
-            txtStichrundeAuswtg.Text = Grid1.Item(2, Grid1.RowCount - 1).Value.ToString 'zuletzt durchgeführte Wettbewerbsaufgabe vorbelegen
+            txtStichrundeWtg.Text = Convert.ToString(Grid1.Item(1, Grid1.RowCount - 1).Value)  ' zuletzt durchgeführte Wettbewerbsaufgabe vorbelegen
+            txtStichrundeAuswtg.Text = Convert.ToString(Grid1.Item(2, Grid1.RowCount - 1).Value) 'zuletzt durchgeführte Wettbewerbsaufgabe vorbelegen
         End If
         If Spalte >= 0 And Zeile >= 0 Then
             Grid1.Item(Spalte, Zeile).Value = Grid1.Item(Spalte, Zeile).Value
