@@ -55,9 +55,9 @@ Partial Friend Class frmTurnierklassen
 		Dim Buchstabe As Short
 		Dim intARR As Integer
 		
-		' Only runs when at least one round is given. CDbl raises an error on non-numeric text,
-		' unlike the Val calls further down.
-		If (CDbl(txtAnzRunden.Text) > 0) Then 
+		' Only runs when at least one round is given. Val treats empty or non-numeric text as 0,
+		' like the Val calls further down.
+		If (Val(txtAnzRunden.Text) > 0) Then 
 			' Every grid row is saved, whatever the count in txtAnzRunden. Runde is the 0-based
 			' grid row and RundeVar the 1-based round number stored in the database.
 			For Runde = 0 To Grid1.RowCount - 1
