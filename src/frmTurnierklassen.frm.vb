@@ -23,7 +23,7 @@ Partial Friend Class frmTurnierklassen
 			' position returns to a class of the current tournament.
 			If tblTurnierklassen_Nr <> Val(Me.txtNr.Text) Then
 				X = DoMsg(31007, "", Nothing)
-				tblTurnierklassen.FindFirst("Nr = " & CStr(Val(txtNr.Text)) & " AND Zeile <= 99")
+				tblTurnierklassen.FindLast("Nr = " & CStr(Val(txtNr.Text)) & " AND Zeile <= 99")
 			End If
 		End If
 		Call TblTurnierklassenToVar()
@@ -113,12 +113,13 @@ Partial Friend Class frmTurnierklassen
 				txtAnzRunden.Text = CStr(hAnzRu)
 			End If
 		End If
+		hAnzRu = CShort(Val(txtAnzRunden.Text))
 		
 		Grid1.RowCount = Val(txtAnzRunden.Text)
 		
 		tblTurnierrunden = DbXOpenRecordset(dbDRANOVAN, "Turnier_Runden", DAO.RecordsetTypeEnum.dbOpenTable, Me, Nothing, 0, Nothing)
-		' The loop uses the computed hAnzRu even when the user kept the old round count, so the
-		' records written can differ from the grid rows.
+		' The loop uses the round count shown in txtAnzRunden, so the records written match the
+		' grid rows.
 		For Zeile = 1 To hAnzRu
 			tblTurnierrunden.AddNew()
 			DbCtlToTbl(tblTurnierrunden, txtNr, "Nr")
@@ -259,13 +260,12 @@ Err_cmdSpeichern_Click:
 Err_cmdWertung_Click:
         hErrNr = Err.Number
         Select Case Err.Number
-            ' Error 364 is skipped. Any other error is shown, and Resume retries the same
-            ' statement.
+            ' Error 364 is skipped. Any other error is shown, and the procedure ends.
             Case 364
                 Resume Next
         End Select
         MsgBox(Err.Description)
-        Resume
+        Exit Sub
 
 	End Sub
 	
