@@ -159,6 +159,7 @@ Friend Class frmTurnierstammdaten
         End If
 
         '   --- neu aufbauen recordset
+        DbXCloseRecordset(tblTurnierstammdaten)
         sqlStmt = "SELECT * FROM Turnier_Stammdaten ORDER BY Nr;"
         tblTurnierstammdaten = DbXOpenRecordset(dbDRANOVAN, sqlStmt, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, Nothing, 0, Nothing)
         '   --- suche die naechste Turniernr groesser als die geloeschte Nr
@@ -399,7 +400,7 @@ SubErr:
                 TblTurnierstammdatenToVar()
                 NeuerSatz = False
             Else
-                cmdNeu.PerformClick()
+                cmdNeu_Click(cmdNeu, New System.EventArgs())
                 xDatenuebergabe = ""
             End If
         End If
@@ -506,9 +507,9 @@ SubErr:
                 If rstNr.RecordCount > 0 Then
                     Call DbTblToKon(rstNr, Nr, "NrNeu")
                     ' When the range holds no row yet, the lookup leaves Nr at 0, and that is
-                    ' replaced by 1.
+                    ' replaced by the range start.
                     If Nr = 0 Then
-                        Nr = 1
+                        Nr = NrNeuVon
                     End If
                 End If
                 Call DbXCloseRecordset(rstNr)
