@@ -258,9 +258,9 @@ Public Class frmWDSFCheckInSuche
                     ssMeldung.Refresh()
                 End If
 
-                ' Waits in 1000 ms steps until a window named frmCRViewer is visible; the button
-                ' stays disabled with the wait text meanwhile.
-                Do While Not FensterSichtbar("frmCRViewer")
+                ' When the slips were started, waits in 1000 ms steps until a window named
+                ' frmCRViewer is visible; the button stays disabled with the wait text meanwhile.
+                Do While xCheckInZettelGedruckt AndAlso Not FensterSichtbar("frmCRViewer")
                     Wait(1000)
                 Loop
 
@@ -342,6 +342,7 @@ Public Class frmWDSFCheckInSuche
         If rsZusatztext.RecordCount = 1 Then
             DbTblToKon(rsZusatztext, referenzZusatztext, "zusatztext")
         End If
+        DbXCloseRecordset(rsZusatztext)
 
         strSQL = "SELECT * FROM qTurnierteilnehmer " & CreateCheckInMehrtaegigSQL(CheckInMehrtaegig, "qTurnierteilnehmer") & " AND NOT entschuldigt " _
                 & " AND ( (EinzelpersonHerr_WDSFMIN = '" & SqlText(xMINherr) & "' " _
@@ -360,6 +361,7 @@ Public Class frmWDSFCheckInSuche
             MessageBox.Show("Couple with these 2 MINs not found!", "DRANOVAN", MessageBoxButtons.OK, MessageBoxIcon.Error)
             hHerrNr = 0
             hDameNr = 0
+            DbXCloseRecordset(rs)
         Else
             ' Daten zur Verarbeitung zwischenspeichern und bis zum Ende merken!
             xPaarAnwesend = 1
@@ -493,9 +495,9 @@ Public Class frmWDSFCheckInSuche
                     xReturn = True
                 End If
 
-                DbXCloseRecordset(rs2)
             End If
 
+            DbXCloseRecordset(rs2)
             DbXCloseRecordset(rs)
         End If
 
