@@ -19,6 +19,7 @@ Partial Friend Class frmWertung
         Dim tmp0, tmp1, hVersatz As Short
         Dim sGPPOK As Boolean
         Dim sNr, sZeile, sRunde As String
+        Dim bWertungZu As Boolean
 
         sStatement = ""
         ' Val takes the leading number and CLng makes it whole, so only digits reach the SQL text.
@@ -124,7 +125,7 @@ Partial Friend Class frmWertung
                 Next iWR
 
                 'UPGRADE_INFO (#7197): Mit erweiterter Eigenschaft, Standard-Hinweis: 'Least'. Neue Funktion 'Max' unbedingt überprüfen!'
-                For iPaar = 1 To CShort(Grid1.ColumnCount - 1 - 2)
+                For iPaar = 1 To CShort(Grid1.ColumnCount - 2)
                     hRow = 0
                     hCol = iPaar
                     iStartnummer = Val(Grid1.Columns(hCol).HeaderText.ToString)
@@ -305,9 +306,10 @@ Partial Friend Class frmWertung
 
 		End Select
 
-        ' This closes the recordset opened at the start of the method. It is reached on every
-        ' path, because errors resume here.
+        ' This closes the recordset opened at the start of the method. When an error stops the
+        ' save before this point, ICT_Err_Handler closes it instead.
         DbXCloseRecordset(tblWertung)
+        bWertungZu = True
 
         Cursor.Current = System.Windows.Forms.Cursors.Default
         ' These flags are cleared before cmdWertung_Click may be called, so that call does not ask
@@ -377,10 +379,11 @@ ICT_Err_Handler:
 
             Case Else
                 MessageBox.Show(Err.Description)
-                ' Resume Next continues with the statement after the one that failed. A bad cell
-                ' or a failed statement therefore does not stop the loops: later cells are still
-                ' saved, and the completeness check and final prompt still run.
-                Resume Next
+                ' A bad cell or a failed statement stops the save. The recordset is closed, the
+                ' data stays marked as unsaved, and the completeness check and final prompt do not run.
+                If Not bWertungZu Then DbXCloseRecordset(tblWertung)
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                Exit Sub
 
         End Select
 
