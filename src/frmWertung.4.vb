@@ -200,6 +200,7 @@ Partial Friend Class frmWertung
           " AND Zeile = " & Trim(Str(Aktuell.Zeile)) & _
           " AND Runde = " & Trim(Str(Aktuell.Runde)) & _
           " ORDER BY Reihenfolge, Paar;"
+        dsTurnierteilnehmer.Close()
         dsTurnierteilnehmer = DbXOpenRecordset(dbDRANOVAN, hText, DAO.RecordsetTypeEnum.dbOpenDynaset, System.DBNull.Value, Nothing, 0, Nothing)
         dsTurnierteilnehmer.MoveFirst()
 
@@ -536,7 +537,8 @@ NoWRCrit:
 LoadErr:
         Select Case Err.Number
             Case Else
-                Resume
+                X = DoMsg(31010, "Wertung-Load - Fehler: " & Err.Description, Nothing)
+                Resume Next
         End Select
     End Sub
 End Class
