@@ -251,8 +251,8 @@ Partial Friend Class frmWertung
 	Private Sub txtRunde_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRunde.Leave
 		If Wertung.Wertungsart = "M" Or Wertung.Wertungsart = "A" Then
 			' For marks and "A", rows are judges and columns are couples.
-			Grid1.RowCount = Wertung.AnzWRichter
-			Grid1.ColumnCount = Aktuell.AnzPaare
+			Grid1.RowCount = Wertung.AnzWRichter + 3
+			Grid1.ColumnCount = Aktuell.AnzPaare + 2
 		End If
 	End Sub
 End Class
