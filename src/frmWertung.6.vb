@@ -114,6 +114,7 @@ Partial Friend Class frmWertung
                     ' Column 0 of each row holds the start number used to query that couple.
                     iStartNr = CShort(VB.Val(Grid1.Item(0, hRow).Value))
                     sSQL = "SELECT * FROM Wertung WHERE Nr = " & VB.Val(txtTurnier.Text) & "  AND Zeile = " & VB.Val(txtStartklasse.Text) & "  AND Runde = " & VB.Val(txtRunde.Text) & "  AND Startnummer = " & iStartNr & " ORDER BY WRichter;"
+                    If vRow > 0 Then tblWertung.Close()
                     tblWertung = Utilities.DbXOpenRecordset(dbDRANOVAN, sSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0, Nothing)
                     lRow = 0
                     While Not tblWertung.EOF
@@ -151,6 +152,7 @@ Partial Friend Class frmWertung
                 For iWRichter = 1 To Wertung.AnzWRichter
                     hRow = iWRichter - 1
                     sSQL = "SELECT * FROM Wertung WHERE Nr = " & VB.Val(txtTurnier.Text) & "  AND Zeile = " & VB.Val(txtStartklasse.Text) & "  AND Runde = " & VB.Val(txtRunde.Text) & "  AND WRichter = " & iWRichter & " ORDER BY Startnummer;"
+                    If iWRichter > 1 Then tblWertung.Close()
                     tblWertung = Utilities.DbXOpenRecordset(dbDRANOVAN, sSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0, Nothing)
                     lRow = 0
                     While Not tblWertung.EOF
@@ -170,6 +172,7 @@ Partial Friend Class frmWertung
         End Select
 
         tblWertung.Close()
+WertungLesenEnde:
 
         'Waiting
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -193,7 +196,9 @@ hell:
             sIndex = sIndex & Trim(Str(jCol)) & "~~~" & Grid1.Columns(jCol).Name & "***"
         Next jCol
         MessageBox.Show("[WertungLesen]: " & Err.Number & ": " & Err.Description & " / " & sIndex)
-        ' After the message, loading goes on with the next statement, so one bad record does
+        ' Without a recordset there is nothing more to read, so reading stops here.
+        If tblWertung Is Nothing Then Resume WertungLesenEnde
+        ' Otherwise, loading goes on with the next statement, so one bad record does
         ' not stop the rest from being read.
         Resume Next
     End Sub
