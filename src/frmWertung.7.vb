@@ -172,12 +172,13 @@ Partial Friend Class frmWertung
 
     Private Sub _EditingTextbox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _EditingTextbox.KeyDown
 
-        If EinsWeiter Then
+        If EinsWeiter AndAlso e.Modifiers = Keys.None AndAlso ((e.KeyCode >= Keys.D0 AndAlso e.KeyCode <= Keys.D9) OrElse (e.KeyCode >= Keys.A AndAlso e.KeyCode <= Keys.Z) OrElse (e.KeyCode >= Keys.NumPad0 AndAlso e.KeyCode <= Keys.NumPad9)) Then
             hCol = Grid1.CurrentCellAddress.X
             hRow = Grid1.CurrentCellAddress.Y
 
-            ' Digit keys D0–D9 have key codes 48–57, which Chr turns into the typed digit.
-            Grid1.Item(hCol, hRow).Value = VB.Strings.Chr(CInt(e.KeyData))
+            ' Digit keys D0–D9 have key codes 48–57 and letter keys 65–90, which Chr turns into the
+            ' typed digit or capital letter; keypad digits are mapped onto the digit codes first.
+            Grid1.Item(hCol, hRow).Value = VB.Strings.Chr(If(e.KeyCode >= Keys.NumPad0, CInt(e.KeyCode) - CInt(Keys.NumPad0) + CInt(Keys.D0), CInt(e.KeyCode)))
 
 
             ' In modes M and A the last column takes no input, so the cursor wraps from the one
@@ -265,9 +266,9 @@ Partial Friend Class frmWertung
         ' 30 pixels per dance plus the start-number and place columns. For example, 5 dances give
         ' 220.
         grdZwischenergebnis.Width = Wertung.AnzTaenze * 30 + 40 + 30
-        ' One extra row height for the header. Rows(1) is read, so at least two couples are needed
+        ' One extra row height for the header. Rows(0) is read, so at least one couple is needed
         ' here.
-        grdZwischenergebnis.Height = (Val(txtAnzPaare.Text) + 1) * grdZwischenergebnis.Rows(1).Height
+        grdZwischenergebnis.Height = (Val(txtAnzPaare.Text) + 1) * grdZwischenergebnis.Rows(0).Height
 
         grdZwischenergebnis.ScrollBars = ScrollBars.None
 
