@@ -237,11 +237,11 @@ Partial Friend Class frmWertungDrucken
 
                 tbaExternat = DbXOpenRecordset(dbDRANOVAN, "turnier_ergebnisdruck", DAO.RecordsetTypeEnum.dbOpenTable, Me, "turnier_ergebnisdruck_Idx", 0, Nothing)
 
-                ' The second dimension of tabWertung is the judge count for M and A and the dance
-                ' count for S and P; an unknown kind only shows a message.
+                ' The second dimension of tabWertung is the larger of judge and dance count for M
+                ' and A and the dance count for S and P; an unknown kind only shows a message.
                 Select Case Wertung.Auswertungsart
                     Case "M", "A"
-                        ReDim tabWertung(AnzPaare, clsKla.AnzWR)
+                        ReDim tabWertung(AnzPaare, Math.Max(clsKla.AnzWR, AnzTaenze))
                     Case "S", "P"
                         ReDim tabWertung(AnzPaare, AnzTaenze)
                     Case Else
@@ -392,18 +392,17 @@ Partial Friend Class frmWertungDrucken
                     End Select
 
                 Next iTanz
+                Call DbXCloseRecordset(tbaWertungsrichter)
 
                 '----------------------------------------------------------------------------------------------------
                 If xStartnummer = 0 Then
-                    ' iPaarX walks Startnr and tabWertung by position, so this query must return
-                    ' the same couples in the same order as the list built earlier. That list used
-                    ' Runde >= the round without ORDER BY, or the Stichrunde table.
+                    ' Each couple is looked up in Startnr by its start number; that position also
+                    ' indexes tabWertung. A couple missing from that list gets no summary.
                     sTnSql = "SELECT * FROM turnier_teilnehmer WHERE Nr = " & Trim(Str(CDbl(txtNr.Text))) & " AND Zeile = " & Trim(Str(VB6.GetItemData(cboZeile, cboZeile.SelectedIndex))) & " AND Runde = " & Trim(Str(CDbl(txtRunde.Text))) & " ORDER BY Paar;"
                 Else
                     sTnSql = "SELECT * FROM turnier_teilnehmer WHERE Nr = " & Trim(Str(CDbl(txtNr.Text))) & " AND Zeile = " & Trim(Str(VB6.GetItemData(cboZeile, cboZeile.SelectedIndex))) & " AND Runde = " & Trim(Str(CDbl(txtRunde.Text))) & " AND Paar = " & Trim(CStr(xStartnummer)) & " ORDER BY Paar;"
                 End If
                 objTn = DbXOpenRecordset(dbDRANOVAN, sTnSql, DAO.RecordsetTypeEnum.dbOpenSnapshot, DBNull.Value, Nothing, 0, Nothing)
-                iPaarX = 1
                 Do While Not objTn.EOF
 
                     '---- Marks bzw. Platzierung ----
@@ -411,10 +410,14 @@ Partial Friend Class frmWertungDrucken
                     Call DbTblToKon(objTn, strPlatz, "Platz")
                     ' iRunde is replaced by the couple's Runde, which is later written to Paar_29.
                     Call DbTblToKon(objTn, iRunde, "Runde")
+                    Call DbTblToKon(objTn, intPaar, "Paar")
+                    For iPaarX = 1 To AnzPaare
+                        If Startnr(iPaarX) = intPaar Then Exit For
+                    Next iPaarX
 
                     Select Case Wertung.Auswertungsart
                         Case "S", "M", "A"
-                            If xWRvon <> xWRbis Then
+                            If xWRvon <> xWRbis And iPaarX <= AnzPaare Then
                                 tbaExternat.AddNew()
                                 Call DbKonToTbl(tbaExternat, txtNr.Text, "Nr")
                                 Call DbKonToTbl(tbaExternat, VB6.GetItemData(cboZeile, cboZeile.SelectedIndex), "Zeile")
@@ -560,13 +563,16 @@ Partial Friend Class frmWertungDrucken
                         Case "P"
                     End Select
 
-                    iPaarX = iPaarX + 1
                     objTn.MoveNext()
                 Loop
+                Call DbXCloseRecordset(objTn)
+                Call DbXCloseRecordset(tbaExternat)
 
                 Cursor.Current = System.Windows.Forms.Cursors.Default
             End If
         End If
+        Call DbXCloseRecordset(objEinzelpers)
+        Call DbXCloseRecordset(tbaStichrunde_Teilnehmer)
 
     End Sub
 
