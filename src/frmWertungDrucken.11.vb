@@ -128,6 +128,7 @@ Partial Friend Class frmWertungDrucken
         ' this exit skips DruckFertig.
         If Flaeche = 0 Then  'FlächeNr kann null sein
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Call DbXCloseRecordset(rsAbk)
             xErfolgreich = False
             Exit Sub
         End If
@@ -262,7 +263,7 @@ Partial Friend Class frmWertungDrucken
                         ' opened. The current row is consumed only if it still matches ResetPaar
                         ' and ResetTanz.
                         If CheckStartnummer > 15 Then
-                            zPaar = zPaar + 1
+                            zPaar = HeatNr + 1
                             HeatNr = HeatNr + 1
                         Else
                             zPaar = HeatNr
@@ -286,7 +287,7 @@ Partial Friend Class frmWertungDrucken
                 If AnzPaar = 0 Then
                     MessageBox.Show("Anzahl Paare/Heat = 0 - keine 'Einzelwertungszettel' bei zu vielen Paaren?" & vbCrLf & "Bitte 'Tänze einzeln' ankreuzen!" & vbCrLf & "Der Ausdruck der WR-Zetteln wurde abgebrochen!")
                     xErfolgreich = False
-                    Exit Sub
+                    GoTo DruckFertig
                 End If
             End If
 
@@ -422,7 +423,9 @@ Partial Friend Class frmWertungDrucken
                             Call DbKonToTbl(rsDruck, strVeranstalter, "Veranstalter")
                             Call DbKonToTbl(rsDruck, BezRunde, "Bez_Runde")
 
-                            Call DbKonToTbl(rsDruck, ".", "Paar_" & VB6.Format(CheckStartnummer, "00"))
+                            For Index = 1 To AnzPaar
+                                Call DbKonToTbl(rsDruck, ".", "Paar_" & VB6.Format(Index, "00"))
+                            Next Index
 
                             Call DbKonToTbl(rsDruck, WR_Nr2, "Wertungsrichter")
                             Call DbKonToTbl(rsDruck, Taenze(ResetTanz).Text, "Tanz_Name")
@@ -440,7 +443,9 @@ Partial Friend Class frmWertungDrucken
                         Else
                             Call DbXEdit(rsDruck)
 
-                            Call DbKonToTbl(rsDruck, ".", "Paar_" & VB6.Format(CheckStartnummer, "00"))
+                            For Index = 1 To AnzPaar
+                                Call DbKonToTbl(rsDruck, ".", "Paar_" & VB6.Format(Index, "00"))
+                            Next Index
 
                             Call DbXUpdate(rsDruck)
                         End If
@@ -522,6 +527,12 @@ Partial Friend Class frmWertungDrucken
                                         Call DbKonToTbl(rsDruck, "", "Tanz_Name")
                                     End If
 
+                                    If Entscheidart = True Then
+                                        Call DbKonToTbl(rsDruck, "1", "Paar_29")
+                                    Else
+                                        Call DbKonToTbl(rsDruck, "0", "Paar_29")
+                                    End If
+
                                     Call DbKonToTbl(rsDruck, ErgFeldID.ToString("000"), "Paar_30")
                                     Call DbKonToTbl(rsDruck, hilfString, "Feld_01")
                                     ' Feld_02 holds the dance as two digits; the sum row uses
@@ -584,10 +595,12 @@ Partial Friend Class frmWertungDrucken
 
 
         'Anenden
-        Call DbXCloseRecordset(rsErgebnisse)
+        xErfolgreich = True
 DruckFertig:
+        If Not rsErgebnisse Is Nothing Then Call DbXCloseRecordset(rsErgebnisse)
         'Pfeilchen zurück schalten
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        If Not rsAbk Is Nothing Then Call DbXCloseRecordset(rsAbk)
 
         ' The print table is closed and reopened by its index before the method returns. The
         ' sleeps pause the UI thread for 300 and 100 ms.
@@ -596,7 +609,6 @@ DruckFertig:
         rsDruck = DbXOpenRecordset(dbDRANOVAN, "turnier_ergebnisdruck", DAO.RecordsetTypeEnum.dbOpenTable, Me, "turnier_ergebnisdruck_Idx", 0, Nothing)
         HWS.Sleep(100)
         Call DbXCloseRecordset(rsDruck)
-        xErfolgreich = True
         Exit Sub
 
 ErrorHandler:
@@ -607,8 +619,9 @@ ErrorHandler:
                 Resume Next
 
         End Select
-        ' Every error other than 3020 shows its text and then jumps to DruckFertig, which sets
-        ' xErfolgreich = True. A failed run therefore still reports success to the caller.
+        ' Every error other than 3020 shows its text, reports failure through xErfolgreich and
+        ' then jumps to DruckFertig for the cleanup.
+        xErfolgreich = False
         MsgBox(ErrorToString())
         Resume DruckFertig
         Resume
