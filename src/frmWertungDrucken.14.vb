@@ -73,9 +73,9 @@ Partial Friend Class frmWertungDrucken
             strStartklasse = frmWertungInst.txtStartklasse.Text
             For i = 0 To CShort(cboZeile.Items.Count - 1)
                 ' Matches on item data, which holds the line number (Zeile), not on list position.
-                ' CDbl raises an error if the start class text is empty or not numeric. If no
+                ' A start class text that is empty or not numeric matches no entry. If no
                 ' entry matches, the selection stays as DbTableToCombo left it.
-                If CDbl(Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cboZeile, i)) = CDbl(strStartklasse) Then
+                If IsNumeric(strStartklasse) AndAlso CDbl(Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cboZeile, i)) = CDbl(strStartklasse) Then
                     cboZeile.SelectedIndex = i
                     Exit For
                 End If
@@ -268,9 +268,8 @@ Partial Friend Class frmWertungDrucken
         ' Keeps the dance range ascending. Val treats an empty field as 0, so with von "5" and bis
         ' "2" the fields become "2" and "5". With von "3" and bis "" they swap to "" and "3".
         If Val(txtTanzVon.Text) > Val(txtTanzBis.Text) Then
-            ' CInt needs txtTanzVon to hold a number. Val above tolerates text, but this
-            ' conversion does not.
-            Hilf = CInt(txtTanzVon.Text)
+            ' Uses the same leading number that Val read above, so trailing text is ignored.
+            Hilf = CInt(Val(txtTanzVon.Text))
             txtTanzVon.Text = txtTanzBis.Text
             txtTanzBis.Text = CStr(Hilf)
         End If
