@@ -141,7 +141,7 @@ Partial Friend Class frmWertungDrucken
         Count2 = Count2 + 1
         ReDim Preserve WR1(Count2)
 
-        For i = CountVollzaehler To TSD.AnzWRMax
+        For i = CountVollzaehler + 1 To TSD.AnzWRMax
             WR1(Count2).Flaeche = CountRichter
             WR1(Count2).Buchstabe = " "
             Count2 = Count2 + 1
@@ -158,7 +158,7 @@ Partial Friend Class frmWertungDrucken
             Breite = 0
         Else
             ' Number of panel blocks. For example, 15 slots with AnzWRMax = 5 gives 3.
-            Breite = CShort(Count2 / TSD.AnzWRMax)
+            Breite = CShort((Count2 - 1) / TSD.AnzWRMax)
         End If
 
         ' Rounds half the block count up, giving the number of panel rows in the left column.
