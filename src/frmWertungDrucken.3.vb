@@ -63,7 +63,11 @@ Partial Friend Class frmWertungDrucken
         End Select
 
         ' A non-empty class name replaces the title built from the four parts.
-        xBezeichnung = myTurnierklasse.BezeichnungLangEN
+        If Sprache_Renamed = "DE" Then
+            xBezeichnung = myTurnierklasse.BezeichnungLang
+        Else
+            xBezeichnung = myTurnierklasse.BezeichnungLangEN
+        End If
 
         If xBezeichnung <> "" Then
             xTitel = xBezeichnung
