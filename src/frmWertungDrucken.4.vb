@@ -177,9 +177,10 @@ Partial Friend Class frmWertungDrucken
             Call TaenzeErmitteln(.AlterNr, .KlasseNr, .DisziplinNr, .TurnierartNr, Taenze, AnzTaenze, Sprache_Renamed, "", 0, 0, 0)
         End With
         ' With more than 5 dances, each header column shows two dances, i and i + RndTrenner. For
-        ' example, 10 dances give 5 columns headed "1/6", "2/7" and so on.
+        ' example, 10 dances give 5 columns headed "1/6", "2/7" and so on; 7 dances give 4 columns,
+        ' the last one with dance 7 alone, as in WertungDrucken01.
         If AnzTaenze > 5 Then
-            j = Int(AnzTaenze / 2)
+            j = Int((AnzTaenze + 1) / 2)
             RndTrenner = j
         Else
             j = AnzTaenze
@@ -203,7 +204,7 @@ Partial Friend Class frmWertungDrucken
         For AktuellesPaar = 1 To j
             PrintLine = ConvertANSItoHTML("<td align=center colspan=" & aKl.AnzWR + 1 & " bgcolor='" & hBgcolor & "'>" & Taenze(AktuellesPaar).Text)
             SeqFileWrite(hFileNr, PrintLine)
-            If RndTrenner > 0 Then
+            If RndTrenner > 0 And AktuellesPaar + RndTrenner <= AnzTaenze Then
                 PrintLine = ConvertANSItoHTML("/" & "<br>" & Taenze(AktuellesPaar + RndTrenner).Text)
                 SeqFileWrite(hFileNr, PrintLine)
             End If
@@ -279,6 +280,7 @@ Partial Friend Class frmWertungDrucken
             ' table rows.
             hSQL = "SELECT * FROM Wertung WHERE Nr = " & xNr & "   AND Zeile = " & xZeile & "   AND Startnummer = " & myStartNummer & " ORDER BY Runde, WRichter"
 
+            If Not rs Is Nothing Then DbXCloseRecordset(rs)
             rs = DbXOpenRecordset(dbDRANOVAN, hSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, Nothing, 0, Nothing)
 
             Do While Not rs.EOF
@@ -442,7 +444,7 @@ Partial Friend Class frmWertungDrucken
             PrintLine = ConvertANSItoHTML("</tr>")
             SeqFileWrite(hFileNr, PrintLine)
 
-            PrintLine = ConvertANSItoHTML("<TR BGCOLOR='#CC00CC'><TD COLSPAN=" & CStr((aKl.AnzWR + 1) * aRd.AnzTaenze + 5) & "><IMG src='' WIDTH=1></TD></TR>")
+            PrintLine = ConvertANSItoHTML("<TR BGCOLOR='#CC00CC'><TD COLSPAN=" & CStr((aKl.AnzWR + 1) * j + 5) & "><IMG src='' WIDTH=1></TD></TR>")
             SeqFileWrite(hFileNr, PrintLine)
 
             rs3.MoveNext()
