@@ -9,6 +9,7 @@ Partial Friend Class frmWertungDrucken
 		Dim jWR As Integer
 		Dim SQL As String
 		Dim hj01 As Integer
+		Dim iTanzTemp2 As Integer
 		On Error GoTo ErrorHandler
 		
 		TRU.Nr = xNr
@@ -21,7 +22,7 @@ Partial Friend Class frmWertungDrucken
 		' second half. For example, 10 dances give 5 columns, and column 1 also shows dance 6
 		' under a line break.
 		If hAnzTaenze > 5 Then
-			hj01 = Int(hAnzTaenze / 2)
+			hj01 = Int((hAnzTaenze + 1) / 2)
 			jWR = hj01
 		Else
 			hj01 = hAnzTaenze
@@ -125,6 +126,16 @@ Partial Friend Class frmWertungDrucken
 				
 			End If 'Tanzordnung
 			
+			iTanzTemp2 = 0
+			If jWR > 0 AndAlso hWertungsart = "M" AndAlso iTanz + jWR <= hAnzTaenze AndAlso iTanz + jWR <= UBound(hTaenzeRunde1) Then
+				For i = 1 To hAnzTaenzeFinale
+					If hTaenzeRunde1(iTanz + jWR) = hTaenzeFinale(i) Then
+						iTanzTemp2 = i
+						Exit For
+					End If
+				Next i
+			End If
+			
 			hSummeMarks = 0
 			hZeile = ""
 			For j = 1 To hAnzWR
@@ -137,15 +148,18 @@ Partial Friend Class frmWertungDrucken
 							hZeile = hZeile & "<td>&nbsp;"
 						End If
 						If jWR > 0 Then
-							If hWertungen(iTanzTemp + jWR, j) = 1 Then
+							If iTanzTemp2 > 0 AndAlso hWertungen(iTanzTemp2, j) = 1 Then
 								hZeile = hZeile & "<br>" & Chr(j + 64)
 							Else
 								hZeile = hZeile & "<br>&nbsp;"
 							End If
 						End If
-						' Adds up the stored values for the first-half dance only, not the jWR
-						' row.
+						' Adds up the stored values for the first-half dance and, if present, the
+						' second-half dance.
 						hSummeMarks = hSummeMarks + hWertungen(iTanzTemp, j)
+						If iTanzTemp2 > 0 Then
+							hSummeMarks = hSummeMarks + hWertungen(iTanzTemp2, j)
+						End If
 					Case Else
 						hZeile = hZeile & "<td>" & Trim(hWertungen(iTanzTemp, j))
 				End Select
