@@ -431,6 +431,7 @@ Partial Friend Class frmWertungDrucken
 			Select Case modWertungsart
 				Case Is = "M", "A"
 					SQL = "SELECT * FROM turnier_ergebnisdruck WHERE Nr = " & Val(Me.txtNr.Text) & " AND Zeile = " & VB6.GetItemData(Me.cboZeile, Me.cboZeile.SelectedIndex) & " AND Runde = " & Val(Me.txtRunde.Text) & " AND Tanz >= 1000  ORDER BY Nr, Zeile, Runde, Wertungsrichter, Tanz;"
+					Call DbXCloseRecordset(idatRec)
 					idatRec = DbXOpenRecordset(dbDRANOVAN, SQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
 					Call SeqFileWrite(iFile, ConvertANSItoHTML("<table>"))
 					Call SeqFileWrite(iFile, ConvertANSItoHTML("<tr>"))
@@ -454,6 +455,7 @@ Partial Friend Class frmWertungDrucken
 				Case Is = "S", "P"
 					' Tanz 201 rows are free-text notes printed under the skating tables.
 					SQL = "SELECT * FROM turnier_ergebnisdruck WHERE Nr = " & Val(Me.txtNr.Text) & " AND Zeile = " & VB6.GetItemData(Me.cboZeile, Me.cboZeile.SelectedIndex) & " AND Runde = " & Val(Me.txtRunde.Text) & " AND Tanz = 201 " & " ORDER BY Nr, Zeile, Runde, Wertungsrichter, Tanz;"
+					Call DbXCloseRecordset(idatRec)
 					idatRec = DbXOpenRecordset(dbDRANOVAN, SQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
 					Call SeqFileWrite(iFile, ConvertANSItoHTML("<table>"))
 					Do While Not idatRec.EOF
