@@ -397,6 +397,7 @@ Partial Friend Class frmWertungDrucken
 					crangliste.MoveNext()
 				Loop
 			End If   'Ende If intFlaeche <> 0 Then
+			DbXCloseRecordset(crangliste)
 			Select Case hHTMLOutput
 				Case "IDSF"
 					' intZeileindex keeps its value from the last separator written, which may
@@ -489,6 +490,7 @@ Partial Friend Class frmWertungDrucken
 					End If
 					tblRundenanzahl.MoveNext()
 				Loop
+				DbXCloseRecordset(tblRundenanzahl)
 				
 				'----- Statistik-Vorspann in die HTML-Datei schreiben -----
 				Call SeqFileWrite(hDatei, ConvertANSItoHTML("<TR BGCOLOR='#DDDDFF'><TD WIDTH='28%'>&nbsp;"))
@@ -538,6 +540,7 @@ EndSub:
 		'----- Autoren, Copyright und Versionsnummer in die HTML-Datei schreiben -----
 		Call SeqFileClose(hDatei)
 		DbXCloseRecordset(tblAbkürzungen)
+		DbXCloseRecordset(tblPerson)
 		
 		Select Case xArt
 			Case "IDSF"
