@@ -680,6 +680,7 @@ Partial Friend Class frmWertungDrucken
                     ' Participant rows carry the number in Paar_30 and the text in Feld_01. The
                     ' cell text is passed through without ConvertANSItoHTML.
                     SQL = "SELECT * FROM turnier_ergebnisdruck WHERE " & "Nr = " & CLng(Val(txtNr.Text)) & " AND " & "Zeile = " & xZeile & " AND " & "Runde = " & xRunde & " AND " & "Tanz >= 1000 " & " ORDER BY Nr, Zeile, Runde, Wertungsrichter, Tanz;"
+                    DbXCloseRecordset(RecWert)
                     RecWert = DbXOpenRecordset(dbDRANOVAN, SQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
                     SeqFileWrite(Dateinummer, ConvertANSItoHTML("<table>"))
                     SeqFileWrite(Dateinummer, ConvertANSItoHTML("<tr>"))
@@ -705,6 +706,7 @@ Partial Friend Class frmWertungDrucken
                             ' For "S" and "P", the Tanz_Name of each Tanz 201 row becomes one line
                             ' of text below the tables. This only happens outside IDSF output.
                             SQL = "SELECT * FROM turnier_ergebnisdruck WHERE " & "Nr = " & CLng(Val(txtNr.Text)) & " AND " & "Zeile = " & xZeile & " AND " & "Runde = " & xRunde & " AND " & "Tanz = 201 " & " ORDER BY Nr, Zeile, Runde, Wertungsrichter, Tanz;"
+                            DbXCloseRecordset(RecWert)
                             RecWert = DbXOpenRecordset(dbDRANOVAN, SQL, DAO.RecordsetTypeEnum.dbOpenDynaset, Me, "", 0, Nothing)
                             SeqFileWrite(Dateinummer, ConvertANSItoHTML("<table>"))
                             Do While Not RecWert.EOF
