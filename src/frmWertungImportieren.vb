@@ -47,8 +47,8 @@ Public Class frmWertungImportieren
 
         nichtdoppeltimportieren = False
 
-        ' Any error shows its number and text, then Resume Next carries on with the next
-        ' statement, so one bad line does not stop the loop.
+        ' Any error shows its number and text, then the import stops and the files are closed,
+        ' so a bad line neither writes rows with stale keys nor marks the action done.
         On Error GoTo DataErr
 
         '---Welche Datei(en) bearbeiten ?
@@ -62,8 +62,8 @@ Public Class frmWertungImportieren
             sDatadir = My.Application.Info.DirectoryPath & "\"
         End If
 
-        ' Dir also returns an empty string for an empty folder, so that aborts as well.
-        If Dir(sDatadir) = "" Then
+        ' Only a missing folder aborts; an empty folder is accepted.
+        If Not System.IO.Directory.Exists(sDatadir) Then
             Dim messageBoxVB As Short = Utilities.DoMsg(31061, sDatadir, Nothing)
             HWS.X = messageBoxVB
             Exit Sub
@@ -160,8 +160,13 @@ DataErr:
 
         Case Else
             MsgBox(Err.Number & ": " & Err.Description)
-            Resume Next
+            Resume DataAbbruch
         End Select
+
+DataAbbruch:
+        On Error Resume Next
+        If hZielFile <> 0 Then Utilities.SeqFileClose(hZielFile)
+        If hFile <> 0 Then Utilities.SeqFileClose(hFile)
 
     End Sub
 
