@@ -366,6 +366,7 @@ Fehlerbehandlung:
         Dim command As String
         Dim dbCnt As Integer
         Dim ftWertungsdatum As String
+        Dim bFehler As Boolean
 
         Dim TWE As New cTurnierwertung
 
@@ -408,7 +409,7 @@ Fehlerbehandlung:
 
                         ' An empty cell is saved as 0 rather than left out, so a cleared mark
                         ' overwrites an earlier value.
-                        If Grid1.Item(hCol, hRow).Value.ToString = "" Then
+                        If Convert.ToString(Grid1.Item(hCol, hRow).Value) = "" Then
                             vMark = 0
                         Else
                             vMark = CDbl(Grid1.Item(hCol, hRow).Value.ToString)
@@ -472,7 +473,7 @@ Fehlerbehandlung:
                     For i = 1 To Grid1.ColumnCount - 1
                         hRow = 0
                         hCol = i
-                        vStartnummer = Val(Grid1.Item(hCol, hRow).Value)
+                        vStartnummer = Val(Grid1.Columns(hCol).HeaderText.ToString)
 
                         With tblWertung
                             .FindFirst("Nr = " & Val(txtTurnier.Text) & " AND Zeile = " & Val(txtStartklasse.Text) & " AND Runde = " & Val(txtRunde.Text) & " AND WRichter = " & iWR & " AND Startnummer = " & CShort(vStartnummer))
@@ -507,15 +508,17 @@ Fehlerbehandlung:
         Cursor.Current = System.Windows.Forms.Cursors.Default
 
         Text1Changed = 0
-        DatenGespeichert = True
+        DatenGespeichert = Not bFehler
+        If bFehler Then MsgBox("Fehler beim Speichern: nicht alle Wertungen wurden gespeichert")
         Exit Sub
 
 ' Any error resumes at the statement after the one that failed, so saving continues with the next
-' mark. DatenGespeichert is still set to True at the end.
+' mark. DatenGespeichert then stays False and a message is shown at the end.
 Fehlerbehandlung:
         Select Case Err.Number
             Case 0
             Case Else
+                bFehler = True
                 Resume Next
         End Select
     End Sub
@@ -529,6 +532,7 @@ Fehlerbehandlung:
 
         cmdText = "SELECT * FROM Wertung WHERE Nr = " & Val(txtTurnier.Text) & " AND Zeile = " & Val(txtStartklasse.Text) & " AND Runde = " & Val(txtRunde.Text)
         dsWertung = DbXOpenRecordset(dbDRANOVAN, cmdText, DAO.RecordsetTypeEnum.dbOpenDynaset, "WERTUNGTANZ-Add", Nothing, 0)
+        DbXCloseRecordset(dsWertung)
         ' The sum is built from what is stored, not from the grid, so unsaved grid entries would
         ' not be included; hence the confirmation first.
         If DatenGespeichert = False Then
@@ -562,7 +566,9 @@ Fehlerbehandlung:
         Select Case Err.Number
             Case 0
             Case Else
-                Resume Next
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                MsgBox("Fehler in cmdWertungenAddieren_Click: " & Err.Description)
+                Exit Sub
         End Select
 
 
@@ -775,6 +781,7 @@ Fehlerbehandlung:
             TK.SeekNr()
             HPTR.Runde = Aktuell.Runde
             HPTR.SeekNr()
+            Wertung.Wertungsart = HPTR.Wertungsart
             Select Case glbWertungTanzTag
                 Case ""
                     Wertung.Wertungsart = HPTR.Wertungsart
@@ -783,7 +790,6 @@ Fehlerbehandlung:
                 Case Else
                     Wertung.Wertungsart = HPTR.Wertungsart
             End Select
-            Wertung.Wertungsart = HPTR.Wertungsart
             Wertung.Auswertungsart = HPTR.Auswertungsart
             Wertung.AnzFinalPaare = CShort(HPTR.AnzPaareRunde)
             xAnzTaenze = HPTR.AnzTaenze
@@ -840,14 +846,14 @@ Fehlerbehandlung:
                 cmdPrev.Visible = True
                 cmdNext.Visible = True
                 txtTanzNr.Text = CStr(1)
-                frmWertung.Text = "Einzelwertung pro Tanz - Marks"
+                Me.Text = "Einzelwertung pro Tanz - Marks"
 
                 Grid1.ResumeLayout()
                 Grid1.Update()
 
             Case "X"
                 ReDim tabGPP(xAnzTaenze, Aktuell.AnzPaare, Wertung.AnzWRichter)
-                Grid1.RowCount = xAnzTaenze + AnzZeilenKeineMarks
+                Grid1.RowCount = xAnzTaenze + AnzZeilenKeineMarks + 1
                 Grid1.ColumnCount = 3
                 hRow = 0
                 xZaehler = GridMitStartnummernFuellen()
@@ -893,7 +899,7 @@ Fehlerbehandlung:
                 cmdPrev.Visible = True
                 cmdNext.Visible = True
                 txtTanzNr.Text = CStr(1)
-                frmWertung.Text = "Einzelwertung pro Tanz - Ausscheidungsrunde"
+                Me.Text = "Einzelwertung pro Tanz - Ausscheidungsrunde"
             Case "PO", "PV", "PZ", "PE"
                 X = DoMsg(31010, "Einzelwertungen hier nicht möglich!!!! - Wertung pro Tanz / Form_Load", Nothing)
             Case Else
@@ -911,7 +917,8 @@ Fehlerbehandlung:
         Exit Sub
 
 ' 3021 is DAO's "no current record" error. No couple matches the criterion, so it is shown and the
-' form closes. Any other error shows its description, and Resume retries the same statement.
+' form closes. Any other error shows its description, and Resume Next continues with the following
+' statement.
 Load_E:
         Select Case Err.Number
             Case 3021
@@ -920,7 +927,7 @@ Load_E:
                 Exit Sub
             Case Else
                 X = DoMsg(31010, "Wertung-Load: " & Err.Description, Nothing)
-                Resume
+                Resume Next
         End Select
     End Sub
 
@@ -1004,7 +1011,7 @@ Load_E:
         tabMarkWertung(hCol).SZ = mFehler
 
         hRow = 0
-        tabMarkWertung(hCol).Startnummer = Val(Grid1.Item(hCol, hRow).Value)
+        tabMarkWertung(hCol).Startnummer = Val(Grid1.Columns(hCol).HeaderText.ToString)
 
         ' A couple with special state "L" gets 0 counted marks, while AnzMarksTats still keeps the
         ' real sum.
@@ -1178,8 +1185,8 @@ Load_E:
     Private Sub txtRunde_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtRunde.Leave
         'Wertung-Grid auflisten
         If Wertung.Wertungsart = "M" Or Wertung.Wertungsart = "A" Then
-            Grid1.RowCount = Wertung.AnzWRichter
-            Grid1.ColumnCount = Aktuell.AnzPaare
+            Grid1.RowCount = Wertung.AnzWRichter + AnzZeilenKeineMarks
+            Grid1.ColumnCount = Aktuell.AnzPaare + AnzSpaltenKeineMarks
             Exit Sub
         End If
 
@@ -1256,12 +1263,13 @@ Load_E:
 
 
             Case "X"
+                tblWertung = DbXOpenRecordset(dbDRANOVAN, "SELECT * FROM Wertung WHERE Nr = " & Val(txtTurnier.Text) & "  AND Zeile = " & Val(txtStartklasse.Text) & "  AND Runde = " & Val(txtRunde.Text), DAO.RecordsetTypeEnum.dbOpenSnapshot, Me, "", 0)
                 For Y = 1 To Wertung.AnzTaenze
                     For iSpalte = 1 To Grid1.ColumnCount - AnzSpaltenKeineMarks
                         hRow = 0
                         hCol = iSpalte
 
-                        xStartnummer = Val(Grid1.Item(hCol, hRow).Value)
+                        xStartnummer = Val(Grid1.Columns(hCol).HeaderText.ToString)
                         tblWertung.FindFirst("Nr = " & Val(txtTurnier.Text) & " AND Zeile = " & Val(txtStartklasse.Text) & " AND Runde = " & Val(txtRunde.Text) & " AND WRichter = " & CInt(iWR) & " AND Startnummer = " & CInt(xStartnummer))
 
                         hRow = Y
@@ -1494,13 +1502,22 @@ WertungLesenTanz_E:
         End If
     End Sub
 
+    Private Function TastenZeichen(ByVal Taste As Keys) As String
+        If Taste >= Keys.NumPad0 And Taste <= Keys.NumPad9 Then Return CStr(Chr(CInt(Taste) - CInt(Keys.NumPad0) + 48))
+        If (Taste >= Keys.D0 And Taste <= Keys.D9) Or (Taste >= Keys.A And Taste <= Keys.Z) Then Return CStr(Chr(CInt(Taste)))
+        Return ""
+    End Function
+
     Private Sub _EditingTextbox_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles _EditingTextbox.KeyDown
         If EinsWeiter Then
 
+            ' Keys without a digit or letter, such as arrows or Shift alone, keep their normal
+            ' handling.
+            If TastenZeichen(e.KeyCode) = "" Then Exit Sub
             hCol = Grid1.CurrentCellAddress.X
             hRow = Grid1.CurrentCellAddress.Y
-            ' The key code itself becomes the cell value, so one key press is one entry.
-            Grid1.Item(hCol, hRow).Value = Chr(e.KeyData)
+            ' The key's digit or letter becomes the cell value, so one key press is one entry.
+            Grid1.Item(hCol, hRow).Value = TastenZeichen(e.KeyCode)
 
             ' In marks rounds the last couple column is ColumnCount - 2, because the final column
             ' holds the judge total. After it the cursor wraps to column 1 of the next judge row.
