@@ -242,10 +242,10 @@ Exit Sub
 
 ErrorHandler:
 
-' After the message, execution continues at the next statement, so the outputs may be only partly
-' filled.
+' After the message, the sub ends with AnzTaenze set to 0, so no partly read dances are handed back.
 MessageBox.Show("[TaenzeErmitteln]: " & Err.Number & ": " & Err.Description)
-Resume Next
+AnzTaenze = 0
+Exit Sub
 
 End Sub
 
