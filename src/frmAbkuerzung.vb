@@ -100,9 +100,13 @@ Friend Class frmAbkuerzung
 				' After the delete, this moves to the following record, or steps back when the
 				' deleted one was last.
 				tblAbkuerzung.MoveNext()
-				Do While tblAbkuerzung.EOF
+				Do While tblAbkuerzung.EOF And Not tblAbkuerzung.BOF
 					tblAbkuerzung.MovePrevious()
 				Loop 
+				If tblAbkuerzung.BOF And tblAbkuerzung.EOF Then
+					cmdNeu_Click(cmdNeu, New System.EventArgs())
+					Exit Sub
+				End If
 			Else
 				X = Utilities.DoMsg(31009, "", Nothing)
 			End If

@@ -190,9 +190,13 @@ Friend Class frmEinzelergebnisse
         If Antwort = MsgBoxResult.Yes Then
             tblTurnierteilnehmer.Delete()
             tblTurnierteilnehmer.MoveNext()
-            Do While tblTurnierteilnehmer.EOF
+            Do While tblTurnierteilnehmer.EOF And Not tblTurnierteilnehmer.BOF
                 tblTurnierteilnehmer.MovePrevious()
             Loop
+            If tblTurnierteilnehmer.BOF And tblTurnierteilnehmer.EOF Then
+                Call cmdNeu_Click(cmdNeu, New System.EventArgs())
+                Exit Sub
+            End If
             Call DbTblToKon(tblTurnierteilnehmer, hNr, "Nr")
             Call DbTblToKon(tblTurnierteilnehmer, hZeile, "Zeile")
 

@@ -53,9 +53,13 @@ Friend Class frmKlubs
             rsKlubs.MoveNext()
             ' After a delete, MoveNext can land past the end; stepping back until EOF clears keeps
             ' a current record to show.
-            Do While rsKlubs.EOF
+            Do While rsKlubs.EOF And Not rsKlubs.BOF
                 rsKlubs.MovePrevious()
             Loop
+            If rsKlubs.BOF And rsKlubs.EOF Then
+                cmdNeu_Click(cmdNeu, New System.EventArgs())
+                Exit Sub
+            End If
         Else
             HWS.X = DoMsg(31009)
         End If

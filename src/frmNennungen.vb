@@ -264,9 +264,13 @@ Friend Class frmNennungen
             ' After the delete the cursor moves to the following row, stepping back while it sits
             ' at EOF.
             tblTurnierteilnehmer.MoveNext()
-            Do While tblTurnierteilnehmer.EOF
+            Do While tblTurnierteilnehmer.EOF And Not tblTurnierteilnehmer.BOF
                 tblTurnierteilnehmer.MovePrevious()
             Loop
+            If tblTurnierteilnehmer.BOF And tblTurnierteilnehmer.EOF Then
+                cmdNeu_Click(cmdNeu, New System.EventArgs())
+                Exit Sub
+            End If
             Utilities.DbTblToKon(tblTurnierteilnehmer, hNr, "Nr")
             Utilities.DbTblToKon(tblTurnierteilnehmer, hZeile, "Zeile")
             ' If the neighbouring row belongs to another class, the first row of this class is

@@ -51,9 +51,13 @@ Friend Class frmPersonen
             tblPersonen.MoveNext()
             ' This moves off the deleted row. Deleting the last row steps back to the new last
             ' row.
-            Do While tblPersonen.EOF
+            Do While tblPersonen.EOF And Not tblPersonen.BOF
                 tblPersonen.MovePrevious()
             Loop
+            If tblPersonen.BOF And tblPersonen.EOF Then
+                cmdNeu_Click(cmdNeu, New System.EventArgs())
+                Exit Sub
+            End If
         Else
             X = DoMsg(31009)
         End If
