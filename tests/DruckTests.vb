@@ -90,16 +90,17 @@ Public Class DruckTests
         GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
     End Sub
 
-    ' The rows a viewer shows (TableName = its window title), and the viewer closed.
+    ' The rows a viewer shows (TableName = its window title), and the viewer closed. The viewer loads on its own
+    ' thread, and Mono can run this Invoke between its grid's data and its title: the title holds a "/" once set.
     Private Shared Function Bericht(ByVal v As frmCRViewer) As DataTable
         Dim t As DataTable = Nothing
         Dim bis = Now.AddSeconds(10)
         Do
             v.Invoke(Sub()
                          Dim grid = v.crvReport.Controls.OfType(Of DataGridView)().First()
-                         t = TryCast(grid.DataSource, DataTable)
-                         If t IsNot Nothing Then
-                             t = t.Copy()
+                         Dim daten = TryCast(grid.DataSource, DataTable)
+                         If daten IsNot Nothing AndAlso v.Text.Contains("/") Then
+                             t = daten.Copy()
                              t.TableName = v.Text
                              v.Close()
                          End If
