@@ -237,6 +237,22 @@ Public Class NennungenTests
         Assert.Equal(1, CInt(Sql("SELECT entschuldigt FROM turnier_teilnehmer WHERE nr = ? AND paar = 6", TNr)))
     End Sub
 
+    ''' <summary>With presence as check-in (CheckInAnwesend 1), a couple checked in and present counts once.</summary>
+    <Fact>
+    Public Sub CheckInMitAnwesenheitZaehltDasPaarEinmal()
+        PaarAnlegen(5, "Ntcheck", "Ntcheck")
+        Sql("UPDATE turnier_teilnehmer SET checkedin = 1, anwesend = 1 WHERE nr = ? AND paar = 5", TNr)
+        PrivIniSchreiben("CheckInAnwesend", "1", "")
+        Dim f As frmCheckIn = Nothing
+        Try
+            f = CheckInOeffnen()
+            Assert.StartsWith("1 + 0", f.lblEingecheckt.Text)
+        Finally
+            PrivIniSchreiben("CheckInAnwesend", "0", "")
+            If f IsNot Nothing Then f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub CheckInTyp2ZeigtDasAngeklicktePaarSeinerKlasse()
         Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang, flaeche, zusammen_mit) VALUES (?, 2, 'Nt Klasse 2', 1, 0)", TNr)
