@@ -577,6 +577,26 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
+    ''' The next round through the stream: from round 1 to round 2, round 1's couples on become
+    ''' PaareWeiterLR; from the last round to round 1 of the next class no previous round is read.
+    ''' </summary>
+    <Fact>
+    Public Sub NaechsteRundeUeberDenStream()
+        Const nr As Integer = 31467
+        Vorrunde(nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, anz_runden, stream) VALUES (?, 2, 1, 1)", nr)
+        Sql("INSERT INTO turnier_runden (nr, zeile, runde, paare_weiter) VALUES (?, 2, 1, 2)", nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, status) VALUES (?, 2, 1, 1, 3, '')", nr)
+        Aktuell(nr, 1, 6)
+        Assert.Empty(Meldungen.Beantworten(Sub() NaechsteRundeErmitteln(nr, 1S, 1S, 1S)))
+        Assert.Equal(2S, Global_Renamed.Aktuell.Runde)
+        Assert.Equal(3S, Global_Renamed.Aktuell.PaareWeiterLR)
+        Assert.Empty(Meldungen.Beantworten(Sub() NaechsteRundeErmitteln(nr, 1S, 2S, 1S)))
+        Assert.Equal(2S, Global_Renamed.Aktuell.Zeile)
+        Assert.Equal(2S, Global_Renamed.Aktuell.PaareWeiterLR)
+    End Sub
+
+    ''' <summary>
     ''' "Defaultdaten lesen" takes the current round from the remote file (round 2, the final),
     ''' writes it as the current round (and to the remote file) and starts Timer3; while the final has
     ''' no places, a tick prints nothing, then it prints the result once.
