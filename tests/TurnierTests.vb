@@ -125,6 +125,27 @@ Public Class TurnierTests
         Assert.Contains("Anzahl der Runden von 1 auf 3 ändern?", fragen)
     End Sub
 
+    ''' <summary>No to that question keeps the round count, and the rounds written are as many.</summary>
+    <Fact>
+    Public Sub RundendatenMitBehaltenerRundenzahl()
+        Programm.Starten()
+        Const Nr As Integer = 31231
+        TurnierMitKlasse(Nr)
+        Sql("DELETE FROM turnier_runden WHERE nr = ?", Nr)
+        Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
+            Sub()
+                Dim f As New frmTurnierklassen With {.openNr = Nr, .openZeile = 1}
+                f.ShowDialog()
+                f.Dispose()
+            End Sub,
+            Sub(f)
+                f.txtAnzPaare.Text = "20"
+                f.cmdRuDatenErstellen.PerformClick()
+                Assert.Equal("1", f.txtAnzRunden.Text)
+                Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM turnier_runden WHERE nr = ?", Nr)))
+            End Sub), DialogResult.No)
+    End Sub
+
     <Fact>
     Public Sub KlassenfelderFolgenDerEingabe()
         Programm.Starten()
