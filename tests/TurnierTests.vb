@@ -417,10 +417,15 @@ Public Class TurnierTests
         Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, uhrzeit, uhrzeit_art, dauer) VALUES (?, 1, 1, 1, 1, '14:00:00', 'FIX', '00:30:00')", Nr)
         Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 1, 2, 1, 2, '00:45:00')", Nr)
         Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 1, 3, 1, 3, '00:10:00')", Nr)
+        ' class 1's round 4 follows round 1 of class 2, which is stored after it
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 1, 4, 1, 5, '00:20:00')", Nr)
+        Sql("INSERT INTO turnier_abfolge (nr, zeile, runde, stream, reihenfolge, dauer) VALUES (?, 2, 1, 1, 4, '00:05:00')", Nr)
         Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
         Dim texte = Meldungen.Beantworten(Sub() haupt.mnuToolZeitplanErrechnen_Click(Nothing, Nothing))
         Assert.True("14:30:00" = CStr(Sql("SELECT CAST(uhrzeit AS CHAR) FROM turnier_abfolge WHERE nr = ? AND runde = 2", Nr)), String.Join("|", texte))
         Assert.Equal("15:15:00", CStr(Sql("SELECT CAST(uhrzeit AS CHAR) FROM turnier_abfolge WHERE nr = ? AND runde = 3", Nr)))
+        Assert.Equal("15:25:00", CStr(Sql("SELECT CAST(uhrzeit AS CHAR) FROM turnier_abfolge WHERE nr = ? AND runde = 1 AND zeile = 2", Nr)))
+        Assert.Equal("15:30:00", CStr(Sql("SELECT CAST(uhrzeit AS CHAR) FROM turnier_abfolge WHERE nr = ? AND runde = 4", Nr)))
     End Sub
 
     ''' <summary>
