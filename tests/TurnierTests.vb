@@ -675,6 +675,9 @@ Public Class TurnierTests
                 f.txtStartnummerAlt(1).Text = "7" : f.txtStartnummerNeu(1).Text = "5"
                 Klick(f, "cmdDurchfuehren_Click")
                 Assert.Equal("2", f.lblAnzTreffer(0).Text)
+                ' a later row's new number is no number: no start number changes
+                f.txtStartnummerNeu(1).Text = "x"
+                Klick(f, "cmdDurchfuehren_Click")
             End Sub))
         Assert.Equal("5|7", CStr(Sql("SELECT GROUP_CONCAT(paar ORDER BY paar SEPARATOR '|') FROM turnier_teilnehmer WHERE nr = ?", Nr)))
         Assert.Equal(7, CInt(Sql("SELECT startnummer FROM turnier_teilnehmer_einzelperson WHERE nr = ?", Nr)))
