@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Issues 19, 6, 11 and 10: lists, result prints and exports (jobs 55-60). Test data: 31500-31599, codes 9601-9614.</summary>
+''' <summary>Lists, result prints and exports. Test data: 31500-31599, codes 9601-9614.</summary>
 Public Class DruckTests
     Private Const Nr As Integer = 31501
 

@@ -2,8 +2,8 @@ Imports System.IO
 Imports System.Linq
 Imports System.Reflection
 
-''' <summary>Issues 20, 21, 11 (PDA commands) and 10 (remote display control): judges' devices, SD card,
-''' net share, display boards and shows (jobs 61-75). Test data: tournaments 31700-31799.</summary>
+''' <summary>Judges' devices and their commands, SD card,
+''' net share, display boards with their remote control, and shows. Test data: tournaments 31700-31799.</summary>
 Public Class GeraeteTests
     Private Const Nr As Integer = 31701
     Private Shared ReadOnly Karte As String = Programm.DatenOrdner & "sdkarte/"
@@ -73,7 +73,7 @@ Public Class GeraeteTests
         End Try
     End Function
 
-    ' ---- job 64 / issue 11: commands to the judges' devices over FTP ----
+    ' ---- commands to the judges' devices over FTP ----
 
     <Fact>
     Public Sub PdaPaarHinzufuegenLaedtBefehlAufJedesGeraet()
@@ -120,7 +120,7 @@ Public Class GeraeteTests
         Assert.Equal("MARKS-PLACE-CHECK=1", File.ReadAllText(ziel).Trim())
     End Sub
 
-    ' ---- job 63: per-judge action codes of the status grid ----
+    ' ---- per-judge action codes of the status grid ----
 
     <Fact>
     Public Sub AktionsCodesDerStatuszeile()
@@ -141,7 +141,7 @@ Public Class GeraeteTests
         Assert.Equal(99, CInt(Sql("SELECT aktion FROM turnier_wr_aktion WHERE nr = ? AND zeile = 1 AND runde = 2 AND wrichter = 2", Nr)))
     End Sub
 
-    ' ---- jobs 62, 61, 69: judges' status from the database, rescan, stopping the background loops ----
+    ' ---- judges' status from the database, rescan, stopping the background loops ----
 
     <Fact>
     Public Sub StatusAusDbZeigtAkkuUndTanz()
@@ -177,7 +177,7 @@ Public Class GeraeteTests
         Assert.Equal(Drawing.Color.LightBlue, haupt.grdPDAStatus(2, 1).Style.BackColor)
     End Sub
 
-    ' ---- job 65: swap a device, distribute files ----
+    ' ---- swap a device, distribute files ----
 
     <Fact>
     Public Sub PdaTauschenUndDateienVerteilen()
@@ -216,7 +216,7 @@ Public Class GeraeteTests
         Assert.Equal("apk", File.ReadAllText("/srv/dranovan-ftp/pda003/neu.apk"))
     End Sub
 
-    ' ---- jobs 66, 67: PDA tools window, plain-text scores ----
+    ' ---- PDA tools window, plain-text scores ----
 
     <Fact>
     Public Sub WertungImportierenAusKlartext()
@@ -242,7 +242,7 @@ Public Class GeraeteTests
         Assert.Equal(99, CInt(Sql("SELECT aktion FROM turnier_wr_aktion WHERE nr = ? AND wrichter = 2", Nr)))
     End Sub
 
-    ' ---- jobs 70-75: display boards and shows ----
+    ' ---- display boards and shows ----
 
     <Fact>
     Public Sub RemoteanzeigeSteuertAnzeigetafel()
@@ -413,7 +413,7 @@ Public Class GeraeteTests
         f.Close()
     End Sub
 
-    ' ---- jobs 61, 69: reading a judge's scores from the SD card and from the net share ----
+    ' ---- reading a judge's scores from the SD card and from the net share ----
 
     ''' <summary>The score file's records hold the tournament number in four digits.</summary>
     Private Const KurzNr As Integer = 9750

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 13: the managed replacements of the Windows API calls in the program's Utilities module
+''' The managed replacements of the Windows API calls in the program's Utilities module
 ''' (GetVersionExA, GetDiskFreeSpaceEx, GetProfileString) answer without Windows.
 ''' </summary>
 Public Class ProgrammModuleTests
@@ -14,7 +14,7 @@ Public Class ProgrammModuleTests
     End Sub
 
     ''' <summary>
-    ''' Issue 37: two threads at once reading settings through PrivIniLesen (which writes a missing key's default)
+    ''' Two threads at once reading settings through PrivIniLesen (which writes a missing key's default)
     ''' and writing them through PrivIniSchreiben keep a key stored before and every key written, and raise nothing.
     ''' </summary>
     <Fact>

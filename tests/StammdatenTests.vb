@@ -1,6 +1,6 @@
 Imports System.Linq
 
-''' <summary>Issue 15: master data (code lists, dances per class, clubs, persons, points, schedule,
+''' <summary>Master data (code lists, dances per class, clubs, persons, points, schedule,
 ''' calendar, prize basis) and the helper dialogs frmBrowseDaten, frmDate, frmNewPath.
 ''' Test data: numeric keys 31100-31199, text keys starting with 'T15'.</summary>
 Public Class StammdatenTests

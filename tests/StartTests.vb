@@ -1,6 +1,6 @@
 Imports System.Linq
 
-''' <summary>Issues 14, 4, 13 and 12 (main window): start-up (frmDRANOVAN_Load), VersionCheck, settings,
+''' <summary>The main window: start-up (frmDRANOVAN_Load), VersionCheck, settings,
 ''' heartbeat, Timer1, main-menu items. Test data: tournaments 31000-31099.</summary>
 Public Class StartTests
 
@@ -24,7 +24,7 @@ Public Class StartTests
         Assert.True(CLng(Sql("SELECT COUNT(*) FROM zugriff WHERE workstation = ? AND last_access > NOW() - INTERVAL 1 HOUR", GetWorkstationInfo("COMPUTERNAME"))) > 0)
     End Sub
 
-    ''' <summary>Issue 4: an older version row runs the upgrade (DBNEU) and is raised to 11.15; a current one stays.</summary>
+    ''' <summary>An older version row runs the upgrade (DBNEU) and is raised to 11.15; a current one stays.</summary>
     <Theory>
     <InlineData(11.15)>
     <InlineData(11.1)>
@@ -35,7 +35,7 @@ Public Class StartTests
         Assert.Equal(11.15, Math.Round(CDbl(Sql("SELECT versionsnummer FROM version WHERE nr = 1")), 2))
     End Sub
 
-    ''' <summary>Issue 14: frmKonfiguration saves under the names start-up reads.</summary>
+    ''' <summary>frmKonfiguration saves under the names start-up reads.</summary>
     <Fact>
     Public Sub KonfigurationSpeichertUnterDenNamenDesStarts()
         Programm.Starten()
@@ -62,7 +62,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ''' <summary>Issue 14: a start with StartInterprogrammkommunikation=J listens on PortMain; the heartbeat
+    ''' <summary>A start with StartInterprogrammkommunikation=J listens on PortMain; the heartbeat
     ''' ZugriffVermerken sends reaches it over loopback and is taken apart by Tag_Extract, which writes to
     ''' frmDebug (shown with Entwicklung > 1).</summary>
     <Fact>
@@ -98,7 +98,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ''' <summary>Issue 13: Timer1's backup check asks the free space of a backup folder off the data folder, without an exception.</summary>
+    ''' <summary>Timer1's backup check asks the free space of a backup folder off the data folder, without an exception.</summary>
     <Fact>
     Public Sub Timer1PrueftBackupPlatzOhneFehler()
         Dim haupt = Programm.Starten()
@@ -123,7 +123,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ''' <summary>Issue 12: main-menu items that had no handler open their forms.</summary>
+    ''' <summary>Main-menu items that had no handler open their forms.</summary>
     <Fact>
     Public Sub MenuepunkteOeffnenIhreFormulare()
         Dim haupt = Programm.Starten()
@@ -152,7 +152,7 @@ Public Class StartTests
         Assert.Equal({"frmKlubs", "frmPersonen", "Disziplinen", "frmAbout"}, gesehen)
     End Sub
 
-    ''' <summary>Issue 12: "PDA: WertungDb löschen" reaches its own Case branch, not "unbekannte Routine".</summary>
+    ''' <summary>"PDA: WertungDb löschen" reaches its own Case branch, not "unbekannte Routine".</summary>
     <Fact>
     Public Sub PdaWertungDbLoeschenFragtNachDerWertungDb()
         Dim haupt = Programm.Starten()

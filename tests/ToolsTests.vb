@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports DRANOVAN
 
-''' <summary>Issue 22: tools and administration (jobs 76-85), test data 31800-31899.</summary>
+''' <summary>Tools and administration, test data 31800-31899.</summary>
 Public Class ToolsTests
 
     ' a handler of the form, as its control raises it
@@ -23,7 +23,7 @@ Public Class ToolsTests
         Return bedingung()
     End Function
 
-    ''' <summary>Testhilfen > Paare erzeugen (issues 3 and 8): couples from the persons read with DbTblToKon, written with DbXUpdate.</summary>
+    ''' <summary>Testhilfen > Paare erzeugen: couples from the persons read with DbTblToKon, written with DbXUpdate.</summary>
     <Fact>
     Public Sub TestpaareErzeugenUndRuecksetzen()
         Programm.Starten()

@@ -1,7 +1,7 @@
 Imports System.Linq
 
-''' <summary>Issue 16 (tournament setup, jobs 17-32), issue 9 (saving a class) and the
-''' frmTurnierklassen handlers of issue 12. Test data: tournament numbers 31200-31299.</summary>
+''' <summary>Tournament setup, saving a class and the
+''' frmTurnierklassen handlers. Test data: tournament numbers 31200-31299.</summary>
 Public Class TurnierTests
 
     ''' <summary>Removes tournament nr from every table the tests fill.</summary>
@@ -34,7 +34,7 @@ Public Class TurnierTests
             Code("AK", "T16", 31252), Code("K", "T16", 31253), Code("D", "T16", 31250), Code("A", "T16", 31254), nr)
     End Sub
 
-    ' ---- classes of a tournament (job 19, issue 9) ----
+    ' ---- classes of a tournament ----
 
     <Fact>
     Public Sub KlasseSpeichernSchreibtZeileUndRunden()
@@ -170,7 +170,7 @@ Public Class TurnierTests
             End Sub))
     End Sub
 
-    ' ---- tournament master data (job 18) ----
+    ' ---- tournament master data ----
 
     <Fact>
     Public Sub TurnierSpeichernUndLoeschenMitAllenTeilen()
@@ -185,7 +185,7 @@ Public Class TurnierTests
             Sub() haupt.mnuTurniere_Click(Nothing, Nothing),
             Sub(f)
                 Assert.Equal(Nr, CInt(Val(f.txtNr.Text)))
-                ' issue 25: the date is shown and saved back in the German form the program uses
+                ' the date is shown and saved back in the German form the program uses
                 Assert.Equal("01.05.2030", f.txtDatum.Text)
                 f.txtOrt.Text = "T16 Neustadt"
                 f.txtAnzWRichter.Text = "7"
@@ -200,7 +200,7 @@ Public Class TurnierTests
             Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM " & t & " WHERE nr = ?", Nr)))
         Next
     End Sub
-    ' ---- tournament setup jobs 20-32; test data: tournaments, persons and codes 31200-31299 ----
+    ' ---- tournament setup; test data: tournaments, persons and codes 31200-31299 ----
 
     Private Shared ReadOnly Privat As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
 
@@ -430,7 +430,7 @@ Public Class TurnierTests
 
     ''' <summary>
     ''' Turnier > Ablaufplan after Tools > Einstellungen was opened and cancelled on a settings home without
-    ''' AutoAblaufSekunden (issue 36): the window shows the stream's row, its timer tick (called here, so the test
+    ''' AutoAblaufSekunden: the window shows the stream's row, its timer tick (called here, so the test
     ''' does not race the first one) fills the status and sets the 10 s interval, and Abbrechen closes it.
     ''' </summary>
     <Fact>

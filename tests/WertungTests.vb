@@ -1,7 +1,7 @@
 Imports DRANOVAN
 
 ''' <summary>
-''' Issue 18: running a tournament and scoring (frmWertung and the Wertung module). The rounds
+''' Running a tournament and scoring (frmWertung and the Wertung module). The rounds
 ''' are small and made up; the right result of each is worked out by hand in its comment.
 ''' Tournament numbers, persons and codes 31400-31499.
 ''' </summary>
@@ -357,7 +357,7 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
-    ''' Issue 10's frmMeldung: in a final entered by places (a row per couple, a column per judge),
+    ''' frmMeldung: in a final entered by places (a row per couple, a column per judge),
     ''' judge A giving place 1 to two couples opens frmMeldung with the doubled mark.
     ''' </summary>
     <Fact>
