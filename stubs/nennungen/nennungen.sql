@@ -1,5 +1,5 @@
 -- Stand-in for the online entries database (ODBC DSN Nennungen_MySQL, MySQL database `nennungen`), an outside
--- server that frmImport ("Import aus Nennungs-DB", frmImport.3.vb) reads. Only the tables and columns that code reads.
+-- server that frmImport ("Import aus Nennungs-DB", frmImport.NennungsDB.vb) reads. Only the tables and columns that code reads.
 CREATE TABLE IF NOT EXISTS `T_Turniere` (`Turnier` VARCHAR(255) NOT NULL, `TurnierNr` INT, `DRANOVANNr` INT, `DRANOVANNrOrig` INT, `DRANOVANZeileOrig` INT, `StartDat` DATE, `StartZeit` TIME, PRIMARY KEY (`Turnier`));
 CREATE TABLE IF NOT EXISTS `T_Paar` (`Paar_ID` VARCHAR(255) NOT NULL, `HNachname` VARCHAR(255), `HVorname` VARCHAR(255), `GebDatH` DATE, `DNachname` VARCHAR(255), `DVorname` VARCHAR(255), `GebDatD` DATE, `Nation` VARCHAR(255), `nation_start` VARCHAR(255), `nation_start_partner2` VARCHAR(255), `klub` VARCHAR(255), `klub_partner2` VARCHAR(255), `idsf_min_herr` VARCHAR(255), `idsf_min_dame` VARCHAR(255), PRIMARY KEY (`Paar_ID`));
 CREATE TABLE IF NOT EXISTS `T_Paar_Turnier` (`Turniername` VARCHAR(255) NOT NULL, `Paar_ID` VARCHAR(255) NOT NULL, `Startnummer` INT, `eingecheckt` INT, `nenngeld_bezahlt` INT, `nenngeld_betrag` DOUBLE, `Sterne` VARCHAR(255), PRIMARY KEY (`Turniername`, `Paar_ID`));
