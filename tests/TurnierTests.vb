@@ -28,6 +28,17 @@ Public Class TurnierTests
             nr, Code("WA", "A", 31611), Code("AA", "S", 31612), Code("RA", "F", 31610))
     End Sub
 
+    ''' <summary>Opens the class form on class 1 of tournament nr as the tree does, works on it and
+    ''' answers its message boxes with antwort; returns their texts.</summary>
+    Private Shared Function KlasseBearbeiten(ByVal nr As Integer, ByVal arbeit As Action(Of frmTurnierklassen), Optional ByVal antwort As DialogResult = DialogResult.Yes) As List(Of String)
+        Return Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
+            Sub()
+                Dim f As New frmTurnierklassen With {.openNr = nr, .openZeile = 1}
+                f.ShowDialog()
+                f.Dispose()
+            End Sub, arbeit), antwort)
+    End Function
+
     ''' <summary>The class's age group, class, discipline and kind, as a real tournament has them (the status pass looks them up).</summary>
     Private Shared Sub KlassenCodes(ByVal nr As Integer)
         Sql("UPDATE turnier_klassen SET `alter` = ?, klasse = ?, disziplin = ?, turnierart = ? WHERE nr = ?",
@@ -44,12 +55,7 @@ Public Class TurnierTests
         ' the tree's "Aktuelles Turnier (= Default)": a new class goes to the current tournament
         Meldungen.Beantworten(Sub() AktuelleRundeSchreiben(Nr, 1, 1, 1))
         Global.DRANOVAN.My.MyProject.Forms.frmTurnierstammdaten.txtNr.Text = ""
-        Dim texte = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
-            Sub()
-                Dim f As New frmTurnierklassen With {.openNr = Nr, .openZeile = 1}
-                f.ShowDialog()
-                f.Dispose()
-            End Sub,
+        Dim texte = KlasseBearbeiten(Nr,
             Sub(f)
                 Assert.Equal("T16 Klasse", f.txtKlassenbezeichnungLang.Text)
                 Assert.Equal("F", CStr(f.Grid1(6, 0).Value))
@@ -61,7 +67,7 @@ Public Class TurnierTests
                 Assert.Equal("2", f.txtZeile.Text)
                 f.txtKlassenbezeichnungLang.Text = "T16 neu"
                 f.cmdSpeichern.PerformClick()
-            End Sub))
+            End Sub)
         Assert.Equal(7, CInt(Sql("SELECT anz_max_heat FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
         Assert.Equal("T16 geändert", CStr(Sql("SELECT bezeichnung_lang FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
         Assert.Equal(CStr(Code("RA", "F", 31610)), CStr(Sql("SELECT art_runde FROM turnier_runden WHERE nr = ? AND zeile = 1 AND runde = 1", Nr)).Trim())
@@ -104,12 +110,7 @@ Public Class TurnierTests
         Const Nr As Integer = 31225
         TurnierMitKlasse(Nr)
         Sql("DELETE FROM turnier_runden WHERE nr = ?", Nr)
-        Dim fragen = Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
-            Sub()
-                Dim f As New frmTurnierklassen With {.openNr = Nr, .openZeile = 1}
-                f.ShowDialog()
-                f.Dispose()
-            End Sub,
+        Dim fragen = KlasseBearbeiten(Nr,
             Sub(f)
                 f.txtAnzPaare.Text = "20"
                 f.cmdRuDatenErstellen.PerformClick()
@@ -121,7 +122,7 @@ Public Class TurnierTests
                 Assert.Equal(12, CInt(Sql("SELECT paare_weiter FROM turnier_runden WHERE nr = ? AND runde = 1", Nr)))
                 Assert.Equal(6, CInt(Sql("SELECT anz_vergebene_marks FROM turnier_runden WHERE nr = ? AND runde = 2", Nr)))
                 Assert.Equal("101", CStr(Sql("SELECT art_runde FROM turnier_runden WHERE nr = ? AND runde = 3", Nr)))
-            End Sub))
+            End Sub)
         Assert.Contains("Anzahl der Runden von 1 auf 3 ändern?", fragen)
     End Sub
 
@@ -132,18 +133,13 @@ Public Class TurnierTests
         Const Nr As Integer = 31231
         TurnierMitKlasse(Nr)
         Sql("DELETE FROM turnier_runden WHERE nr = ?", Nr)
-        Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
-            Sub()
-                Dim f As New frmTurnierklassen With {.openNr = Nr, .openZeile = 1}
-                f.ShowDialog()
-                f.Dispose()
-            End Sub,
+        KlasseBearbeiten(Nr,
             Sub(f)
                 f.txtAnzPaare.Text = "20"
                 f.cmdRuDatenErstellen.PerformClick()
                 Assert.Equal("1", f.txtAnzRunden.Text)
                 Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM turnier_runden WHERE nr = ?", Nr)))
-            End Sub), DialogResult.No)
+            End Sub, DialogResult.No)
     End Sub
 
     <Fact>
@@ -151,12 +147,7 @@ Public Class TurnierTests
         Programm.Starten()
         Const Nr As Integer = 31226
         TurnierMitKlasse(Nr)
-        Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
-            Sub()
-                Dim f As New frmTurnierklassen With {.openNr = Nr, .openZeile = 1}
-                f.ShowDialog()
-                f.Dispose()
-            End Sub,
+        KlasseBearbeiten(Nr,
             Sub(f)
                 f.Activate()
                 Assert.True(f.chkKlasseWirdDurchgefuehrt.Checked)
@@ -167,7 +158,7 @@ Public Class TurnierTests
                 Assert.True(f.txtKlassenbezeichnungLang.Focus())
                 Assert.Equal(2, f.Grid1.RowCount)
                 Assert.Equal("F", CStr(f.Grid1(6, 0).Value))
-            End Sub))
+            End Sub)
     End Sub
 
     ' ---- tournament master data ----
