@@ -168,8 +168,6 @@ Partial Module PDA
                                 Using objStream As New System.IO.FileStream(tmpNetShareLaufwerk & tmpCheck, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                                     Using objReader As New System.IO.BinaryReader(objStream)
                                         tmpWertungsdatei = objReader.ReadChars(9999999)
-                                        objReader.Close()
-                                        objStream.Close()
                                     End Using
                                 End Using
                                 tmpDateiLaenge = UBound(tmpWertungsdatei)
