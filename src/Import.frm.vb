@@ -77,7 +77,7 @@ Partial Friend Class frmImport
         ' The value is joined to the file name with no separator added, so DataDir must end with a
         ' path separator.
         Dim sVZ As String = PrivIniLesen("DataDir", "%AppPath", "")
-        Dim oFTP As New DRANOVAN.FTPClient.FTPclient(DestinationFTPpath, PrivIniLesen("StammdatenFTPUID", "<FTP_USER>", ""), "<FTP_PASSWORD>", True)
+        Dim oFTP As New DRANOVAN.FTPClient.FTPclient(DestinationFTPpath, PrivIniLesen("StammdatenFTPUID", "<FTP_USER>", ""), PrivIniLesen("StammdatenFTPPassword", "<FTP_PASSWORD>", ""), True)
         Dim sFileLokal As String
         Dim sFilePath As String
         Dim iFile As Integer
@@ -392,6 +392,7 @@ Partial Friend Class frmImport
                 If (rsTL.RecordCount = 0) Then
                     DbXAddNew(rsWRU)
                 Else
+                    rsWRU.FindFirst("fremdschluessel = '" & Replace(sFremdschluessel, "'", "''") & "' AND nr = " & Global_Renamed.Aktuell.Nr)
                     DbXEdit(rsWRU)
                 End If
                 Call DbXCloseRecordset(rsTL)

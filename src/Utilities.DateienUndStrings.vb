@@ -576,9 +576,9 @@ Partial Module Utilities
 
     End Function
 
-    Public Function GetFreeDiskSpace(ByVal drive As String) As Integer
+    Public Function GetFreeDiskSpace(ByVal drive As String) As Long
         Dim Res As Integer
-        Dim FAC As Integer, TNOB As Object, TNOFB As Object
+        Dim FAC As Long, TNOB As Long, TNOFB As Long
         Res = GetDiskFreeSpaceEx(drive, FAC, TNOB, TNOFB)
 
         ' Failure returns -1 without a message, unlike GetTotalDiskSpace.
@@ -589,9 +589,9 @@ Partial Module Utilities
         End If
     End Function
 
-    Public Function GetTotalDiskSpace(ByVal drive As String) As Integer
+    Public Function GetTotalDiskSpace(ByVal drive As String) As Long
         Dim Res As Integer
-        Dim FAC As Integer, TNOB As Object, TNOFB As Object
+        Dim FAC As Long, TNOB As Long, TNOFB As Long
         Res = GetDiskFreeSpaceEx(drive, FAC, TNOB, TNOFB)
         If Res > 0 Then
             Return TNOB

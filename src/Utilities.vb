@@ -63,7 +63,12 @@ Partial Module Utilities
     Const WF_LARGEFRAME As Short = 256
     Const WF_SMALLFRAME As Short = 512
     Const WF_80x87 As Short = 1024
-    Public Declare Function IsNum Lib "kernel32" Alias "IsCharAlpha" (ByVal cChar_Renamed As Short) As Short
+    ''' <summary>
+    ''' Nonzero when the character code is a digit. Windows has no API call for this test.
+    ''' </summary>
+    Public Function IsNum(ByVal cChar_Renamed As Short) As Short
+        Return If(Char.IsDigit(ChrW(cChar_Renamed)), 1, 0)
+    End Function
     Public Declare Function IsChar Lib "kernel32" Alias "IsCharAlphaNumeric" (ByVal cChar_Renamed As Short) As Short
     Public Declare Function IsUpper Lib "kernel32" Alias "IsCharUpper" (ByVal cChar_Renamed As Short) As Short
     Public Declare Function IsLower Lib "kernel32" Alias "IsCharLower" (ByVal cChar_Renamed As Short) As Short
@@ -89,10 +94,10 @@ Partial Module Utilities
     Public Declare Function LockWindowUpdate Lib "user32" (ByVal hwndLock As Integer) As Integer
     ''' <summary>
     ''' Managed stand-in for kernel32 GetDiskFreeSpaceEx: the sizes of the drive holding
-    ''' lpDirectoryName ("" means the current folder), each capped at Integer.MaxValue. Returns 0
-    ''' when the drive cannot be read.
+    ''' lpDirectoryName ("" means the current folder), in bytes. Returns 0 when the drive cannot be
+    ''' read.
     ''' </summary>
-    Public Function GetDiskFreeSpaceEx(ByVal lpDirectoryName As String, ByRef lpFreeBytesAvailableToCaller As Integer, ByRef lpTotalNumberOfBytes As Integer, ByRef lpTotalNumberOfFreeBytes As Integer) As Integer
+    Public Function GetDiskFreeSpaceEx(ByVal lpDirectoryName As String, ByRef lpFreeBytesAvailableToCaller As Long, ByRef lpTotalNumberOfBytes As Long, ByRef lpTotalNumberOfFreeBytes As Long) As Integer
         Dim Pfad As String
         Dim Laufwerk As System.IO.DriveInfo = Nothing
         Try
@@ -105,9 +110,9 @@ Partial Module Utilities
                 End If
             Next
             If Laufwerk Is Nothing Then Return 0
-            lpFreeBytesAvailableToCaller = CInt(Math.Min(Laufwerk.AvailableFreeSpace, Integer.MaxValue))
-            lpTotalNumberOfBytes = CInt(Math.Min(Laufwerk.TotalSize, Integer.MaxValue))
-            lpTotalNumberOfFreeBytes = CInt(Math.Min(Laufwerk.TotalFreeSpace, Integer.MaxValue))
+            lpFreeBytesAvailableToCaller = Laufwerk.AvailableFreeSpace
+            lpTotalNumberOfBytes = Laufwerk.TotalSize
+            lpTotalNumberOfFreeBytes = Laufwerk.TotalFreeSpace
             Return 1
         Catch
             Return 0
@@ -517,7 +522,7 @@ ErrorHandler:
                     DbXEdit = False
                     Exit Function
                 End If
-                Resume Next
+                Resume
             Case 3218
                 RetryCount = RetryCount + 1
                 If RetryCount > 10 Then

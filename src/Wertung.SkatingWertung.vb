@@ -196,8 +196,8 @@ Partial Module Wertung
 							TTN.Aufstieg = Aufstieg
 							TTN.AufstiegLa = AufstiegLa
 
-							USql = "UPDATE turnier_teilnehmer SET anz_starts_vor_la = anz_starts_vor_la + 1," & _
-							"     punkte_vor_la= punkte_vor_la + " & PunkteVor & _
+							USql = "UPDATE turnier_teilnehmer SET AnzStartsVor = AnzStartsVor + 1," & _
+							"     PunkteVor = PunkteVor + " & PunkteVor & _
 							" WHERE Punkte = 0" & _
 							"   AND punkte_notw > 0" & _
 							"   AND Nr = " & Aktuell.Nr & _
@@ -243,10 +243,10 @@ Partial Module Wertung
 			TR.Runde = Aktuell.Runde
 			TR.SeekNr()
 
-			' Rounds with Ablaufstatus "F" are skipped until a round with another status is found.
-			' The loop only ends if each call moves Aktuell.Runde on.
+			' Rounds with Ablaufstatus "F" are skipped until a round with another status is found,
+			' or until no further round is found.
 			Do While TR.Ablaufstatus = "F"
-				Call NaechsteRundeErmitteln(Aktuell.Nr, Aktuell.Zeile, Aktuell.Runde, Aktuell.Stream, False, 0, 0, 0)
+				If Not NaechsteRundeErmitteln(Aktuell.Nr, Aktuell.Zeile, Aktuell.Runde, Aktuell.Stream, False, 0, 0, 0) Then Exit Do
 
 				TR.Nr = Aktuell.Nr
 				TR.Zeile = Aktuell.Zeile

@@ -41,20 +41,20 @@ Public Class cAbkuerzung
     If Nr <= 0 Then
       ' Nr <= 0 means a new row. The statement is passed through to the server, so it uses the
       ' server's INSERT ... SET syntax. On a duplicate unique key, that row is updated with the
-      ' same values.
+      ' same values, and its Nr is the one LAST_INSERT_ID returns.
       SQLStmt = _
         "INSERT INTO Abkuerzung SET Abk = " & DbVarToTbl(Abk, "TEXT") & ", " & _
                                   "    Text = " & DbVarToTbl(Text, "TEXT") & ", " & _
                                   "    Art = " & DbVarToTbl(Art, "TEXT") & ", " & _
                                   "    TextEN = " & DbVarToTbl(Text_EN, "TEXT") & " " & _
-        "ON DUPLICATE KEY UPDATE " & _
+        "ON DUPLICATE KEY UPDATE Nr = LAST_INSERT_ID(Nr), " & _
                                   "    Abk = " & DbVarToTbl(Abk, "TEXT") & ", " & _
                                   "    Text = " & DbVarToTbl(Text, "TEXT") & ", " & _
                                   "    Art = " & DbVarToTbl(Art, "TEXT") & ", " & _
                                   "    TextEN = " & DbVarToTbl(Text_EN, "TEXT") & ";"
       DbXExecute(dbDRANOVAN, SQLStmt, DAO.RecordsetOptionEnum.dbSQLPassThrough, 0, Nothing)
-      ' Nr becomes the largest Nr in the table, or 0 if the result set is empty.
-      SQLStmt = "SELECT MAX(nr) AS max_nr FROM Abkuerzung;"
+      ' Nr becomes the Nr of the row inserted or updated, or 0 if the result set is empty.
+      SQLStmt = "SELECT LAST_INSERT_ID() AS max_nr;"
       rsTemp = DbXOpenRecordset(dbDRANOVAN, SQLStmt, DAO.RecordsetTypeEnum.dbOpenSnapshot, SUBNAME, Nothing, 0, Nothing)
       If rsTemp.RecordCount > 0 Then
         DbTblToKon(rsTemp, Nr, "max_nr")

@@ -155,6 +155,7 @@ Partial Friend Class frmCrossDatei
                     Continue For
 				End If
 				
+				tblLink.FindFirst(xrtblNameMain & "_Zeile = 1 AND Zeile = " & (Zei - 1))
 				If tblLink.NoMatch Then
 					tblLink.AddNew()
 				Else

@@ -297,7 +297,7 @@ Partial Friend Class frmDRANOVAN
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
 
         ZugriffVermerken()
-        Dim backupfreespace As Integer
+        Dim backupfreespace As Long
         Dim bakupaddmessage As String
         Dim backupcycletime As Short
         Dim backuptargetdir As String
@@ -312,12 +312,12 @@ Partial Friend Class frmDRANOVAN
         'wenn Ini-Eintrag nicht vorhanden
         If backuptargetdir = "***" Then backuptargetdir = ExtractPfad(DRANOVANDbName)
 
-        ' Free space is queried only when the backup path differs from the data path. Otherwise
-        ' backupfreespace keeps its initial 0.
+        ' A backup path equal to the data path gets a warning in the status text.
         If ExtractPfad(backuptargetdir) <> ExtractPfad(datasourcedir) Then
             backupfreespace = GetFreeDiskSpace(ExtractLaufwerk(backuptargetdir))
             bakupaddmessage = ""
         Else
+            backupfreespace = GetFreeDiskSpace(ExtractLaufwerk(backuptargetdir))
             bakupaddmessage = " (ACHTUNG: Backup im Datenlaufwerk!)"
         End If
 

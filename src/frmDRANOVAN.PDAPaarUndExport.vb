@@ -212,7 +212,7 @@ Partial Friend Class frmDRANOVAN
 							ToDirectory = "/"
 							FromDirectory = PrivIniLesen("DataDir", "%AppPath", "")
 							
-							objFTPclient = New FTPClient.FTPclient(ServerPDA, PrivIniLesen("PDAFTPUID", "<ftp-user>", ""), "<ftp-password>", False)
+							objFTPclient = New FTPClient.FTPclient(ServerPDA, PrivIniLesen("PDAFTPUID", "<ftp-user>", ""), PrivIniLesen("PDAFTPPassword", "<ftp-password>", ""), False)
 							Debug.Print(objFTPclient.CurrentDirectory)
 							FromFile = strCmdDatei
 							ToFile = "DRANOVAN-CMD.txt"

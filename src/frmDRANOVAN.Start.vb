@@ -272,6 +272,7 @@ Partial Friend Class frmDRANOVAN
                 dbDRANOVAN = DbXOpenDatabase(DRANOVANDbName & "DRANOVAN.MDB", Nothing, "DRANOVAN", "")
                 If dbDRANOVAN Is Nothing Then
                     Call DoMsg(31079, "DRANOVAN", Nothing)
+                    Exit Sub
                 End If
 
             Else

@@ -41,6 +41,8 @@ Friend Class frmExport
             If txtOETSVTKID.Enabled Then
                 Stammdaten.Nr = Aktuell.Nr
                 Stammdaten.SeekNr()
+                ' SeekNr leaves the highest judge letter in AnzWRMax; Save writes the stored count back.
+                Stammdaten.AnzWRMax = Stammdaten.AnzWRMaxSD
                 Stammdaten.OETSVTKID = txtOETSVTKID.Text
                 Stammdaten.Save()
             End If
@@ -121,7 +123,7 @@ Friend Class frmExport
             IO.Directory.CreateDirectory(strVerzeichnis)
         End If
 
-        FTP = New FTPClient.FTPclient(IP, "ftp-user", "FTP_PASSWORD", True)
+        FTP = New FTPClient.FTPclient(IP, PrivIniLesen("ExportFTPUID", "ftp-user", ""), PrivIniLesen("ExportFTPPassword", "FTP_PASSWORD", ""), True)
 
         FTP.FtpCreateDirectory(strVerzeichnisFTP)
 

@@ -23,7 +23,7 @@ Partial Friend Class frmImport
 
         lDir = PrivIniLesen("DataDir", "%AppPath", "")
 
-        ftpVerbindung = New FTPClient.FTPclient(host, PrivIniLesen("GartaFenFTPUID", "<FTP_USER>", ""), "<FTP_PASSWORD>", True)
+        ftpVerbindung = New FTPClient.FTPclient(host, PrivIniLesen("GartaFenFTPUID", "<FTP_USER>", ""), PrivIniLesen("GartaFenFTPPassword", "<FTP_PASSWORD>", ""), True)
 
         sourceFile = lDir & "gartafen_paare" & ".csv"
 

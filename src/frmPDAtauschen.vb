@@ -231,7 +231,7 @@ Public Class frmPDAtauschen
                         ' The device number becomes the last address octet plus 150, so folder
                         ' DRANOVAN012 gives 12 and octet 162; port 2021 is fixed.
                         URI = PrivIniLesen("PDAFTPAdresse", "ftp://192.168.5.", "") & Trim(iFt + 150) & ":2021"
-                        FtpClientNode = New DRANOVAN.FTPClient.FTPclient(URI, PrivIniLesen("PDAFTPUID", "<ftp-user>", ""), "<ftp-password>", False)
+                        FtpClientNode = New DRANOVAN.FTPClient.FTPclient(URI, PrivIniLesen("PDAFTPUID", "<ftp-user>", ""), PrivIniLesen("PDAFTPPassword", "<ftp-password>", ""), False)
 
                         Debug.Print(FtpClientNode.CurrentDirectory())
 

@@ -70,7 +70,7 @@ Friend Class frmPersonen
 		CtlLeersetzen(tblPersonen, txtVorname, "Vorname")
 		CtlLeersetzen(tblPersonen, cboKlub, "Klub")
 		CtlLeersetzen(tblPersonen, cboBundesland, "Bundesland")
-		CtlLeersetzen(tblPersonen, cbotanztmit, "tanztmit")
+		CtlLeersetzen(tblPersonen, cbotanztmit, "tanzt_mit")
 		CtlLeersetzen(tblPersonen, cboNation, "Nation")
 		CtlLeersetzen(tblPersonen, txtStatus, "Status")
 		CtlLeersetzen(tblPersonen, txtGeschlecht, "Geschlecht")

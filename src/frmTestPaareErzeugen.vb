@@ -88,7 +88,7 @@ Friend Class frmTestPaareErzeugen
                 ' person is used twice. A man with a partner (tanzt_mit not 0 or -1) fills both
                 ' slots. Otherwise the next "W" record supplies the lady. Club and Bundesland
                 ' always come from the last man read.
-                Do While lMann = 0 Or lFrau = 0
+                Do While (lMann = 0 Or lFrau = 0) And Not tblEinzelperson.EOF
                     DbTblToKon(tblEinzelperson, sGeschlecht, "Geschlecht")
 
                     Select Case sGeschlecht
@@ -105,6 +105,8 @@ Friend Class frmTestPaareErzeugen
                     End Select
                     tblEinzelperson.MoveNext()
                 Loop
+                ' With no man or lady left in Einzelperson, no further couple is made.
+                If lMann = 0 Or lFrau = 0 Then Exit For
 
                 tblTurnierteilnehmer.AddNew()
                 DbCtlToTbl(tblTurnierteilnehmer, txtNr, "Nr")

@@ -235,10 +235,15 @@ Errorhandler:  ' Error-handler
         If Antwort = 6 Then
             tblTurnierklassen.Delete()
             ' After deleting, the next record is shown, or the previous one when the deleted
-            ' record was the last.
+            ' record was the last. With no class left, a new class is started.
             tblTurnierklassen.MoveNext()
-            If tblTurnierklassen.EOF Then
+            If tblTurnierklassen.EOF And Not tblTurnierklassen.BOF Then
                 tblTurnierklassen.MovePrevious()
+            End If
+            If tblTurnierklassen.BOF And tblTurnierklassen.EOF Then
+                txtZeile.Text = ""
+                cmdNeu_Click(cmdNeu, New System.EventArgs())
+                Exit Sub
             End If
             DbTblToKon(tblTurnierklassen, NrAlt, "Nr")
             ' Landing on a higher Nr jumps back to the first class of the current tournament.

@@ -221,9 +221,10 @@ Partial Friend Class frmWertungDrucken
                     'vom ersten bis zum letzten Wertungsrichter
                     Dim i, anzWR As Integer : anzWR = TKL.AnzWR
                     ' One table build and one report per judge: the table is rebuilt for judge i
-                    ' alone before report i is queued. Example: with AnzWR = 5 the loop opens five
-                    ' report windows in sequence.
+                    ' alone before report i is queued, once report i - 1 is closed. Example: with
+                    ' AnzWR = 5 the loop opens five report windows one after another.
                     For i = 1 To anzWR
+                        If i > 1 Then objThread.Join()
                         Call ErgebnisDruck_Tabelle_erstellen(i, i, CInt(txtNr.Text), VB6.GetItemData(cboZeile, cboZeile.SelectedIndex), CInt(txtRunde.Text), "")
                         rptparam.SQLStmt = "SELECT * FROM turnier_ergebnisdruck WHERE Nr = " & txtNr.Text & " and Zeile = " & VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) & " and Runde = " & txtRunde.Text & " and Tanz <= 1000;"
 

@@ -57,7 +57,7 @@ Public Class DruckTests
     ''' Opens frmWertungDrucken as the tournament tree's "Drucken" does, starts list `liste` and
     ''' returns the reports it opened in frmCRViewer (window title and rows), closing them.
     ''' </summary>
-    Private Shared Function ListeDrucken(ByVal liste As Integer, Optional ByVal runde As String = "1", Optional ByVal berichte As Integer = 1, Optional ByVal warten As Integer = 20) As List(Of DataTable)
+    Private Shared Function ListeDrucken(ByVal liste As Integer, Optional ByVal runde As String = "1", Optional ByVal berichte As Integer = 1, Optional ByVal warten As Integer = 20, Optional ByVal einzeln As Boolean = False) As List(Of DataTable)
         Dim gefunden As New List(Of DataTable)
         glbDruckenNr = Nr
         glbDruckenZeile = 1
@@ -71,7 +71,24 @@ Public Class DruckTests
                     w.cboListen.SelectedIndex = liste
                     ' the user leaves the list box for the start button
                     GetType(Control).GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(w.cboListen, {EventArgs.Empty})
+                    w.chkEinzeltaenze.Checked = einzeln
+                    ' one by one, each report opens once the one before is closed: they are closed beside the start
+                    Dim neben As New Threading.Thread(
+                        Sub()
+                            Dim ende = Now.AddSeconds(warten)
+                            Do While gefunden.Count < berichte AndAlso Now < ende
+                                For Each v In New ArrayList(Application.OpenForms).OfType(Of frmCRViewer)()
+                                    Try
+                                        gefunden.Add(Bericht(v))
+                                    Catch ex As Exception When TypeOf ex Is ObjectDisposedException OrElse TypeOf ex Is InvalidOperationException
+                                    End Try
+                                Next
+                                Threading.Thread.Sleep(100)
+                            Loop
+                        End Sub)
+                    If einzeln Then neben.Start()
                     w.cmdStart_Click(Nothing, Nothing)
+                    If einzeln Then neben.Join()
                     Dim bis = Now.AddSeconds(warten)
                     Do While gefunden.Count < berichte AndAlso Now < bis
                         Application.DoEvents()
@@ -136,6 +153,8 @@ Public Class DruckTests
         Next
         PrivIniSchreiben("ExportFTPAdresse", "ftp://127.0.0.1:2021/", "")
         PrivIniSchreiben("OffsetNennungsDb", "0", "")
+        ' five judges planned, three entered
+        Sql("UPDATE turnier_stammdaten SET anz_wrichter = 5 WHERE nr = ?", Nr)
         Dim f As New frmExport
         Dim texte = Meldungen.Beantworten(Sub()
                                   f.Show()
@@ -149,6 +168,7 @@ Public Class DruckTests
                               End Sub)
         ' the tournament card number is kept with the tournament
         Assert.Equal("4711", CStr(Sql("SELECT oetsvtkid FROM turnier_stammdaten WHERE nr = ?", Nr)))
+        Assert.Equal(5, CInt(Sql("SELECT anz_wrichter FROM turnier_stammdaten WHERE nr = ?", Nr)))
         Assert.Empty(IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_31501_*"))
         Dim hochgeladen = IO.Directory.GetFiles(ftpOrdner).Select(Function(d) IO.Path.GetFileName(d)).ToList()
         Assert.Contains("DRANOVAN_31501_Nennungsmodul.csv", hochgeladen)
@@ -262,6 +282,14 @@ Public Class DruckTests
         Assert.Contains(" 102 2 1 3 2. Platz ", ws)
         Assert.Contains(" 103 3 3 6 3. Platz ", ws)
         Assert.Contains(" 101: Regel 11 ", inhalt("DRANOVAN_31501_WE_01_01.HTM"))
+    End Sub
+
+    <Fact>
+    Public Sub ErgebnislisteMitEinzelnenWertungsrichtern()
+        TurnierAnlegen()
+        Dim b = ListeDrucken(10, berichte:=3, warten:=60, einzeln:=True)
+        Dim richter = b.Select(Function(t) String.Join("|", t.Rows.Cast(Of DataRow)().Select(Function(r) If(TypeOf r("wertungsrichter_name") Is String, CStr(r("wertungsrichter_name")), "")).Where(Function(n) n.Contains("Richter")).Distinct()))
+        Assert.Equal({"A   Richter RichterA", "B   Richter RichterB", "C   Richter RichterC"}, richter.OrderBy(Function(n) n).ToArray())
     End Sub
 
     <Fact>

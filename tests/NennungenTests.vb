@@ -175,7 +175,11 @@ Public Class NennungenTests
             Ausloesen(f, "cmdBundeslaender_Click")
             f.grdQuelle.Row = 0 : f.grdQuelle.Col = 0
             Assert.Equal("NtX", f.grdQuelle.Text)
+            ' a state whose code is there already gets that code's number
+            Sql("INSERT INTO abkuerzung (nr, art, abk, text) VALUES (31386, 'BL', 'NTX', 'NtX'), (31399, 'BL', 'NTZ', 'NtZ')")
+            Ausloesen(f, "cmdNeuAnlegen_Click")
         End Using
+        Assert.Equal(31386, CInt(Sql("SELECT bundesland_nr FROM import_teilnehmer WHERE herr_zuname = 'Ntland'")))
     End Sub
 
     <Fact>
@@ -403,8 +407,12 @@ Public Class NennungenTests
             Assert.Contains(Ausloesen(f, "cmdAblaufImportierenAOC_Click"), Function(t) t.StartsWith("Bitte Fläche"))
             f.txtAblaufImportierenAOCFlaeche.Text = "E"
             Ausloesen(f, "cmdAblaufImportierenAOC_Click")
+            Assert.Equal("NT7/2 1 14:30:00", Sql("SELECT CONCAT(fremdschluessel, ' ', stream, ' ', TIME(uhrzeit)) FROM turnier_abfolge WHERE nr = ? AND zeile = 1 AND runde = 2", TNr))
+            ' the same row again, moved: the schedule row of its key is updated
+            IO.File.WriteAllLines(datei, {"Beginn;Ende;;;Runde;Turnier", "15:00;15:15;;;2;NT7;;;;;;;;A;E"})
+            Ausloesen(f, "cmdAblaufImportierenAOC_Click")
         End Using
-        Assert.Equal("NT7/2 1 14:30:00", Sql("SELECT CONCAT(fremdschluessel, ' ', stream, ' ', TIME(uhrzeit)) FROM turnier_abfolge WHERE nr = ? AND zeile = 1 AND runde = 2", TNr))
+        Assert.Equal("NT7/2 1 15:00:00", Sql("SELECT GROUP_CONCAT(fremdschluessel, ' ', stream, ' ', TIME(uhrzeit)) FROM turnier_abfolge WHERE fremdschluessel = 'NT7/2'"))
     End Sub
 
     <Fact>

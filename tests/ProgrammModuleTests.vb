@@ -9,6 +9,8 @@ Public Class ProgrammModuleTests
         If Environment.OSVersion.Platform = PlatformID.Unix Then Assert.Equal("---unbekannt---", CStr(GetOSVersion()))
         Assert.False(String.IsNullOrEmpty(GetWorkstationInfo("COMPUTERNAME")))
         Assert.True(GetFreeDiskSpace(IO.Path.GetTempPath()) > 0)
+        ' a drive of more than 2 GB gives its full size
+        Assert.Equal(New IO.DriveInfo("/").TotalSize, GetTotalDiskSpace("/"))
         Assert.Equal(Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern, WinIniLesen("intl", "sShortDate", "***"))
         Assert.Equal("dflt", WinIniLesen("keine", "sektion", "dflt"))
     End Sub

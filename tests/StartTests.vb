@@ -123,6 +123,30 @@ Public Class StartTests
         End Try
     End Sub
 
+    ''' <summary>A backup folder that is the data folder itself keeps its backups: their free space is asked too.</summary>
+    <Fact>
+    Public Sub Timer1BackupImDatenordnerBehaeltDieBackups()
+        Dim haupt = Programm.Starten()
+        Dim alt = {"BackupDir", "MinutenDbBackup"}.ToDictionary(Function(k) k, Function(k) PrivIniLesen(k, "0", ""))
+        PrivIniSchreiben("BackupDir", Programm.DatenOrdner, "")
+        PrivIniSchreiben("MinutenDbBackup", "1", "")
+        ' the database file the timer measures, where the program looks for it
+        Dim mdb = ExtractPfad(DRANOVANDbName) & "DRANOVAN.MDB"
+        Dim mdbNeu = Not IO.File.Exists(mdb)
+        If mdbNeu Then IO.File.WriteAllText(mdb, "Daten")
+        IO.File.WriteAllText(Programm.DatenOrdner & "DRANOVAN_T99.MDB", "alt")
+        Try
+            Meldungen.Beantworten(Sub() haupt.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(haupt, {Nothing, EventArgs.Empty}))
+            Assert.True(IO.File.Exists(Programm.DatenOrdner & "DRANOVAN_T99.MDB"))
+        Finally
+            For Each k In alt : PrivIniSchreiben(k.Key, k.Value, "") : Next
+            If mdbNeu Then IO.File.Delete(mdb)
+            For Each d In IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_*.MDB")
+                IO.File.Delete(d)
+            Next
+        End Try
+    End Sub
+
     ''' <summary>Main-menu items that had no handler open their forms.</summary>
     <Fact>
     Public Sub MenuepunkteOeffnenIhreFormulare()

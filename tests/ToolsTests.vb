@@ -55,6 +55,13 @@ Public Class ToolsTests
             ' our men bring their partner, club and state
             Assert.True(CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr BETWEEN 31800 AND 31899 AND t.dame = h.tanzt_mit AND t.club = h.klub AND t.bundesland = h.bundesland", Nr)) >= 2)
             Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer t JOIN einzelperson h ON h.nr = t.herr WHERE t.nr = ? AND h.nr BETWEEN 31800 AND 31899 AND NOT (t.dame = h.tanzt_mit AND t.club = h.klub)", Nr)))
+            ' more couples than there are men: the couples end with the persons
+            Dim personen As Integer = CInt(Sql("SELECT COUNT(*) FROM einzelperson"))
+            Assert.Empty(Meldungen.Beantworten(Sub()
+                                                   f.txtAnzPaare.Text = CStr(anzahl + personen)
+                                                   f.cmdStart.PerformClick()
+                                               End Sub))
+            Assert.InRange(CInt(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ?", Nr)), anzahl + 1, anzahl + personen - 1)
 
             Sql("UPDATE turnier_teilnehmer SET platz = 5, runde = 3 WHERE nr = ?", Nr)
             Meldungen.Beantworten(Sub() f.cmdRuecksetzen.PerformClick())

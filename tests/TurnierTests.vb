@@ -89,6 +89,19 @@ Public Class TurnierTests
         Assert.Contains(texte, Function(t) t.StartsWith("Q31003"))
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_klassen WHERE nr = ? AND zeile = 2", Nr)))
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
+
+        ' the tournament's only class: the form starts a new class in its place
+        baum = BaumAuf(Nr, "1")
+        Global.DRANOVAN.My.MyProject.Forms.frmTurnierstammdaten.txtNr.Text = CStr(Nr)
+        Meldungen.Beantworten(Sub() ImDialog(Of frmTurnierklassen)(
+            Sub() Klick(baum, "mnuKlasseLoeschen_Click"),
+            Sub(f)
+                Assert.Equal("", f.txtKlassenbezeichnungLang.Text)
+                Assert.Equal("1", f.txtZeile.Text)
+            End Sub))
+        baum.Dispose()
+        Global.DRANOVAN.My.MyProject.Forms.frmTurnierstammdaten.txtNr.Text = ""
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_klassen WHERE nr = ? AND bezeichnung_lang = 'T16 Klasse'", Nr)))
     End Sub
 
     <Fact>

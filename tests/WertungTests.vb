@@ -137,6 +137,31 @@ Public Class WertungTests
     End Sub
 
     ''' <summary>
+    ''' A combined (KOMBI) final evaluated for good: 401 (1st) still needs points in the main
+    ''' discipline, so its start there is counted. The round after it in the stream does not take
+    ''' place (status F) and is the last one, so the evaluation stops there.
+    ''' </summary>
+    <Fact>
+    Public Sub SkatingFinaleKombiBisZurLetztenRunde()
+        Const nr As Integer = 31404
+        Turnier(nr, 3, {401, 402})
+        Runde(nr, 1, "F", "P", "S", 0, 0, {"LW"})
+        Runde(nr, 2, "F", "P", "S", 0, 0, {"LW"})
+        Sql("UPDATE turnier_abfolge SET status = 'F' WHERE nr = ? AND runde = 2", nr)
+        Sql("UPDATE turnier_klassen SET disziplin = ? WHERE nr = ?", Abk("DI", "KOMBI"), nr)
+        Sql("UPDATE turnier_teilnehmer SET punkte = 0, punkte_notw = 10, anzstartsvor = 0 WHERE nr = ?", nr)
+        For wr = 1 To 3
+            Plaetze(nr, 1, wr, 401, 1) : Plaetze(nr, 1, wr, 402, 2)
+        Next
+        Aktuell(nr, 1, 2)
+        Dim erg(99, 99) As Double
+        Dim texte = Meldungen.Beantworten(Sub() Wertung.SkatingWertung("", erg))
+        Assert.True(texte.Count = 0, String.Join(" | ", texte))
+        Assert.Equal(2S, Global_Renamed.Aktuell.Runde)
+        Assert.Equal(1.0, CDbl(Sql("SELECT anzstartsvor FROM turnier_teilnehmer WHERE nr = ? AND paar = 401", nr)))
+    End Sub
+
+    ''' <summary>
     ''' Two dances, three judges. Dance 1: 301 gets 1,1,1, 302 2,2,2. Dance 2: 302 gets 1,1,2,
     ''' 301 2,2,1. So 301 and 302 have places 1+2 = 3 each and one 1st place each (rule 10 ties).
     ''' Rule 11 takes all six marks as one dance (majority 4): 301 has four 1sts, 302 two, so 301
