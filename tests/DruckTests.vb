@@ -72,14 +72,16 @@ Public Class DruckTests
                     ' the user leaves the list box for the start button
                     GetType(Control).GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(w.cboListen, {EventArgs.Empty})
                     w.chkEinzeltaenze.Checked = einzeln
-                    ' one by one, each report opens once the one before is closed: they are closed beside the start
+                    ' one by one, each report opens once the one before is closed: they are closed beside the start until it returns
+                    Dim fertig As Boolean = False
                     Dim neben As New Threading.Thread(
                         Sub()
-                            Dim ende = Now.AddSeconds(warten)
-                            Do While gefunden.Count < berichte AndAlso Now < ende
+                            Do Until fertig
                                 For Each v In New ArrayList(Application.OpenForms).OfType(Of frmCRViewer)()
                                     Try
-                                        gefunden.Add(Bericht(v))
+                                        Dim t = Bericht(v)
+                                        If t Is Nothing Then v.Invoke(Sub() v.Close())
+                                        gefunden.Add(t)
                                     Catch ex As Exception When TypeOf ex Is ObjectDisposedException OrElse TypeOf ex Is InvalidOperationException
                                     End Try
                                 Next
@@ -88,6 +90,7 @@ Public Class DruckTests
                         End Sub)
                     If einzeln Then neben.Start()
                     w.cmdStart_Click(Nothing, Nothing)
+                    fertig = True
                     If einzeln Then neben.Join()
                     Dim bis = Now.AddSeconds(warten)
                     Do While gefunden.Count < berichte AndAlso Now < bis
@@ -287,7 +290,7 @@ Public Class DruckTests
     <Fact>
     Public Sub ErgebnislisteMitEinzelnenWertungsrichtern()
         TurnierAnlegen()
-        Dim b = ListeDrucken(10, berichte:=3, warten:=60, einzeln:=True)
+        Dim b = ListeDrucken(10, berichte:=3, einzeln:=True)
         Dim richter = b.Select(Function(t) String.Join("|", t.Rows.Cast(Of DataRow)().Select(Function(r) If(TypeOf r("wertungsrichter_name") Is String, CStr(r("wertungsrichter_name")), "")).Where(Function(n) n.Contains("Richter")).Distinct()))
         Assert.Equal({"A   Richter RichterA", "B   Richter RichterB", "C   Richter RichterC"}, richter.OrderBy(Function(n) n).ToArray())
     End Sub
