@@ -313,11 +313,10 @@ Partial Friend Class frmDRANOVAN
         If backuptargetdir = "***" Then backuptargetdir = ExtractPfad(DRANOVANDbName)
 
         ' A backup path equal to the data path gets a warning in the status text.
+        backupfreespace = GetFreeDiskSpace(ExtractLaufwerk(backuptargetdir))
         If ExtractPfad(backuptargetdir) <> ExtractPfad(datasourcedir) Then
-            backupfreespace = GetFreeDiskSpace(ExtractLaufwerk(backuptargetdir))
             bakupaddmessage = ""
         Else
-            backupfreespace = GetFreeDiskSpace(ExtractLaufwerk(backuptargetdir))
             bakupaddmessage = " (ACHTUNG: Backup im Datenlaufwerk!)"
         End If
 
