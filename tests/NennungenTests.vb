@@ -41,7 +41,7 @@ Public Class NennungenTests
                                      Return
                                  End If
                                  For Each f As Form In New ArrayList(Application.OpenForms)
-                                     If TypeOf f Is T AndAlso f.Modal AndAlso gesehen Is Nothing Then
+                                     If TypeOf f Is T AndAlso f.Modal AndAlso gesehen Is Nothing AndAlso Not ImLaden() Then
                                          gesehen = f
                                          uhr.Stop()
                                          Try

@@ -61,7 +61,7 @@ Friend Module Programm
                                  End If
                                  f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
                                  Dim meldung = Application.OpenForms.Cast(Of Form)().Any(Function(m) m.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic) IsNot Nothing)
-                                 If f Is Nothing OrElse Not f.Visible OrElse Not f.Enabled OrElse meldung Then ruhig = 0 : Return
+                                 If f Is Nothing OrElse Not f.Visible OrElse Not f.Enabled OrElse meldung OrElse ImLaden() Then ruhig = 0 : Return
                                  ruhig += 1
                                  If ruhig < 2 Then Return
                                  uhr.Stop()
@@ -90,6 +90,12 @@ Friend Module Programm
         End Try
         If fehler IsNot Nothing Then Throw New Exception("im Dialog: " & fehler.Message, fehler)
     End Sub
+
+    ''' <summary>True while a form's Load runs below this timer tick: its fill loops let timers in (DoEvents),
+    ''' and a form worked on or closed there is not yet filled, and fails when its Load goes on.</summary>
+    Public Function ImLaden() As Boolean
+        Return New Diagnostics.StackTrace().GetFrames().Any(Function(s) s.GetMethod() IsNot Nothing AndAlso s.GetMethod().Name = "OnLoad")
+    End Function
 End Module
 
 ''' <summary>Answers the message boxes that an action shows and keeps their texts.</summary>

@@ -157,6 +157,7 @@ Public Class StartTests
         Dim zu As New List(Of Form)
         Dim uhr As New Timer With {.Interval = 150}
         AddHandler uhr.Tick, Sub()
+                                 If ImLaden() Then Return
                                  For Each f As Form In New ArrayList(Application.OpenForms)
                                      If vorher.Contains(f) OrElse Not f.Visible OrElse Not f.Name.StartsWith("frm") Then Continue For
                                      ' a form still open is closed again, not counted again: Mono drops a Close() while a box is up in it
