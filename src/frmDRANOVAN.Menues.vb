@@ -312,8 +312,9 @@ Partial Friend Class frmDRANOVAN
         'wenn Ini-Eintrag nicht vorhanden
         If backuptargetdir = "***" Then backuptargetdir = ExtractPfad(DRANOVANDbName)
 
-        ' A backup path equal to the data path gets a warning in the status text.
+        ' The free space is asked for every backup path, the data path included.
         backupfreespace = GetFreeDiskSpace(ExtractLaufwerk(backuptargetdir))
+        ' A backup path equal to the data path gets a warning in the status text.
         If ExtractPfad(backuptargetdir) <> ExtractPfad(datasourcedir) Then
             bakupaddmessage = ""
         Else
