@@ -94,7 +94,7 @@ Public Class AsynchronousSocket
         ' Read data from the client socket
         Dim bytesRead As Integer = handler.EndReceive(ar)
 
-        ' Zero bytes means the client closed its side; no further read is started then.
+        ' Zero bytes means the client closed its side; its socket is closed and the accept loop released.
         If (bytesRead > 0) Then
             ' There might be more data, so store the data received so far. 
             state.sb.Append(Encoding.ASCII.GetString(state.buffer, 0, bytesRead))
@@ -115,6 +115,9 @@ Public Class AsynchronousSocket
                 handler.BeginReceive(state.buffer, 0, 4096, 0, _
                 New AsyncCallback(AddressOf ReadCallback), state)
             End If
+        Else
+            handler.Close()
+            allDone.Set()
         End If
     End Sub
 
@@ -127,8 +130,9 @@ Public Class AsynchronousSocket
             handler.BeginSend(byteData, 0, byteData.Length, 0, _
             New AsyncCallback(AddressOf SendCallback), handler)
         Else
-            ' With nothing to send, the connection stays open and only the accept loop is
-            ' released.
+            ' With nothing to send, the connection is closed and the accept loop released.
+            handler.Shutdown(SocketShutdown.Both)
+            handler.Close()
             allDone.Set()
         End If
     End Sub

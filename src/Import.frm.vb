@@ -299,6 +299,7 @@ Partial Friend Class frmImport
 
 
         Loop
+        SeqFileClose(iFile)
 
         ' The officials are written once, after the whole file is read, to the record at
         ' Aktuell.Nr. CInt throws if txtTKNr is not numeric.

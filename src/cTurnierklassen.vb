@@ -146,7 +146,7 @@ Friend Class cTurnierklassen
             DbKonToTbl(rsTurnierklassen, BezeichnungLang, "bezeichnung_lang")
             DbKonToTbl(rsTurnierklassen, BezeichnungLangEN, "bezeichnung_lang_en")
             DbKonToTbl(rsTurnierklassen, BezeichnungKurz, "bezeichnung_kurz")
-            DbKonToTbl(rsTurnierklassen, Chairman, "chairman")
+            DbKonToTbl(rsTurnierklassen, ChairmanNr, "chairman")
 
             DbKonToTbl(rsTurnierklassen, MinStartnummer, "Min_Startnummer")
             DbKonToTbl(rsTurnierklassen, NenngeldBetrag, "NenngeldBetrag")

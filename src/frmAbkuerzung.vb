@@ -216,6 +216,8 @@ Error_Renamed:
 		On Error GoTo Error_Renamed
 		If tblAbkuerzung.RecordCount = 0 Then
 			cmdNeu.PerformClick()
+			txtAbk.Text = HWS.xDatenuebergabe
+			HWS.xDatenuebergabe = ""
 		Else
 			' A value handed over from elsewhere opens a new record with the abbreviation
 			' prefilled. The value is then cleared so the next opening does not reuse it.

@@ -38,6 +38,8 @@ Partial Friend Class frmDRANOVAN
         Dim TanzX As Integer
         Dim kmdX As String
         Dim HWKennungX As String
+        Dim TaenzeX() As typeTaenze
+        Dim AnzTaenzeX As Short
 
         ' Needs at least one selected cell in grdPDAStatus. With an empty selection,
         ' SelectedCells(0) throws.
@@ -92,9 +94,10 @@ Partial Friend Class frmDRANOVAN
                 ' below writes 2 into the same tables.
                 DbXExecute(dbDRANOVAN, kmdX, 64, 0, Nothing)
 
-                ' Writes one row per Tanz from 1 to klasse.AnzWR. When AnzWR is 0, only the
-                ' round-level row above is written.
-                For TanzX = 1 To klasse.AnzWR
+                ' Writes one row per dance of the round. With no dances, only the round-level row
+                ' above is written.
+                Call TaenzeErmitteln(klasse.AlterNr, klasse.KlasseNr, klasse.DisziplinNr, klasse.TurnierartNr, TaenzeX, AnzTaenzeX, , , Turnier, ZeileX, RundeX)
+                For TanzX = 1 To AnzTaenzeX
                     kmdX = "INSERT INTO Turnier_WR_Aktion_Tanz " & _
                     "SET " & _
                         "Nr = " & Turnier & ", " & _
@@ -133,6 +136,8 @@ Partial Friend Class frmDRANOVAN
         Dim TanzX As Integer
         Dim kmdX As String
         Dim HWKennungX As String
+        Dim TaenzeX() As typeTaenze
+        Dim AnzTaenzeX As Short
 
         Zeile = grdPDAStatus.SelectedCells(0).RowIndex
         Spalte = grdPDAStatus.SelectedCells(0).ColumnIndex
@@ -178,7 +183,8 @@ Partial Friend Class frmDRANOVAN
                     "    WRZusatz = NULL;"
                 DbXExecute(dbDRANOVAN, kmdX, 64, 0, Nothing)
 
-                For TanzX = 1 To klasse.AnzWR
+                Call TaenzeErmitteln(klasse.AlterNr, klasse.KlasseNr, klasse.DisziplinNr, klasse.TurnierartNr, TaenzeX, AnzTaenzeX, , , Turnier, ZeileX, RundeX)
+                For TanzX = 1 To AnzTaenzeX
                     kmdX = "INSERT INTO Turnier_WR_Aktion_Tanz " & _
                     "SET " & _
                         "Nr = " & Turnier & ", " & _

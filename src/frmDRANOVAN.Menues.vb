@@ -329,7 +329,8 @@ Partial Friend Class frmDRANOVAN
             If FileLen(ExtractPfad(DRANOVANDbName) & "DRANOVAN.MDB") < backupfreespace Then
 
                 'File OK, Backupzeitpunkt bestimmen:
-                hITimer = (Now - hLastBackup).Minutes
+                ' Whole minutes since the last backup; before the first one the count is capped at the Short range.
+                hITimer = Math.Min(Int((Now - hLastBackup).TotalMinutes), Short.MaxValue)
 
                 txtBackup.Text = "Backups alle " & Trim(CStr(backupcycletime)) & " Minuten (" & CStr(hITimer) & ". Minute von " & CStr(backupcycletime) & ")" & bakupaddmessage
 
@@ -411,6 +412,7 @@ Partial Friend Class frmDRANOVAN
 
 
         Do Until xZeile = ""
+            Dim xVorher As String = xZeile
 
             If InStr(xZeile, "</ewt>") > 0 Then
                 ' xAntwort keeps only the answer of the last extracted tag.
@@ -419,6 +421,8 @@ Partial Friend Class frmDRANOVAN
             If InStr(xZeile, "</evt>") > 0 Then
                 xZeile = Tag_Extract(xZeile, "<evt>" & "", xAntwort)
             End If
+            ' A line that no tag shortens (text before a tag, or no closing tag) ends the loop.
+            If xZeile = xVorher Then Exit Do
 
         Loop
 

@@ -333,6 +333,8 @@ Friend Class frmDate
                 ' A Sunday start gives -1, which the wrap below turns into 6.
                 tmpFirstDay = Val(VB6.Format(Str(tmpMonth) & WinDatTZ & "1" & WinDatTZ & Str(tmpYear), "w")) - 2
             Case "dmy"
+                tmpFirstDay = Val(VB6.Format("1" & WinDatTZ & Str(tmpMonth) & WinDatTZ & Str(tmpYear), "w")) - 2
+            Case "ymd"
                 tmpFirstDay = Val(VB6.Format(Str(tmpYear) & WinDatTZ & Str(tmpMonth) & WinDatTZ & "1", "w")) - 2
             Case Else
                 X = DoMsg(31010, "", Nothing)
@@ -361,8 +363,7 @@ Friend Class frmDate
         ' Keeps the day inside the month, so day 31 in month 4 becomes 30.
         If tmpDay > tmpLastDay Then tmpDay = tmpLastDay
 
-        ' This string always uses "-" and day-month-year order, not WinDatTZ or WinDatRF.
-        DateInfo.thisDate = DateValue(tmpDay & "-" & tmpMonth & "-" & tmpYear)
+        DateInfo.thisDate = DateSerial(tmpYear, tmpMonth, tmpDay)
 
         'write name of month and year in the title bar
         If tmpMonth <> prevMonat Or tmpYear <> prevJahr Or IsDBNull(prevMonat) Or IsDBNull(prevJahr) Then

@@ -172,7 +172,7 @@ Friend Class frmEinzelergebnisse
         ' Saves the current row before moving.
         Call cmdSpeichern_Click(cmdSpeichern, New System.EventArgs())
         tblTurnierteilnehmer.MoveNext()
-        tblTurnierteilnehmer.FindFirst("Nr = " & Val(txtNr.Text) & " AND Zeile = " & Val(txtZeile.Text) & " AND Paar < 99999")
+        tblTurnierteilnehmer.FindLast("Nr = " & Val(txtNr.Text) & " AND Zeile = " & Val(txtZeile.Text) & " AND Paar < 99999")
         Call tblTurnierteilnehmerToVar()
         ' Nothing in a Short is 0, the same as in the other navigation handlers.
         NeuerSatz = Nothing

@@ -91,10 +91,10 @@ L0:
 L0:
         Select Case Err.Number
             Case 5
-                ' Error 5 skips the failing step; any other error repeats it.
+                ' Error 5 skips the failing step; any other error is shown and no new record is started.
                 Resume Next
             Case Else
-                Resume
+                MessageBox.Show("[cmdNeu]: " & CStr(Err.Number) & ": " & Err.Description, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Select
     End Sub
 

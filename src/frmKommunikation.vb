@@ -210,6 +210,7 @@ Friend Class frmKommunikation
 	Private Sub Winsock_Error(ByVal eventSender As System.Object, ByVal eventArgs As AxMSWinsockLib.DMSWinsockControlEvents_ErrorEvent) Handles Winsock.Error
 		MsgBox("Fehler 0: " & eventArgs.number & " - " & eventArgs.description)
 		Winsock.Close()
+		Winsock_CloseEvent(Winsock, New System.EventArgs())
 	End Sub
 
 End Class

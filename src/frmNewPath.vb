@@ -17,10 +17,11 @@ Friend Class frmNewPath
 		npErgebnis = Ergebnis
 		Me.ShowDialog()
 		' Ergebnis receives the result of the button pressed (left as passed in when no button
-		' set one); it becomes 2 when npDatei no longer equals xDatei.
+		' set one); it becomes 2 when npDatei no longer equals xDatei, and xDatei takes the new name.
 		Ergebnis = npErgebnis
 		If npDatei <> xDatei Then
 			Ergebnis = 2
+			xDatei = npDatei
 		End If
 	End Sub
 	
@@ -31,6 +32,7 @@ Friend Class frmNewPath
 	
 	Private Sub cmdAendern_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAendern.Click
 		npErgebnis = 2
+		npDatei = txtPfad.Text & ExtractFileNameWithExt(npDatei)
 	End Sub
 	
 	Private Sub cmdAnlegen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAnlegen.Click

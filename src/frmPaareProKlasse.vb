@@ -8,11 +8,11 @@ Friend Class frmPaareProKlasse
 		Dim SQLstring As String
 		Dim rs As DAO.Recordset
 		SQLstring = "SELECT * FROM Turnier_Teilnehmer WHERE "
-		' Str always writes a period as decimal separator; Trim drops its leading space. CDbl
-		' throws on empty text before the handler below is active.
-		SQLstring = SQLstring & "Nr = " & Trim(Str(CDbl(txtNr.Text)))
-		SQLstring = SQLstring & " AND Zeile = " & Trim(Str(CDbl(txtZeile.Text)))
-		SQLstring = SQLstring & " AND Runde = " & Trim(Str(CDbl(txtRunde.Text)))
+		' Str always writes a period as decimal separator; Trim drops its leading space. Val
+		' gives 0 for empty or non-numeric text.
+		SQLstring = SQLstring & "Nr = " & Trim(Str(Val(txtNr.Text)))
+		SQLstring = SQLstring & " AND Zeile = " & Trim(Str(Val(txtZeile.Text)))
+		SQLstring = SQLstring & " AND Runde = " & Trim(Str(Val(txtRunde.Text)))
 		rs = dbDRANOVAN.CreateDynaset(SQLstring)
 		On Error GoTo EmptyRecordset
 		' Dynaset RecordCount counts only visited rows. With no matches this raises an error,

@@ -552,11 +552,10 @@ Partial Friend Class frmWertungDrucken
 
                                 sSql = "UPDATE turnier_ergebnisdruck SET Paar_29 = " & iRunde & " WHERE Nr = " & CInt(txtNr.Text) & "   AND Zeile = " & VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) & "   AND Runde = 0   AND Wertungsrichter = " & Startnr(iPaarX) & ";"
                                 dbDRANOVAN.Execute(sSql)
-                                ' The filter Tanz = -180 only matches the header row written for
-                                ' round 1, since -200 + 1 * 20 = -180; for any later round this
-                                ' update changes no row. Single quotes in the couple name are
-                                ' doubled for the SQL literal.
-                                sSql = "UPDATE turnier_ergebnisdruck SET Feld_01 = '" & Replace(strPaar, "'", "''") & " (" & Trim(Startnr(iPaarX)) & ")' WHERE Nr = " & CInt(txtNr.Text) & "   AND Zeile = " & VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) & "   AND Runde = 0   AND Wertungsrichter = " & Startnr(iPaarX) & "  AND Tanz = -180;"
+                                ' The filter matches the header row of this round (Tanz = -200 +
+                                ' round * 20). Single quotes in the couple name are doubled for
+                                ' the SQL literal.
+                                sSql = "UPDATE turnier_ergebnisdruck SET Feld_01 = '" & Replace(strPaar, "'", "''") & " (" & Trim(Startnr(iPaarX)) & ")' WHERE Nr = " & CInt(txtNr.Text) & "   AND Zeile = " & VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) & "   AND Runde = 0   AND Wertungsrichter = " & Startnr(iPaarX) & "  AND Tanz = " & (-200 + CDbl(txtRunde.Text) * 20) & ";"
                                 dbDRANOVAN.Execute(sSql)
 
                             End If

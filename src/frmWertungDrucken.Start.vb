@@ -151,6 +151,7 @@ Partial Friend Class frmWertungDrucken
                 'es wird noch nicht nach Tanzgruppe sortiert!
                 If Val(txtRunde.Text) = 0 Then
                     ret = DoMsg(31074, Nothing, Nothing)
+                    Exit Sub
                 End If
                 Dim strSQLMaxSprung As String
                 strSQLMaxSprung = "SELECT COUNT(nr) AS anzsaetze FROM turnier_rundeneinteilung WHERE Nr = " & txtNr.Text & _

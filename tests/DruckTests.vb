@@ -265,6 +265,12 @@ Public Class DruckTests
         Dim b = ListeDrucken(29)
         Assert.Single(b)
         Assert.Equal({101, 102, 103}, b(0).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("wertungsrichter"))).Distinct().OrderBy(Function(x) x).ToArray())
+        ' the same final as round 2: each couple's header row (Tanz -200 + 2 * 20) gets its names
+        For Each t In {"turnier_runden", "turnier_rundeneinteilung", "wertung", "turnier_abfolge", "turnier_teilnehmer"}
+            Sql("UPDATE " & t & " SET runde = 2 WHERE nr = ?", Nr)
+        Next
+        b = ListeDrucken(29, "2")
+        Assert.Equal("Hans Herr1 / Eva Dame1 (101)", b(0).Rows.Cast(Of DataRow)().Single(Function(r) CInt(r("tanz")) = -160 AndAlso CInt(r("wertungsrichter")) = 101)("feld_01"))
     End Sub
 
     <Fact>
@@ -306,6 +312,9 @@ Public Class DruckTests
         Assert.Equal({1, 2, 3}, zeilen.Select(Function(r) CInt(r("wertungsrichter"))).Distinct().OrderBy(Function(x) x).ToArray())
         Assert.Contains(zeilen, Function(r) CStr(r("wertungsrichter_name")) = "B - Richter RichterB" AndAlso CStr(r("tanz_name")) = "Tango" AndAlso CStr(r("paar_03")) = "103")
         Assert.True(Meldungen.Texte.Count = 0, String.Join(" | ", Meldungen.Texte))
+        ' without a round only the message is shown, and no sheet
+        Assert.Empty(ListeDrucken(8, "", 0, 0))
+        Assert.Equal({"F31074: Das Feld [Runde] muss einen gültigen Wert enthalten!"}, Meldungen.Texte)
     End Sub
 
     <Fact>

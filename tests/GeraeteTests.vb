@@ -125,6 +125,8 @@ Public Class GeraeteTests
     <Fact>
     Public Sub AktionsCodesDerStatuszeile()
         Dim haupt = TurnierAnlegen()
+        ' round 2 is danced in three dances, one more than the class has judges
+        Sql("UPDATE turnier_runden SET taenze_in_runde = '31701;31702;31703', art_runde = '31706' WHERE nr = ? AND runde = 2", Nr)
         ZelleWaehlen(haupt, 0, "1/2")
         Meldungen.Beantworten(Sub() haupt.mnuSDKarteRuecksetzen.PerformClick())
         Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM turnier_wr_aktion WHERE nr = ? AND zeile = 1 AND runde = 2 AND aktion = 1", Nr)))
@@ -132,10 +134,10 @@ Public Class GeraeteTests
         Meldungen.Beantworten(Sub() haupt.mnuSDKarteZuruecklesen.PerformClick())
         Assert.Equal(2, CInt(Sql("SELECT aktion FROM turnier_wr_aktion WHERE nr = ? AND zeile = 1 AND runde = 2 AND wrichter = 2", Nr)))
         Assert.Equal("PDA-002", CStr(Sql("SELECT hwkennung FROM turnier_wr_aktion WHERE nr = ? AND zeile = 1 AND runde = 2 AND wrichter = 2", Nr)))
-        Assert.Equal(2L, CLng(Sql("SELECT COUNT(*) FROM turnier_wr_aktion_tanz WHERE nr = ? AND wrichter = 2 AND aktion = 2", Nr)))
+        Assert.Equal("1,2,3", CStr(Sql("SELECT GROUP_CONCAT(tanz ORDER BY tanz) FROM turnier_wr_aktion_tanz WHERE nr = ? AND wrichter = 2 AND aktion = 2", Nr)))
         Meldungen.Beantworten(Sub() haupt.mnuSDKarteAbschliessen.PerformClick())
         Assert.Equal(99, CInt(Sql("SELECT aktion FROM turnier_wr_aktion WHERE nr = ? AND zeile = 1 AND runde = 2 AND wrichter = 2", Nr)))
-        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_wr_aktion_tanz WHERE nr = ? AND aktion <> 99", Nr)))
+        Assert.Equal("1,2,3", CStr(Sql("SELECT GROUP_CONCAT(tanz ORDER BY tanz) FROM turnier_wr_aktion_tanz WHERE nr = ? AND wrichter = 2 AND aktion = 99", Nr)))
         ' answering No leaves the judge closed
         Meldungen.Beantworten(Sub() haupt.mnuSDKarteRuecksetzen.PerformClick(), DialogResult.No)
         Assert.Equal(99, CInt(Sql("SELECT aktion FROM turnier_wr_aktion WHERE nr = ? AND zeile = 1 AND runde = 2 AND wrichter = 2", Nr)))

@@ -639,12 +639,22 @@ Public Class NennungenTests
         ' the saved date goes through the user's regional format (day.month.year)
         Dim kultur = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        ' the program's next free file number, as its own file reads take it
+        Dim datei = "/srv/dranovan-ftp/verband/gartafen_turniere_31302.csv"
+        Dim frei = Function()
+                       Dim n = SeqFileOpen(datei, "INPUT", "READ")
+                       SeqFileClose(n)
+                       Return n
+                   End Function
+        Dim vorher = frei()
         Try
             Using f As New frmImport
                 Meldungen.Beantworten(Sub() f.Show())
                 f.txtTKNr.Text = CStr(Nr2)
                 Assert.Empty(Ausloesen(f, "cmdTurnierImportieren_Click", DialogResult.No))
             End Using
+            ' the file read is closed again
+            Assert.Equal(vorher, frei())
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = kultur
             Aktuell.Nr = TNr

@@ -10,6 +10,13 @@ Public Class StammdatenTests
     <Fact>
     Public Sub TanzNeuSpeichernBlaetternLoeschen()
         Dim haupt = Programm.Starten()
+        ' a value handed over to a list with no record yet starts the new record with it
+        Sql("DELETE FROM abkuerzung WHERE art = 'T15LEER'")
+        HWS.xDatenuebergabe = "T15Q"
+        Meldungen.Beantworten(
+            Sub() ImDialog(Of frmAbkuerzung)(Sub() Call New frmAbkuerzung().AbkuerzungErfassen(DRANOVANDbName & "DRANOVAN.MDB", "", "", "Leer", "Abkürzung;Text", "T15LEER"),
+                Sub(f) Assert.Equal("T15Q", f.txtAbk.Text)))
+        Assert.Equal("", HWS.xDatenuebergabe)
         Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
         Sql("INSERT INTO abkuerzung (abk, text, art) VALUES ('T15A', 'T15 Erster', 'T'), ('T15C', 'T15 Dritter', 'T')")
         Dim texte = Meldungen.Beantworten(
@@ -105,6 +112,18 @@ Public Class StammdatenTests
         Assert.Empty(texte)
         Assert.Equal("T15 Blau-Weiß", CStr(Sql("SELECT zuname FROM person WHERE vorname = 'T15 TSC'")))
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM person WHERE vorname = 'T15 TSC'")))
+        ' a club list that takes no new record: "Neu" shows the error once and returns
+        Dim g As New frmKlubs
+        texte = Meldungen.Beantworten(
+            Sub()
+                g.Show()
+                GetType(frmKlubs).GetField("rsKlubs", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(g,
+                    DbXOpenRecordset(dbDRANOVAN, "SELECT * FROM person", DAO.RecordsetTypeEnum.dbOpenSnapshot, Nothing, Nothing, 0, Nothing))
+                g.cmdNeu.PerformClick()
+                g.Close()
+            End Sub)
+        Assert.Single(texte)
+        Assert.StartsWith("[cmdNeu]: ", texte(0))
     End Sub
 
     <Fact>
@@ -461,27 +480,41 @@ Public Class StammdatenTests
         Assert.Equal(0S, ergebnis)
         Assert.True(IO.Directory.Exists(ordner))
         IO.Directory.Delete(ordner)
+        ' "Ändern" with an edited path: the caller's file name gets the new path
+        texte = Meldungen.Beantworten(
+            Sub() ImDialog(Of frmNewPath)(Sub() Utilities.DateiFehler(76, datei),
+                Sub(f)
+                    f.txtPfad.Text = "C:\anders\"
+                    f.cmdAendern.PerformClick()
+                    f.Close()
+                End Sub))
+        Assert.Empty(texte)
+        Assert.Equal("C:\anders\liste.txt", datei)
     End Sub
 
     <Fact>
     Public Sub DatumMonatBeginntSonntag()
         Programm.Starten()
         Dim kultur = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-        Dim d As Object = "15.06.2025"
-        Try
-            Meldungen.Beantworten(
-                Sub() ImDialog(Of frmDate)(Sub() Calendar.GetDate(d),
-                    Sub(f)
-                        ' 1 June 2025 is a Sunday: last column of the first row
-                        Assert.Equal("1", f.lblDay(6).Text)
-                        Assert.Equal("15", f.lblDay(20).Text)
-                        Assert.Equal(BorderStyle.Fixed3D, f.lblDay(20).BorderStyle)
-                        Assert.Equal(1, Enumerable.Range(0, 37).Count(Function(i) f.lblDay(CShort(i)).BorderStyle <> BorderStyle.None))
-                    End Sub))
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = kultur
-        End Try
+        ' the regional orders day-month-year, month-day-year and year-month-day
+        For Each name In {"de-DE", "en-US", "sv-SE"}
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(name)
+            Dim d As Object = New Date(2025, 6, 10).ToShortDateString()
+            Try
+                Dim texte = Meldungen.Beantworten(
+                    Sub() ImDialog(Of frmDate)(Sub() Calendar.GetDate(d),
+                        Sub(f)
+                            ' 1 June 2025 is a Sunday: last column of the first row
+                            Assert.Equal("1", f.lblDay(6).Text)
+                            Assert.Equal("10", f.lblDay(15).Text)
+                            Assert.Equal(BorderStyle.Fixed3D, f.lblDay(15).BorderStyle)
+                            Assert.Equal(1, Enumerable.Range(0, 37).Count(Function(i) f.lblDay(CShort(i)).BorderStyle <> BorderStyle.None))
+                        End Sub))
+                Assert.True(texte.Count = 0, name & ": " & String.Join(" | ", texte))
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = kultur
+            End Try
+        Next
     End Sub
 
     <Fact>

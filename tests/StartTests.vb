@@ -86,6 +86,19 @@ Public Class StartTests
             Assert.True(glbDebugForm.Visible)
             Assert.True(Warten(Function() glbDebugForm.lblMeldungen.Text.Contains("[Tag_Extract] - <evt>st:")), glbDebugForm.lblMeldungen.Text)
             Assert.Contains("#cn:" & GetWorkstationInfo("COMPUTERNAME") & "</evt>", glbDebugForm.lblMeldungen.Text)
+            ' a client that leaves without a closing tag, then one whose text goes on after the tag:
+            ' the listener takes the second, reads its tag, and closes the connection
+            Dim adresse = Net.Dns.Resolve(Net.Dns.GetHostName()).AddressList(0)
+            Using stumm As New Net.Sockets.TcpClient()
+                stumm.Connect(adresse, port)
+            End Using
+            Using gast As New Net.Sockets.TcpClient()
+                gast.Connect(adresse, port)
+                gast.ReceiveTimeout = 10000
+                Dim daten = Text.Encoding.ASCII.GetBytes("<evt>a</evt>Rest")
+                gast.GetStream().Write(daten, 0, daten.Length)
+                Assert.Equal(0, gast.GetStream().Read(New Byte(99) {}, 0, 100))
+            End Using
         Finally
             PrivIniSchreiben("StartInterprogrammkommunikation", "N", "")
             PrivIniSchreiben("Entwicklung", "0", "")
@@ -138,6 +151,13 @@ Public Class StartTests
         Try
             Meldungen.Beantworten(Sub() haupt.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(haupt, {Nothing, EventArgs.Empty}))
             Assert.True(IO.File.Exists(Programm.DatenOrdner & "DRANOVAN_T99.MDB"))
+            ' a cycle of 60 minutes, the last backup 90 minutes ago: a backup is made
+            Dim kopien = Function() IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_*.MDB").Where(Function(d) Not d.EndsWith("_T99.MDB")).ToList()
+            kopien().ForEach(Sub(d) IO.File.Delete(d))
+            PrivIniSchreiben("MinutenDbBackup", "60", "")
+            haupt.GetType().GetField("hLastBackup", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(haupt, Now.AddMinutes(-90))
+            Meldungen.Beantworten(Sub() haupt.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(haupt, {Nothing, EventArgs.Empty}))
+            Assert.Single(kopien())
         Finally
             For Each k In alt : PrivIniSchreiben(k.Key, k.Value, "") : Next
             If mdbNeu Then IO.File.Delete(mdb)

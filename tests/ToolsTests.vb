@@ -156,6 +156,12 @@ Public Class ToolsTests
         Dim gast As New frmKommunikation
         Try
             gast.Show()
+            ' a join while no one hosts fails; the buttons are free again for the next try
+            gast.txtIP.Text = "127.0.0.1"
+            Dim texte = Meldungen.Beantworten(Sub() gast.cmdJoin.PerformClick())
+            texte.AddRange(Meldungen.Beantworten(Sub() Assert.True(Warten(Function() gast.cmdJoin.Enabled AndAlso gast.cmdHost.Enabled AndAlso gast.txtIP.Enabled))))
+            Assert.Single(texte)
+            Assert.StartsWith("Fehler 0: ", texte(0))
             host.cmdHost.PerformClick()
             Assert.Equal("Cancel ...", host.cmdHost.Text)
             gast.txtIP.Text = host.txtIP.Text

@@ -109,12 +109,13 @@ Public Class TurnierTests
         Programm.Starten()
         Const Nr As Integer = 31228
         TurnierMitKlasse(Nr)
-        Sql("UPDATE turnier_klassen SET stream = 2 WHERE nr = ?", Nr)
+        Sql("UPDATE turnier_klassen SET stream = 2, chairman = 3 WHERE nr = ?", Nr)
         Dim baum = BaumAuf(Nr, "1")
         Meldungen.Beantworten(Sub() Klick(baum, "mnuKlasseFindetStatt_Click"))
         baum.Dispose()
         Assert.Equal(0, CInt(Sql("SELECT flaeche FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
         Assert.Equal(2, CInt(Sql("SELECT stream FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
+        Assert.Equal(3, CInt(Sql("SELECT chairman FROM turnier_klassen WHERE nr = ? AND zeile = 1", Nr)))
     End Sub
 
     <Fact>
@@ -656,6 +657,11 @@ Public Class TurnierTests
                 Assert.Equal("2", f.txtAnzahlPaare.Text)
                 ' no couple in the round: the count shows zero
                 f.txtRunde.Text = "5"
+                Klick(f, "cmdErmitteln_Click")
+                Assert.Equal("0", f.txtAnzahlPaare.Text)
+                ' an empty field counts as round 0, without an exception
+                f.txtAnzahlPaare.Text = ""
+                f.txtRunde.Text = ""
                 Klick(f, "cmdErmitteln_Click")
                 Assert.Equal("0", f.txtAnzahlPaare.Text)
             End Sub))

@@ -849,7 +849,7 @@ Public Class WertungTests
         Const nr As Integer = 31464
         Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", nr)
         Personen()
-        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, platz, punkte) VALUES (?, 1, 7, 31480, 31481, 2, 5)", nr)
+        Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, herr, dame, platz, punkte) VALUES (?, 1, 7, 31480, 31481, 2, 5), (?, 1, 8, 31480, 31481, 3, 4), (?, 1, 9, 31480, 31481, 1, 9)", nr, nr, nr)
         Programm.Starten()
         Dim f As New frmEinzelergebnisse
         Try
@@ -862,12 +862,15 @@ Public Class WertungTests
                                                   Assert.Equal("5", f.txtPunkte.Text)
                                                   f.txtPunkte.Text = "6"
                                                   f.cmdSpeichern.PerformClick()
+                                                  ' ">|" shows the class's last couple
+                                                  f.cmdLast.PerformClick()
+                                                  Assert.Equal("9", f.txtPaar.Text)
                                               End Sub)
             Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Finally
             f.Close()
         End Try
-        Assert.Equal("7/2/6", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, '/', platz, '/', punkte)) FROM turnier_teilnehmer WHERE nr = ?", nr)))
+        Assert.Equal("7/2/6,8/3/4,9/1/9", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(paar, '/', platz, '/', punkte) ORDER BY paar) FROM turnier_teilnehmer WHERE nr = ?", nr)))
     End Sub
 
     ''' <summary>
