@@ -131,7 +131,6 @@ Public Class AsynchronousSocket
             New AsyncCallback(AddressOf SendCallback), handler)
         Else
             ' With nothing to send, the connection is closed and the accept loop released.
-            handler.Shutdown(SocketShutdown.Both)
             handler.Close()
             allDone.Set()
         End If
