@@ -862,7 +862,7 @@ Public Class WertungTests
                                                   Assert.Equal("5", f.txtPunkte.Text)
                                                   f.txtPunkte.Text = "6"
                                                   f.cmdSpeichern.PerformClick()
-                                                  ' ">|" shows the class's last couple
+                                                  ' ">>" shows the class's last couple
                                                   f.cmdLast.PerformClick()
                                                   Assert.Equal("9", f.txtPaar.Text)
                                               End Sub)
