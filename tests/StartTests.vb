@@ -148,15 +148,17 @@ Public Class StartTests
         Dim mdbNeu = Not IO.File.Exists(mdb)
         If mdbNeu Then IO.File.WriteAllText(mdb, "Daten")
         IO.File.WriteAllText(Programm.DatenOrdner & "DRANOVAN_T99.MDB", "alt")
+        ' one tick of the timer, as its interval would run it
+        Dim ticken As Action = Sub() Meldungen.Beantworten(Sub() haupt.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(haupt, {Nothing, EventArgs.Empty}))
         Try
-            Meldungen.Beantworten(Sub() haupt.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(haupt, {Nothing, EventArgs.Empty}))
+            ticken()
             Assert.True(IO.File.Exists(Programm.DatenOrdner & "DRANOVAN_T99.MDB"))
             ' a cycle of 60 minutes, the last backup 90 minutes ago: a backup is made
             Dim kopien = Function() IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_*.MDB").Where(Function(d) Not d.EndsWith("_T99.MDB")).ToList()
             kopien().ForEach(Sub(d) IO.File.Delete(d))
             PrivIniSchreiben("MinutenDbBackup", "60", "")
             haupt.GetType().GetField("hLastBackup", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(haupt, Now.AddMinutes(-90))
-            Meldungen.Beantworten(Sub() haupt.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(haupt, {Nothing, EventArgs.Empty}))
+            ticken()
             Assert.Single(kopien())
         Finally
             For Each k In alt : PrivIniSchreiben(k.Key, k.Value, "") : Next
