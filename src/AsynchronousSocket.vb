@@ -145,9 +145,11 @@ Public Class AsynchronousSocket
         Dim bytesSent As Integer = handler.EndSend(ar)
         Console.WriteLine("Sent {0} bytes to client.", bytesSent)
 
-        ' This closes whichever socket was sent on, including sends made by SendMessage.
-        handler.Shutdown(SocketShutdown.Both)
-        handler.Close()
+        ' This closes the listener's connection; SendMessage releases its own socket after the reply.
+        If Not handler Is clientSocket Then
+            handler.Shutdown(SocketShutdown.Both)
+            handler.Close()
+        End If
 
         ' Signal the main thread to continue ... ??
         allDone.Set()
@@ -160,11 +162,12 @@ Public Class AsynchronousSocket
     ''' </summary>
     Public Shared Function SendMessage(ByVal xDaten As String, ByVal xAufAntwortWarten As Boolean) As String
         On Error GoTo errorHandler
-        ' Reset first so that signals left over from an earlier call cannot release the waits
-        ' below.
+        ' Reset first so that signals and a reply left over from an earlier call cannot release
+        ' the waits below or be returned.
         connectDone.Reset()
         sendDone.Reset()
         receiveDone.Reset()
+        response = String.Empty
 
         Dim client As Socket
         Dim ipHost As System.Net.IPHostEntry
@@ -184,6 +187,7 @@ Public Class AsynchronousSocket
 
         ' Create a TCP/IP socket.
         Dim listener As System.Net.Sockets.Socket = New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
+        clientSocket = listener
 
         ' Connect to the remote endpoint.
         listener.BeginConnect(ipEPLocal, _
@@ -258,7 +262,7 @@ errorHandler:
         Else
             ' All the data has arrived; put it in response.
             If state.sb.Length > 1 Then
-                ' A reply of one character or less leaves response unchanged.
+                ' A reply of one character or less leaves response empty.
                 response = state.sb.ToString()
             End If
             ' Signal that all bytes have been received.
@@ -276,6 +280,8 @@ errorHandler:
 
     ' The response from the remote device.
     Private Shared response As String = String.Empty
+    ' The socket SendMessage sends on.
+    Private Shared clientSocket As Socket
 
     ' Service
     Private Shared Sub ConnectCallback(ByVal ar As IAsyncResult)

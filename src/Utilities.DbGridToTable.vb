@@ -103,8 +103,9 @@ Partial Module Utilities
 
 
 				' A non-empty Txt entry means the cell text is replaced by the abbreviation's Nr;
-				' with no match, xNetto keeps its previous value (0 at first).
+				' with no match, 0 is stored.
 				If Txt(j_tablefld) <> "" Then
+					xNetto = 0
 					xDs = xDb.OpenRecordset("SELECT * FROM abkuerzung WHERE art = '" & Replace(xAbkArt, "'", "''") & "' AND Text = '" & Replace(xGrid.Text, "'", "''") & "'", DAO.RecordsetTypeEnum.dbOpenDynaset)
 					If xDs.RecordCount > 0 Then
 						DbDsToKon(xDs, xNetto, "Nr")

@@ -344,8 +344,8 @@ DbXCloseRecordset_Fehler:
     End Sub
 
     ''' <summary>
-    ''' With DIREKT the old query is deleted from Global_Renamed.dbDRANOVAN but the new one is created in
-    ''' xDb. If there is nothing to delete, the handler reports it and Resume Next goes on to create
+    ''' With DIREKT the old query is deleted from xDb and the new one is created there. If there is
+    ''' nothing to delete, the handler reports it and Resume Next goes on to create
     ''' it.
     ''' </summary>
     Public Sub DbXCreateView(ByRef xDb As DAO.Database, ByRef xViewName As String, ByRef xViewSQLStmt As String)
@@ -356,7 +356,7 @@ DbXCloseRecordset_Fehler:
 
         Select Case Global_Renamed.Aktuell.DbAnbindungArt
             Case "DIREKT"
-                Global_Renamed.dbDRANOVAN.QueryDefs.Delete(xViewName)
+                xDb.QueryDefs.Delete(xViewName)
                 qdfView = xDb.CreateQueryDef(xViewName)
                 qdfView.SQL = xViewSQLStmt
 

@@ -533,7 +533,7 @@ Partial Friend Class frmDRANOVAN
             vNennbetrag = NenngeldErmitteln(xModell, 0, vHerr_Zuname, vHerr_Vorname, vDame_Zuname, vDame_Vorname, vNr, vZeile, "B")
 
             ' One row per couple, keyed on nr, zeile and paar.
-            strSql = "UPDATE Turnier_Teilnehmer SET nenngeld_betrag = " & vNennbetrag & _
+            strSql = "UPDATE Turnier_Teilnehmer SET nenngeld_betrag = " & Str(vNennbetrag) & _
             " WHERE nr = " & vNr & "" & _
                 "   AND zeile = " & vZeile & "" & _
                 "   AND paar = " & vPaar & ";"

@@ -424,6 +424,11 @@ Err_Renamed:
         Call VarTotblTurnierteilnehmer()
         Call DbXUpdate(tblTurnierteilnehmer)
         If NeuerSatz Then tblTurnierteilnehmer.Move(0, tblTurnierteilnehmer.LastModified)
+        ' After a save, the navigation that cmdNeu disabled for a new record is free again.
+        cmdFirst.Enabled = True
+        cmdPrev.Enabled = True
+        cmdNext.Enabled = True
+        cmdLast.Enabled = True
         lblMeldungen01.Text = ""
         lblMeldungen01.Refresh()
         NeuerSatz = 0

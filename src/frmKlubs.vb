@@ -219,11 +219,13 @@ L0:
     Private Sub VarTorsKlubs()
 
         If NeuerSatz Then
-            ' -1 marks a new record for Save; otherwise the number field must hold an integer, or
-            ' CInt throws.
+            ' -1 marks a new record for Save; otherwise the number field must hold a number, or
+            ' nothing is saved.
             KLUB.Nr = -1
-        Else
+        ElseIf IsNumeric(txtNr.Text) Then
             KLUB.Nr = CInt(txtNr.Text)
+        Else
+            Exit Sub
         End If
 
         KLUB.Vorname = txtVorname.Text

@@ -199,7 +199,7 @@ Friend Class frmKommunikation
 
 					' Untagged lines such as "Opponent:  ..." land here.
 					Case Else
-						txtChat.Text = CStr(vntStrArray(Index))
+						txtChat.Text = txtChat.Text & vbNewLine & CStr(vntStrArray(Index))
 				End Select
 
 			End If

@@ -34,9 +34,9 @@ Public Class frmKonfiguration
 
 
         ' --- Zur Feststellung, ob sich die Runde geändert hat -------------
-        hNrAlt = CLng(txtNr.Text)
-        hZeileAlt = CLng(txtZeile.Text)
-        hRundeAlt = CLng(txtRunde.Text)
+        hNrAlt = Val(txtNr.Text)
+        hZeileAlt = Val(txtZeile.Text)
+        hRundeAlt = Val(txtRunde.Text)
 
         ' --- Datenbank ----------------------
         txtDbAnbindungArt.Text = PrivIniLesen("DbAnbindungArt", "DIREKT", "")
@@ -144,7 +144,7 @@ Public Class frmKonfiguration
         txtDataDir.Text = Trim(txtDataDir.Text)
         ' An empty or unknown path is replaced by a fallback. The fallback folder is created only
         ' if it is not found either, and the replaced path is what gets written to the INI.
-        If Dir$(txtDataDir.Text) = "" Then
+        If Not System.IO.Directory.Exists(txtDataDir.Text) Then
             ' DataDir and SysDir share the same fallback folder, "DRANOVAN" under My Documents.
             txtDataDir.Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\DRANOVAN\"
             If Dir$(txtDataDir.Text) = "" Then
@@ -154,7 +154,7 @@ Public Class frmKonfiguration
 
         'report-Verzeichnis prüfen--------------------------------------------
         txtReportDir.Text = Trim(txtReportDir.Text)
-        If Dir$(txtReportDir.Text) = "" Then
+        If Not System.IO.Directory.Exists(txtReportDir.Text) Then
             ' Unlike the other folders, the report fallback is the program's own folder, not a
             ' folder under My Documents.
             txtReportDir.Text = My.Application.Info.DirectoryPath & "\"
@@ -165,7 +165,7 @@ Public Class frmKonfiguration
 
         'Backup-Verzeichnis prüfen--------------------------------------------
         txtBackupDir.Text = Trim(txtBackupDir.Text)
-        If Dir$(txtBackupDir.Text) = "" Then
+        If Not System.IO.Directory.Exists(txtBackupDir.Text) Then
             ' Backup falls back to a "Backup" subfolder of the DRANOVAN data fallback.
             txtBackupDir.Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\DRANOVAN\Backup\"
             If Dir$(txtBackupDir.Text) = "" Then
@@ -175,7 +175,7 @@ Public Class frmKonfiguration
 
         'SysDir-Verzeichnis prüfen--------------------------------------------
         txtSysDir.Text = Trim(txtSysDir.Text)
-        If Dir$(txtSysDir.Text) = "" Then
+        If Not System.IO.Directory.Exists(txtSysDir.Text) Then
             txtSysDir.Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\DRANOVAN\"
             If Dir$(txtSysDir.Text) = "" Then
                 CreatePath(txtSysDir.Text)
@@ -456,6 +456,10 @@ Public Class frmKonfiguration
         hZeichenkette = ""
         PrivIniSchreiben(hZeichenkette2, hZeichenkette1, hZeichenkette)
 
+        ' --- Diverses schreiben --------------------------------------------
+        PrivIniSchreiben("ProDanceBasisDir", txtProDanceBasisDir.Text, "")
+        PrivIniSchreiben("StartnummernTasten1", txtStartnummernTasten1.Text, "")
+        PrivIniSchreiben("StartnummernTasten2", txtStartnummernTasten2.Text, "")
 
         ' --- PDA-Anbindung, SD-Karte usw ----------------------
         hZeichenkette = "StartSDScan"
@@ -512,14 +516,14 @@ Public Class frmKonfiguration
         ' --- Aufruf der Aktuellen Runde speichern ---------------------------------------
 
         ' --- Wenn die Runde sich geändert hat, wird der Aufruf gespeichert ---------------------------------------
-        If CLng(txtNr.Text) <> hNrAlt Or CLng(txtZeile.Text) <> hZeileAlt Or CLng(txtRunde.Text) <> hRundeAlt Then
+        If Val(txtNr.Text) <> hNrAlt Or Val(txtZeile.Text) <> hZeileAlt Or Val(txtRunde.Text) <> hRundeAlt Then
             ' The values are narrowed before the call: Nr must fit in Integer, and Zeile, Runde
-            ' and Stream in Short (up to 32767), or the conversion throws. Stream is converted
-            ' only in this branch, so it needs to be numeric only when the round has changed.
-            hNr = CInt(CLng(txtNr.Text))
-            hZeile = CShort(CLng(txtZeile.Text))
-            hRunde = CShort(CLng(txtRunde.Text))
-            hStream = CShort(CLng(txtStream.Text))
+            ' and Stream in Short (up to 32767), or the conversion throws. An empty or
+            ' non-numeric field counts as 0.
+            hNr = CInt(Val(txtNr.Text))
+            hZeile = CShort(Val(txtZeile.Text))
+            hRunde = CShort(Val(txtRunde.Text))
+            hStream = CShort(Val(txtStream.Text))
 
             ' Records the new round, called with the values narrowed above.
             AktuelleRundeSchreiben(hNr, hZeile, hRunde, hStream)
@@ -543,7 +547,7 @@ Public Class frmKonfiguration
     ''' </summary>
     Private Sub txtDataDir_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDataDir.Leave
         txtDataDir.Text = Trim(txtDataDir.Text)
-        If Dir$(txtDataDir.Text) = "" Then
+        If Not System.IO.Directory.Exists(txtDataDir.Text) Then
             txtDataDir.Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\DRANOVAN\"
             If Dir$(txtDataDir.Text) = "" Then
                 CreatePath(txtDataDir.Text)
@@ -556,7 +560,7 @@ Public Class frmKonfiguration
     ''' </summary>
     Private Sub txtReportDir_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtReportDir.Leave
         txtReportDir.Text = Trim(txtReportDir.Text)
-        If Dir$(txtReportDir.Text) = "" Then
+        If Not System.IO.Directory.Exists(txtReportDir.Text) Then
             txtReportDir.Text = My.Application.Info.DirectoryPath & "\"
             If Dir$(txtReportDir.Text) = "" Then
                 CreatePath(txtReportDir.Text)
@@ -569,7 +573,7 @@ Public Class frmKonfiguration
     ''' </summary>
     Private Sub txtBackupDir_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBackupDir.Leave
         txtBackupDir.Text = Trim(txtBackupDir.Text)
-        If Dir$(txtBackupDir.Text) = "" Then
+        If Not System.IO.Directory.Exists(txtBackupDir.Text) Then
             txtBackupDir.Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\DRANOVAN\Backup\"
             If Dir$(txtBackupDir.Text) = "" Then
                 CreatePath(txtBackupDir.Text)
@@ -582,7 +586,7 @@ Public Class frmKonfiguration
     ''' </summary>
     Private Sub txtSysDir_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSysDir.Leave
         txtSysDir.Text = Trim(txtSysDir.Text)
-        If Dir$(txtSysDir.Text) = "" Then
+        If Not System.IO.Directory.Exists(txtSysDir.Text) Then
             txtSysDir.Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\DRANOVAN\"
             If Dir$(txtSysDir.Text) = "" Then
                 CreatePath(txtSysDir.Text)

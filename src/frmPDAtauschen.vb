@@ -111,7 +111,10 @@ Public Class frmPDAtauschen
                     MessageBox.Show("Datei " & sWertungDbNeu_neu & " existiert bereits! Kopieren von " & sWertungDbNeu_alt & " wurde abgebrochen!", _
                                      "DRANOVAN", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else
+                    ' A failed copy (no folder for the new device) is told below by the missing file.
+                    On Error Resume Next
                     FileCopy(sWertungDbNeu_alt, sWertungDbNeu_neu)
+                    On Error GoTo 0
                     ' The old file is deleted only once the copy is seen on the new device, so a
                     ' failed copy leaves the old file in place.
                     If FileExists(sWertungDbNeu_neu) Then

@@ -15,6 +15,8 @@ Friend Class frmPersonen
 	''' </summary>
 	Dim NeuerSatz As Short
 	Dim TriggerKennung As Short
+	' True while the user is in the Nr box: typing there searches only when the box is left.
+	Dim OK As Boolean
 	
     Private Sub cmdAbbrechen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAbbrechen.Click
         Me.Close()
@@ -284,14 +286,12 @@ HError:
     End Sub
 
     Private Sub txtNr_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNr.TextChanged
-        Dim OK As Object
         If OK = False Then
             txtNr_Leave(txtNr, New System.EventArgs())
         End If
     End Sub
 
     Private Sub txtNr_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNr.Enter
-        Dim OK As Object
         OK = True
     End Sub
 	''' <summary>
@@ -299,7 +299,6 @@ HError:
 	''' </summary>
 	Private Sub txtNr_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNr.Leave
 		
-		Dim OK As Object
 		OK = False
 		If tblPersonen.RecordCount > 0 Then
 			tblPersonen.FindFirst("Nr = " & Val(txtNr.Text))

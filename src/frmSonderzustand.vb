@@ -167,13 +167,14 @@ Friend Class frmSonderzustand
 		
 		hStr = PrivIniLesen("Zeile", "1", "")
 		' Preselects the combo entry whose item data matches the stored Zeile. If no entry
-		' matches, no entry is selected.
+		' matches, the first entry is selected.
 		For i = 0 To cboZeile.Items.Count - 1
 			If Compatibility.VB6.GetItemData(cboZeile, i) = CDbl(hStr) Then
                 cboZeile.SelectedIndex = i
                 Exit For
             End If
 		Next 
+		If cboZeile.SelectedIndex < 0 And cboZeile.Items.Count > 0 Then cboZeile.SelectedIndex = 0
         hStr = "SELECT Nr, Zeile, Paar, CONCAT(EinzelpersonHerr_Zuname, ' ', EinzelpersonHerr_Vorname) AS Herr_Name, CONCAT(EinzelpersonDame_Zuname, ' ', EinzelpersonDame_Vorname) AS Dame_Name, gesetzt_fuer_runde, Platz, PlatzBis, Runde, Aufstieg, Sonderzustand, Reihenfolge, Platz_Urkunde, wdsf_rls_rang FROM qTurnierteilnehmer WHERE Nr = " & Val(Trim(txtNr.Text)) & " AND Zeile = " & Trim(CStr(Compatibility.VB6.GetItemData(cboZeile, cboZeile.SelectedIndex))) & " ORDER BY Paar;"
         Select Case Aktuell.DbAnbindungArt
             Case "DIREKT"

@@ -26,6 +26,7 @@ Friend Class frmTestPaareErzeugen
         End If
         tblTurnierteilnehmer.FindFirst("Nr = " & Val(txtNr.Text) & " AND Zeile = " & Val(cboZeile.Text) & " AND Paar > 0")
         Dim eof As Short = -1
+        If tblTurnierteilnehmer.NoMatch Then eof = 0
 
         ' Rows are reset in index order from the first couple found. The walk stops at the first
         ' row whose Nr or Zeile differs, so only rows of this tournament and row that follow one
@@ -194,6 +195,7 @@ Friend Class frmTestPaareErzeugen
         SQLstring = SQLstring & " AND Runde = " & CInt(txtRunde.Text)
         tblTurnierteilnehmer = dbDRANOVAN.CreateDynaset(SQLstring)
         'erzeugen der Dynaset
+        If tblTurnierteilnehmer.EOF Then Exit Sub
 
         lTmpCheckState = CShort(chkLaufendSchreiben.CheckState)
         'Sichern des CheckBox-Zustands

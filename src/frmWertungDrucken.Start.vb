@@ -321,13 +321,14 @@ Partial Friend Class frmWertungDrucken
                 ' is selected, are written without opening the browser.
                 If txtRunde.Text <> "" Then
                     Call ErgebnisDruck_Tabelle_erstellen(1, 99, CInt(txtNr.Text), VB6.GetItemData(cboZeile, cboZeile.SelectedIndex), CInt(txtRunde.Text), "")
-                    ' OffsetNennungsDb is added to the tournament number for the HTML output only;
-                    ' the tables above are built with the plain number. Example: Nr 12 with an
-                    ' offset of 2000 is published as 2012.
-                    HTMLErg = HTML_Wertungen(CInt(txtNr.Text) + OffsetNennungsDb, VB6.GetItemData(cboZeile, cboZeile.SelectedIndex), CInt(txtRunde.Text), "")
+                    ' HTML_Wertungen adds OffsetNennungsDb to the tournament number in its file
+                    ' names only; it is handed the plain number, as the tables above. Example: Nr 12
+                    ' with an offset of 2000 is published as 2012.
+                    HTMLErg = HTML_Wertungen(CInt(txtNr.Text), VB6.GetItemData(cboZeile, cboZeile.SelectedIndex), CInt(txtRunde.Text), "")
                     OpenBrowser((HTMLErg))
                 Else
                     Dim iZeileVon, iZeileBis As Integer
+                    Dim iZeileWahl As Integer = VB6.GetItemData(cboZeile, cboZeile.SelectedIndex)
                     If VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) = -1 Then
                         iZeileVon = 1
                         iZeileBis = maxZeile
@@ -338,8 +339,7 @@ Partial Friend Class frmWertungDrucken
                     For iZeile = iZeileVon To iZeileBis
                         ' SetItemData overwrites the data of the selected combo entry with iZeile,
                         ' so every GetItemData call below returns the row being processed. After
-                        ' the loop the entry keeps iZeileBis instead of -1, and later clicks see
-                        ' that single row.
+                        ' the loop the entry gets its own value (-1 for all rows) back.
                         VB6.SetItemData(cboZeile, cboZeile.SelectedIndex, iZeile)
                         TKL.Nr = txtNr.Text
                         TKL.Zeile = VB6.GetItemData(cboZeile, cboZeile.SelectedIndex)
@@ -361,6 +361,7 @@ Partial Friend Class frmWertungDrucken
                             Next
                         End If
                     Next iZeile
+                    VB6.SetItemData(cboZeile, cboZeile.SelectedIndex, iZeileWahl)
                 End If
 
 
@@ -613,7 +614,7 @@ Partial Friend Class frmWertungDrucken
                 rptparam.WindowTitel = "WR-Panels pro Fläche und Klasse"
                 objThread.Start(rptparam)
             Case 32 'Gesamtergebnis für alle Paare - für HTML
-                HTMLErg = HTML_Wertungen_Alle_Paare(CInt(txtNr.Text) + OffsetNennungsDb, CLng(Val(VB6.GetItemData(cboZeile, cboZeile.SelectedIndex))), 0)
+                HTMLErg = HTML_Wertungen_Alle_Paare(CInt(txtNr.Text), CLng(Val(VB6.GetItemData(cboZeile, cboZeile.SelectedIndex))), 0)
                 OpenBrowser((HTMLErg))
 
             Case 33 'Turnierbericht (IDSF-Excel)
@@ -644,7 +645,7 @@ Partial Friend Class frmWertungDrucken
                     Call ErgebnisDruck_Tabelle_erstellen_GESAMT_Finale(maxSprung, "GESAMT")
                 End If
                 HTMLErg = HTML_Wertungen( _
-       CInt(txtNr.Text) + OffsetNennungsDb, VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) _
+       CInt(txtNr.Text), VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) _
        , CInt(txtRunde.Text) _
        , "GESAMT")
                 OpenBrowser((HTMLErg))
@@ -802,9 +803,9 @@ Partial Friend Class frmWertungDrucken
 
                 '13.08.2008
                 ErgebnisDruck_Tabelle_erstellen(1, 99, CInt(txtNr.Text), VB6.GetItemData(cboZeile, cboZeile.SelectedIndex), maxSprung, "")
-                HTMLErg = HTML_Wertungen(CInt(txtNr.Text) + OffsetNennungsDb, VB6.GetItemData(cboZeile, cboZeile.SelectedIndex), maxSprung, "")
+                HTMLErg = HTML_Wertungen(CInt(txtNr.Text), VB6.GetItemData(cboZeile, cboZeile.SelectedIndex), maxSprung, "")
                 HTMLErg = HTML_Turnierbericht("IN")
-                HTMLErg = HTML_Wertungen_Alle_Paare(CInt(txtNr.Text) + OffsetNennungsDb, CLng(Val(VB6.GetItemData(cboZeile, cboZeile.SelectedIndex))), 0)
+                HTMLErg = HTML_Wertungen_Alle_Paare(CInt(txtNr.Text), CLng(Val(VB6.GetItemData(cboZeile, cboZeile.SelectedIndex))), 0)
                 HTMLErg = HTML_Turnierbericht("IDSF")
                 txtRunde.Text = "0"
                 TKL.Nr = txtNr.Text
@@ -820,7 +821,7 @@ Partial Friend Class frmWertungDrucken
                     Call ErgebnisDruck_Tabelle_erstellen_GESAMT_Finale(maxSprung, "GESAMT")
                 End If
                 HTMLErg = HTML_Wertungen( _
-           CInt(txtNr.Text) + OffsetNennungsDb, VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) _
+           CInt(txtNr.Text), VB6.GetItemData(cboZeile, cboZeile.SelectedIndex) _
            , CInt(txtRunde.Text) _
            , "GESAMT")
                 stbMeldung01Text01.Text = "Gesamtausgabe HTML-Files beendet"

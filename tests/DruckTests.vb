@@ -57,10 +57,10 @@ Public Class DruckTests
     ''' Opens frmWertungDrucken as the tournament tree's "Drucken" does, starts list `liste` and
     ''' returns the reports it opened in frmCRViewer (window title and rows), closing them.
     ''' </summary>
-    Private Shared Function ListeDrucken(ByVal liste As Integer, Optional ByVal runde As String = "1", Optional ByVal berichte As Integer = 1, Optional ByVal warten As Integer = 20, Optional ByVal einzeln As Boolean = False) As List(Of DataTable)
+    Private Shared Function ListeDrucken(ByVal liste As Integer, Optional ByVal runde As String = "1", Optional ByVal berichte As Integer = 1, Optional ByVal warten As Integer = 20, Optional ByVal einzeln As Boolean = False, Optional ByVal zeile As Integer = 1, Optional ByVal danach As Action(Of frmWertungDrucken) = Nothing) As List(Of DataTable)
         Dim gefunden As New List(Of DataTable)
         glbDruckenNr = Nr
-        glbDruckenZeile = 1
+        glbDruckenZeile = zeile
         glbDruckenRunde = 0
         Using f As New frmWertungDrucken
             Meldungen.Beantworten(Sub() ImDialog(Of frmWertungDrucken)(
@@ -90,6 +90,7 @@ Public Class DruckTests
                         End Sub)
                     If einzeln Then neben.Start()
                     w.cmdStart_Click(Nothing, Nothing)
+                    If danach IsNot Nothing Then danach(w)
                     fertig = True
                     If einzeln Then neben.Join()
                     Dim bis = Now.AddSeconds(warten)
@@ -243,6 +244,19 @@ Public Class DruckTests
         ListeDrucken(32, "1", 0, 0)
         Assert.Contains("Richter RichterB", IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_31501_WE_01_01.HTM"))
         Assert.Contains("Herr3", IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_31501_WG_01.HTM"))
+        ' with a number offset the pages carry the offset number once, and the tournament's data
+        Dim offset = PrivIniLesen("OffsetNennungsDb", "0", "")
+        PrivIniSchreiben("OffsetNennungsDb", "1000", "")
+        Try
+            ListeDrucken(13, "1", 0, 0)
+        Finally
+            PrivIniSchreiben("OffsetNennungsDb", offset, "")
+        End Try
+        Assert.Contains("Richter RichterB", IO.File.ReadAllText(Programm.DatenOrdner & "DRANOVAN_32501_WE_01_01.HTM"))
+        ' all rows without a round: the pages of each round, and the all-rows entry stays for the next start
+        IO.File.Delete(Programm.DatenOrdner & "DRANOVAN_31501_WE_01_01.HTM")
+        ListeDrucken(13, "", 0, 0, zeile:=-1, danach:=Sub(w) Assert.Equal(-1, Microsoft.VisualBasic.Compatibility.VB6.GetItemData(w.cboZeile, w.cboZeile.SelectedIndex)))
+        Assert.True(IO.File.Exists(Programm.DatenOrdner & "DRANOVAN_31501_WE_01_01.HTM"))
         PrivIniSchreiben("VeranstaltungMehrtaegig", Nr & "T0T0", "")
         Dim f As New frmErgebnisEinzelpaarAusdrucken
         Dim texte = Meldungen.Beantworten(Sub()

@@ -186,8 +186,9 @@ Public Class GeraeteTests
         Dim haupt = TurnierAnlegen()
         Sql("INSERT INTO turnier_wr_aktion (nr, zeile, runde, wrichter, hwkennung, aktion) VALUES (?, 1, 1, 1, 'PDA-001', 1), (?, 1, 2, 1, 'PDA-001', 2)", Nr, Nr)
         For Each d In Directory.GetDirectories(NetShare) : Directory.Delete(d, True) : Next
-        For Each d In {"PDA-001", "PDA-009", "DRANOVAN003", "DRANOVAN004", "DRANOVAN012"} : Directory.CreateDirectory(NetShare & d) : Next
+        For Each d In {"PDA-001", "PDA-002", "PDA-009", "DRANOVAN003", "DRANOVAN004", "DRANOVAN012"} : Directory.CreateDirectory(NetShare & d) : Next
         File.WriteAllText(NetShare & "PDA-001/DRANOVAN_WertungDb_neu.txt", "wertung")
+        File.WriteAllText(NetShare & "PDA-002/DRANOVAN_WertungDb_neu.txt", "wertung")
         ' the program's paths use backslashes (MONO_IOMAP maps them)
         Dim quelle = Programm.DatenOrdner.Replace("/", "\") & "neu.apk"
         File.WriteAllText(quelle, "apk")
@@ -202,12 +203,17 @@ Public Class GeraeteTests
                     f.cboPDAneu.Text = "PDA-009"
                     f.cmdSpeichern.PerformClick()
                     Assert.Equal("3 Datensätze ersetzt.", f.stbMeldung.Text)
+                    ' a new device without a folder on the share: the failed copy is told, the file stays
+                    f.cboPDAalt.Text = "PDA-002" : f.cboPDAneu.Text = "PDA-011"
+                    f.cmdSpeichern.PerformClick()
                     f.txtDateiname.Text = quelle : f.txtPDANrVon.Text = "3" : f.txtPDANrBis.Text = "4"
                     f.cmdFuerPDAbereitstellen.PerformClick()
                     f.txtPDANrBis.Text = "3"
                     f.cmdAnPDAschicken.PerformClick()
                 End Sub))
         Assert.Contains("PDA [PDA-002] wird derzeit gerade von einem Wertungsrichter verwendet. Ein Tausch ist daher nicht möglich!", texte)
+        Assert.Contains(texte, Function(t) t.StartsWith("Neue Datei ") AndAlso t.Contains("PDA-011"))
+        Assert.True(File.Exists(NetShare & "PDA-002/DRANOVAN_WertungDb_neu.txt"))
         Assert.Equal("PDA-009", CStr(Sql("SELECT pda_hw_spezifisch FROM turnier_wertungsrichter WHERE nr = ? AND buchstabe = 1", Nr)))
         Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_wr_aktion WHERE nr = ? AND hwkennung = 'PDA-001'", Nr)))
         Assert.True(File.Exists(NetShare & "PDA-009/DRANOVAN_WertungDb_neu.txt"))

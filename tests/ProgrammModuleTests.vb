@@ -45,4 +45,23 @@ Public Class ProgrammModuleTests
         Assert.Contains("T37Fest", namen)
     End Sub
 
+    ''' <summary>DbGridToTable writes each grid row to the table row of its line; a translated cell whose text is no abbreviation stores 0.</summary>
+    <Fact>
+    Public Sub GitterInTabelleMitUebersetzung()
+        Programm.Starten()
+        Const Nr As Integer = 31951
+        Sql("DELETE FROM turnier_klassen WHERE nr = ?", Nr)
+        Sql("DELETE FROM abkuerzung WHERE nr = ?", Nr)
+        Sql("INSERT INTO abkuerzung (nr, text, abk, art) VALUES (?, 'T39 Klasse', 'T39', 'K')", Nr)
+        Dim grid As New AxMSFlexGridLib.AxMSFlexGrid With {.Rows = 3, .Cols = 2, .FixedRows = 1}
+        For Each zelle In {({1, 0, "A"}), ({1, 1, "T39 Klasse"}), ({2, 0, "B"}), ({2, 1, "keine"})}
+            grid.Row = CInt(zelle(0)) : grid.Col = CInt(zelle(1)) : grid.Text = CStr(zelle(2))
+        Next
+        Dim tabelle = DbXOpenRecordset(dbDRANOVAN, "Turnier_Klassen", DAO.RecordsetTypeEnum.dbOpenTable, Nothing, "", 0, Nothing)
+        DbGridToTable(dbDRANOVAN, tabelle, grid, "bezeichnung_lang;klasse;\\\", Nr, "Nr", "K", ";K;\\\")
+        Assert.Equal("1/A/" & Nr & ",2/B/0", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(zeile, '/', bezeichnung_lang, '/', klasse) ORDER BY zeile) FROM turnier_klassen WHERE nr = ?", Nr)))
+        Sql("DELETE FROM turnier_klassen WHERE nr = ?", Nr)
+        Sql("DELETE FROM abkuerzung WHERE nr = ?", Nr)
+    End Sub
+
 End Class

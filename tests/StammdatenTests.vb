@@ -107,9 +107,18 @@ Public Class StammdatenTests
                 Assert.Equal(CLng(Sql("SELECT nr FROM person WHERE vorname = 'T15 TSC'")), CLng(f.txtNr.Text))
                 f.txtName.Text = "T15 Blau-Weiß"
                 f.cmdSpeichern.PerformClick()
-                f.Close()
             End Sub)
         Assert.Empty(texte)
+        ' an emptied number: the unknown number is told, and saving stores nothing
+        texte = Meldungen.Beantworten(
+            Sub()
+                f.txtNr.Text = ""
+                f.txtName.Text = "T15 Rot"
+                f.cmdSpeichern.PerformClick()
+                f.Close()
+            End Sub)
+        Assert.Single(texte)
+        Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM person WHERE zuname = 'T15 Rot'")))
         Assert.Equal("T15 Blau-Weiß", CStr(Sql("SELECT zuname FROM person WHERE vorname = 'T15 TSC'")))
         Assert.Equal(1L, CLng(Sql("SELECT COUNT(*) FROM person WHERE vorname = 'T15 TSC'")))
         ' a club list that takes no new record: "Neu" shows the error once and returns
@@ -134,6 +143,7 @@ Public Class StammdatenTests
         Sql("DELETE FROM abkuerzung WHERE abk LIKE 'T15%'")
         Dim nr = Codes("BL", "NA")
         Sql("INSERT INTO person (zuname, vorname) VALUES ('T15 Klub Personen', 'T15 TC')")
+        Sql("INSERT INTO einzelperson (nr, zuname) VALUES (31499, 'T15Nummer')")
         Dim klub = CLng(Sql("SELECT nr FROM person WHERE vorname = 'T15 TC'"))
         Dim f As New frmPersonen
         Dim texte = Meldungen.Beantworten(
@@ -147,6 +157,11 @@ Public Class StammdatenTests
                 Waehlen(f.cboBundesland, "T15 Code BL")
                 Waehlen(f.cboNation, "T15 Code NA")
                 f.cmdSpeichern.PerformClick()
+                ' a number typed digit by digit is looked up when the box is left
+                Ereignis(f, "txtNr_Enter")
+                For Each teil In {"3", "31", "314", "3149", "31499"} : f.txtNr.Text = teil : Next
+                Ereignis(f, "txtNr_Leave")
+                Assert.Equal("T15Nummer", f.txtZuname.Text)
                 f.Close()
             End Sub)
         Assert.Empty(texte)

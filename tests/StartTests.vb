@@ -99,7 +99,27 @@ Public Class StartTests
                 gast.GetStream().Write(daten, 0, daten.Length)
                 Assert.Equal(0, gast.GetStream().Read(New Byte(99) {}, 0, 100))
             End Using
+            ' SendMessage, waiting for the answer, gets the peer's reply; a next call whose peer answers nothing gets none
+            Dim gegen As New Net.Sockets.TcpListener(Net.IPAddress.Any, 0)
+            gegen.Start()
+            Aktuell.IPAdrMainPort = CType(gegen.LocalEndpoint, Net.IPEndPoint).Port
+            Dim peer = Threading.Tasks.Task.Run(Sub()
+                                                    For Each antwort As String In {"ok", ""}
+                                                        Using c = gegen.AcceptTcpClient()
+                                                            c.GetStream().Read(New Byte(99) {}, 0, 100)
+                                                            c.GetStream().Write(Text.Encoding.ASCII.GetBytes(antwort), 0, antwort.Length)
+                                                        End Using
+                                                    Next
+                                                End Sub)
+            Dim antworten As New List(Of String)
+            Assert.Empty(Meldungen.Beantworten(Sub()
+                                                   antworten.Add(AsynchronousSocket.SendMessage("<evt>a</evt>", True))
+                                                   antworten.Add(AsynchronousSocket.SendMessage("<evt>b</evt>", True))
+                                               End Sub))
+            Assert.Equal({"ok", ""}, antworten)
+            gegen.Stop()
         Finally
+            Aktuell.IPAdrMainPort = port
             PrivIniSchreiben("StartInterprogrammkommunikation", "N", "")
             PrivIniSchreiben("Entwicklung", "0", "")
             PrivIniSchreiben("PortMain", portAlt, "")

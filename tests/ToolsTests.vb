@@ -31,7 +31,7 @@ Public Class ToolsTests
         Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", Nr)
         Sql("DELETE FROM turnier_klassen WHERE nr = ?", Nr)
         Sql("DELETE FROM einzelperson WHERE nr BETWEEN 31800 AND 31899")
-        Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, min_startnummer, anz_paare) VALUES (?, 1, -1, -1, -1, -1, 100, 0)", Nr)
+        Sql("INSERT INTO turnier_klassen (nr, zeile, `alter`, klasse, disziplin, turnierart, min_startnummer, anz_paare) VALUES (?, 1, -1, -1, -1, -1, 100, 0), (?, 2, -1, -1, -1, -1, 100, 0)", Nr, Nr)
         ' each couple takes at least one man: with more of ours than couples, the last couples are ours
         Dim andere As Integer = CInt(Sql("SELECT COUNT(*) FROM einzelperson WHERE geschlecht = 'M'"))
         Dim anzahl As Integer = andere + 3
@@ -66,9 +66,14 @@ Public Class ToolsTests
             Sql("UPDATE turnier_teilnehmer SET platz = 5, runde = 3 WHERE nr = ?", Nr)
             Meldungen.Beantworten(Sub() f.cmdRuecksetzen.PerformClick())
             Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM turnier_teilnehmer WHERE nr = ? AND (platz <> 0 OR runde <> 1)", Nr)))
+            ' a class without couples: no couple is reset, not even the first of the table
+            Sql("INSERT INTO turnier_teilnehmer (nr, zeile, paar, platz, runde) VALUES (?, 1, 1, 5, 3)", -Nr)
+            f.cboZeile.SelectedIndex = 1
+            Assert.Empty(Meldungen.Beantworten(Sub() f.cmdRuecksetzen.PerformClick()))
+            Assert.Equal(5, CInt(Sql("SELECT platz FROM turnier_teilnehmer WHERE nr = ?", -Nr)))
         Finally
             f.Close()
-            Sql("DELETE FROM turnier_teilnehmer WHERE nr = ?", Nr)
+            Sql("DELETE FROM turnier_teilnehmer WHERE nr IN (?, ?)", Nr, -Nr)
             Sql("DELETE FROM turnier_klassen WHERE nr = ?", Nr)
             Sql("DELETE FROM einzelperson WHERE nr BETWEEN 31800 AND 31899")
         End Try
@@ -101,6 +106,11 @@ Public Class ToolsTests
             Assert.Equal(12L, CLng(Sql("SELECT COUNT(*) FROM wertung WHERE nr = ? AND zeile = 1 AND runde = 1 AND wrichter BETWEEN 1 AND 3 AND startnummer BETWEEN 101 AND 104 AND mark BETWEEN 0 AND 2", Nr)))
             ' 2 dances, 3 marks each: no judge gives more than 6
             Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM (SELECT wrichter FROM wertung WHERE nr = ? GROUP BY wrichter HAVING SUM(mark) > 6 OR SUM(mark) < 4) j", Nr)))
+            ' a round no couple has reached: no marks
+            Sql("INSERT INTO turnier_runden (nr, zeile, runde, art_runde, art_wtg, art_auswtg, anz_vergebene_marks, taenze_in_runde) VALUES (?, 1, 2, -1, -1, -1, 3, '31831;31832')", Nr)
+            f.txtRunde.Text = "2"
+            Assert.Empty(Meldungen.Beantworten(Sub() f.cmdWertungErzeugen.PerformClick()))
+            Assert.Equal(0L, CLng(Sql("SELECT COUNT(*) FROM wertung WHERE nr = ? AND runde = 2", Nr)))
         Finally
             f.Close()
             For Each t In {"turnier_teilnehmer", "turnier_klassen", "turnier_runden", "wertung"}
@@ -166,13 +176,14 @@ Public Class ToolsTests
             Assert.Equal("Cancel ...", host.cmdHost.Text)
             gast.txtIP.Text = host.txtIP.Text
             gast.cmdJoin.PerformClick()
-            Assert.True(Warten(Function() gast.Text = "Connected ... Outgoing" AndAlso host.txtChat.Text = "Y"), "Verbindung: " & gast.Text & " / " & host.Text & " / " & host.txtChat.Text)
+            Assert.True(Warten(Function() gast.Text = "Connected ... Outgoing" AndAlso host.txtChat.Text = vbNewLine & "Y"), "Verbindung: " & gast.Text & " / " & host.Text & " / " & host.txtChat.Text)
             Assert.Equal("Connected ... Incoming", host.Text)
             Assert.Equal("Disconnect", gast.cmdHost.Text)
             gast.txtSend.Text = "Hallo"
             Ereignis(gast, "txtSend_KeyPress", New KeyPressEventArgs(Chr(13)))
             Assert.Equal("", gast.txtSend.Text)
-            Assert.True(Warten(Function() host.txtChat.Text = "Opponent:  Hallo"), host.txtChat.Text)
+            ' each message is added to the chat
+            Assert.True(Warten(Function() host.txtChat.Text = vbNewLine & "Y" & vbNewLine & "Opponent:  Hallo"), host.txtChat.Text)
         Finally
             host.Winsock.Close() : gast.Winsock.Close()
             host.Close() : gast.Close()
@@ -242,13 +253,25 @@ Public Class ToolsTests
     <Fact>
     Public Sub EinstellungenOhneCheckInTypeSpeichernDenStartwert()
         Dim haupt = Programm.Starten()
-        Dim alt = {"DataDir", "SysDir", "BackupDir", "ReportDir"}.ToDictionary(Function(k) k, Function(k) PrivIniLesen(k, "", ""))
+        Dim alt = {"DataDir", "SysDir", "BackupDir", "ReportDir", "Runde", "ProDanceBasisDir", "StartnummernTasten1"}.ToDictionary(Function(k) k, Function(k) PrivIniLesen(k, "", ""))
         PrivIniSchreiben("CheckInType", "2", "") : DeleteSetting("DRANOVAN", "WinDRANOVAN", "CheckInType")
+        ' an empty round opens and saves; an existing empty folder named without a closing slash is kept
+        PrivIniSchreiben("Runde", "", "")
+        Dim leer = IO.Path.Combine(IO.Path.GetTempPath(), "dranovan-leer")
+        IO.Directory.CreateDirectory(leer)
         Try
             Meldungen.Beantworten(Sub() ImDialog(Of frmKonfiguration)(
                 Sub() Ereignis(haupt, "mnuKonfiguration_Click_2", EventArgs.Empty),
-                Sub(f) f.cmdSpeichern.PerformClick()))
+                Sub(f)
+                    f.txtSysDir.Text = leer
+                    f.txtProDanceBasisDir.Text = "/tmp/prodance/"
+                    f.txtStartnummernTasten1.Text = "1;2;3;4;5;6;7;8"
+                    f.cmdSpeichern.PerformClick()
+                End Sub))
             Assert.Equal("1", PrivIniLesen("CheckInType", "***", ""))
+            Assert.Equal(leer, PrivIniLesen("SysDir", "***", ""))
+            Assert.Equal("/tmp/prodance/", PrivIniLesen("ProDanceBasisDir", "***", ""))
+            Assert.Equal("1;2;3;4;5;6;7;8", PrivIniLesen("StartnummernTasten1", "***", ""))
         Finally
             For Each k In alt : PrivIniSchreiben(k.Key, k.Value, "") : Next
         End Try

@@ -374,7 +374,8 @@ Public Class TurnierTests
         Const Nr As Integer = 31206
         TurnierMitKlasse(Nr)
         Sql("INSERT INTO turnier_klassen (nr, zeile, bezeichnung_lang) VALUES (?, 2, 'T16 zweite')", Nr)
-        Sql("UPDATE turnier_klassen SET nenngeldbetrag = 20, nenngeld2betrag = 12 WHERE nr = ?", Nr)
+        ' a fee with cents, stored whatever the decimal sign of the system
+        Sql("UPDATE turnier_klassen SET nenngeldbetrag = 20, nenngeld2betrag = 12.5 WHERE nr = ?", Nr)
         Person(31210, "T16 Herr", "M") : Person(31211, "T16 Dame")
         Paar(Nr, 1, 5, 31210, 31211) : Paar(Nr, 2, 6, 31210, 31211)
         PrivIniSchreiben("CheckInMehrtaegig", "", "")
@@ -383,7 +384,7 @@ Public Class TurnierTests
         Assert.Contains("Nenngeld wurde für Turnier " & Nr & " ermittelt!", texte)
         ' a couple pays the full fee once and the second fee for every further class
         Assert.Equal(20.0, CDbl(Sql("SELECT nenngeld_betrag FROM turnier_teilnehmer WHERE nr = ? AND zeile = 1", Nr)))
-        Assert.Equal(12.0, CDbl(Sql("SELECT nenngeld_betrag FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2", Nr)))
+        Assert.Equal(12.5, CDbl(Sql("SELECT nenngeld_betrag FROM turnier_teilnehmer WHERE nr = ? AND zeile = 2", Nr)))
     End Sub
 
     <Fact>

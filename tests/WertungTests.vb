@@ -767,7 +767,8 @@ Public Class WertungTests
         Turnier(nr, 3, {101, 102})
         Aktuell(nr, 1, 2)
         PrivIniSchreiben("Nr", CStr(nr), "")
-        PrivIniSchreiben("Zeile", "1", "")
+        ' a stored row the tournament doesn't have: the first row is shown
+        PrivIniSchreiben("Zeile", "9", "")
         Dim f As New frmSonderzustand
         Try
             Dim texte = Meldungen.Beantworten(Sub()
@@ -836,6 +837,8 @@ Public Class WertungTests
                 Waehlen(f.cboDame, 31481)
                 f.txtPlatz.Text = "3"
                 f.cmdSpeichern.PerformClick()
+                ' the new couple is stored: navigation is free again
+                Assert.True(f.cmdFirst.Enabled AndAlso f.cmdPrev.Enabled AndAlso f.cmdNext.Enabled AndAlso f.cmdLast.Enabled)
             End Sub), DialogResult.No)
         Assert.True(texte.Count = 0, String.Join(" | ", texte))
         Dim neu = CInt(Sql("SELECT nr FROM einzelperson WHERE zuname = 'Neu31462' AND vorname = 'Norbert' AND geschlecht = 'M'"))
