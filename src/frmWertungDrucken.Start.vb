@@ -23,9 +23,6 @@ Partial Friend Class frmWertungDrucken
         Dim idx As Integer
         Dim strOrderClause As String = "ASC"
 
-        'jetzt bilde ich einen etwai notw OffsetNennungsDb 202 - 2223
-        Dim OffsetNennungsDb As Integer = PrivIniLesen("OffsetNennungsDb", "0", "")
-
         ' Development trace only; each message is put in front of the earlier ones.
         If xEntwicklung > 5 Then frmDebug.lblMeldungen.Text = "frmWertungDrucken: Vor TSD.SeekNr" & vbCrLf & frmDebug.lblMeldungen.Text
         ' txtNr must hold a whole number; CInt raises an exception on empty or non-numeric text
