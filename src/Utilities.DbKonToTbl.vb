@@ -30,7 +30,7 @@ Partial Module Utilities
 
         Select Case xType
             Case "BOOL"
-                If Len(Trim(xVar)) = 0 Then DbVarToTbl = "FALSE"
+                If Len(Trim(xVar)) = 0 Then xVar = False
                 If xVar Then
                     DbVarToTbl = "TRUE"
                 Else
@@ -112,7 +112,7 @@ Partial Module Utilities
                                 DbVarToTbl = DateSerial(Val(Left$(xVar, 2)), Val(Mid$(xVar, 3, 2)), Val(Right$(xVar, 2)))
                             Else
                                 If Len(Trim(xVar)) = 0 Then
-                                    DbVarToTbl = DBNull.Value
+                                    DbVarToTbl = ""
                                 Else
                                     If InStr(xVar, ".") > 0 Then
                                         ' A dotted value is read as day.month.year and turned into
@@ -175,13 +175,13 @@ Err_Renamed:
     Public Sub DbKonToTbl(ByRef xTab As DAO.Recordset, ByRef xKonstante As Object, ByRef xVar As String)
         On Error GoTo Err_Renamed
         xVar = Trim(xVar)
-        ' These cases are DAO field type codes: 1 Boolean, 3 Integer, 4 Long, 6 Single, 7 Double,
-        ' 8 Date, 12 Memo. Text fields fall to Case Else.
+        ' These cases are DAO field type codes: 1 Boolean, 2 Byte, 3 Integer, 4 Long, 6 Single,
+        ' 7 Double, 8 Date, 12 Memo. Text fields fall to Case Else.
         Select Case xTab.Fields(xVar).Type
             Case 1
                 If Len(Trim(xKonstante)) = 0 Then xKonstante = "False"
                 xTab.Fields(xVar).Value = CBool(xKonstante)
-            Case 3
+            Case 2, 3
                 Select Case xKonstante.GetType.ToString
                     Case "System.Boolean"
                         xTab.Fields(xVar).Value = CBool(xKonstante.ToString)

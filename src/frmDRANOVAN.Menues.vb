@@ -350,7 +350,7 @@ Partial Friend Class frmDRANOVAN
             Else
                 'backuplaufwerk voll, alte backups löschen:
                 Dim file As String = Dir(backuptargetdir & "DRANOVAN_*.MDB")
-                Do While file <> ""
+                Do While file <> "" And FileLen(ExtractPfad(DRANOVANDbName) & "DRANOVAN.MDB") >= backupfreespace
                     Kill(backuptargetdir & file)
                     file = Dir()
                     backupfreespace = GetFreeDiskSpace(ExtractLaufwerk(backuptargetdir))
@@ -584,9 +584,10 @@ Partial Friend Class frmDRANOVAN
         Dim strLaufwerk As String
         Dim di As DriveInfo
 
-        ' If the entry is missing, the default is not a drive name, and the DriveInfo constructor
-        ' throws.
+        ' If the entry is missing, the default is not a drive name, which the DriveInfo constructor
+        ' would refuse, so there is no card to look for.
         strLaufwerk = PrivIniLesen("PDASDKarteLaufwerk", "***NICHTDEFINIERT***", "")
+        If strLaufwerk = "***NICHTDEFINIERT***" Then Exit Sub
         di = New DriveInfo(strLaufwerk)
 
         If di.IsReady Then

@@ -688,11 +688,12 @@ Partial Friend Class frmDRANOVAN
             trdSDKarten.Priority = ThreadPriority.Lowest
             trdSDKarten.Start()
         End If
-        If StartSDWatch = "J" Then
+        ' With no card drive set up there is no folder to watch.
+        If StartSDWatch = "J" And PrivIniLesen("PDASDKarteLaufwerk", "***NICHTDEFINIERT***", "") <> "***NICHTDEFINIERT***" Then
             watcher = New FileSystemWatcher()
 
             ' Setting Path throws ArgumentException if the folder does not exist. This happens
-            ' outside the Try above, so an undefined PDASDKarteLaufwerk aborts the rest of Load.
+            ' outside the Try above, so a card folder that is missing aborts the rest of Load.
             watcher.Path = PrivIniLesen("PDASDKarteLaufwerk", "***NICHTDEFINIERT***", "")
             watcher.Filter = "DRANOVAN-PDA.txt"
 

@@ -455,6 +455,10 @@ Public Class GeraeteTests
     <Fact>
     Public Sub SdKarteLiestWertungenEin()
         Dim datei = WertungDbErzeugen()
+        ' the card timer with no card drive set up looks for no card
+        PrivIniSchreiben("PDASDKarteLaufwerk", "***NICHTDEFINIERT***", "")
+        Klick(Programm.Starten(), "Timer2_Tick")
+        PrivIniSchreiben("PDASDKarteLaufwerk", Karte, "")
         File.Copy(datei, Karte & "DRANOVAN_WertungDB.txt", True)
         File.WriteAllText(Karte & "DRANOVAN-PDA.txt", "")
         File.WriteAllText(Karte & "WR0101.txt", "")

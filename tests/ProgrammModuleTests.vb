@@ -64,4 +64,25 @@ Public Class ProgrammModuleTests
         Sql("DELETE FROM abkuerzung WHERE nr = ?", Nr)
     End Sub
 
+    ''' <summary>Empty yes/no and date values for SQL text, and a number of two digits in a byte field.</summary>
+    <Fact>
+    Public Sub WerteFuerSqlUndFelder()
+        Programm.Starten()
+        Dim werte As New List(Of Object)
+        Assert.Empty(Meldungen.Beantworten(Sub() werte.AddRange({DbVarToTbl("", "BOOL"), DbVarToTbl("", "DATESQL")}), DialogResult.No))
+        Assert.Equal({"FALSE", "''"}, werte)
+        Sql("CREATE TABLE IF NOT EXISTS test_byte (nr INT NOT NULL, wert TINYINT UNSIGNED, PRIMARY KEY (nr))")
+        Sql("DELETE FROM test_byte")
+        Try
+            Dim tabelle = DbXOpenRecordset(dbDRANOVAN, "SELECT * FROM test_byte", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            tabelle.AddNew()
+            DbKonToTbl(tabelle, 1, "nr")
+            DbKonToTbl(tabelle, 12, "wert")
+            tabelle.Update()
+            Assert.Equal(12, CInt(Sql("SELECT wert FROM test_byte WHERE nr = 1")))
+        Finally
+            Sql("DROP TABLE test_byte")
+        End Try
+    End Sub
+
 End Class

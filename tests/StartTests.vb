@@ -180,12 +180,44 @@ Public Class StartTests
             haupt.GetType().GetField("hLastBackup", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(haupt, Now.AddMinutes(-90))
             ticken()
             Assert.Single(kopien())
+            ' no room for one more copy: old backups are deleted only until the database file fits,
+            ' here two of 32 MB and a database file 16 MB larger than the free space
+            Dim grosse = {"DRANOVAN_T01.MDB", "DRANOVAN_T02.MDB"}.Select(Function(d) Programm.DatenOrdner & d).ToList()
+            grosse.ForEach(Sub(d) IO.File.WriteAllBytes(d, New Byte(32 * 1024 * 1024 - 1) {}))
+            Using s = IO.File.Open(mdb, IO.FileMode.Open)
+                s.SetLength(GetFreeDiskSpace(ExtractLaufwerk(Programm.DatenOrdner)) + 16 * 1024 * 1024)
+            End Using
+            ticken()
+            Assert.Single(grosse.Where(Function(d) IO.File.Exists(d)))
         Finally
             For Each k In alt : PrivIniSchreiben(k.Key, k.Value, "") : Next
             If mdbNeu Then IO.File.Delete(mdb)
             For Each d In IO.Directory.GetFiles(Programm.DatenOrdner, "DRANOVAN_*.MDB")
                 IO.File.Delete(d)
             Next
+        End Try
+    End Sub
+
+    ''' <summary>A start with the card watcher on and no card drive set up runs the whole start-up.</summary>
+    <Fact>
+    Public Sub StartMitKartenwaechterOhneKartenlaufwerk()
+        Dim haupt = Programm.Starten()
+        Dim alt = PrivIniLesen("PDASDKarteLaufwerk", "***NICHTDEFINIERT***", "")
+        PrivIniSchreiben("PDASDKarteLaufwerk", "***NICHTDEFINIERT***", "")
+        PrivIniSchreiben("StartSDWatch", "J", "")
+        Dim fehler As Exception = Nothing
+        Dim fang As New Threading.ThreadExceptionEventHandler(Sub(s, e) fehler = e.Exception)
+        AddHandler Application.ThreadException, fang
+        Dim zweites As New frmDRANOVAN
+        Try
+            Meldungen.Beantworten(Sub() zweites.Show())
+            Assert.Null(fehler)
+        Finally
+            RemoveHandler Application.ThreadException, fang
+            PrivIniSchreiben("StartSDWatch", "N", "")
+            PrivIniSchreiben("PDASDKarteLaufwerk", alt, "")
+            glbDRANOVANForm = haupt
+            zweites.Close()
         End Try
     End Sub
 
