@@ -98,8 +98,23 @@ case "${1:-}" in
     setup fresh
     dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
     runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-    LANG=de_AT.UTF-8 MONO_IOMAP=all timeout 2700 xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -parallel none \
-      > /tmp/dranovan-tests.log 2>&1 || true
+    run_tests() {
+      LANG=de_AT.UTF-8 MONO_IOMAP=all timeout -k 30 900 xvfb-run -a mono "$runner" tests/bin/Tests.dll -noshadow -parallel none \
+        > /tmp/dranovan-tests.log 2>&1 || true
+    }
+    run_tests
+    # Mono's libgdiplus shares one font map among threads, and each report viewer draws on its own thread: when two
+    # draw text at once, Mono can crash and end the runner before its summary. The suite then runs again on fresh
+    # databases, at most three times in all; the crash is shown.
+    for attempt in 2 3; do
+      grep -q 'Total:' /tmp/dranovan-tests.log && break
+      cp /tmp/dranovan-tests.log /tmp/dranovan-tests-crash$((attempt - 1)).log
+      echo "the test runner ended without a summary (log: /tmp/dranovan-tests-crash$((attempt - 1)).log):"
+      grep -m3 -E 'free\(\)|corrupt|SIGSEGV|SIGABRT|Gdip' /tmp/dranovan-tests-crash$((attempt - 1)).log || true
+      echo "running the suite again"
+      create_databases fresh
+      run_tests
+    done
     grep -vE '^\s+at ' /tmp/dranovan-tests.log | grep -v '^\s*$' || true
     # the summary decides: the runner's exit code can also carry a fault of Mono's shutdown after it
     awk '/Total:/ { gsub(",", ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t = $(i+1); if ($i == "Failed:") f = $(i+1); if ($i == "Errors:") e = $(i+1) }; seen = 1 }
