@@ -108,9 +108,10 @@ case "${1:-}" in
     # databases, at most three times in all; the crash is shown.
     for attempt in 2 3; do
       grep -q 'Total:' /tmp/dranovan-tests.log && break
-      cp /tmp/dranovan-tests.log /tmp/dranovan-tests-crash$((attempt - 1)).log
-      echo "the test runner ended without a summary (log: /tmp/dranovan-tests-crash$((attempt - 1)).log):"
-      grep -m3 -E 'free\(\)|corrupt|SIGSEGV|SIGABRT|Gdip' /tmp/dranovan-tests-crash$((attempt - 1)).log || true
+      crashlog=/tmp/dranovan-tests-crash$((attempt - 1)).log
+      cp /tmp/dranovan-tests.log "$crashlog"
+      echo "the test runner ended without a summary (log: $crashlog):"
+      grep -m3 -E 'free\(\)|corrupt|SIGSEGV|SIGABRT|Gdip' "$crashlog" || true
       echo "running the suite again"
       create_databases fresh
       run_tests
